@@ -1,0 +1,12 @@
+Imports System.Management
+
+Module BaziChart
+
+    Public Function GetMajorMinorBuild() As String
+        Dim text2 As String
+        Dim array As String() = Split(AppInstances.GetMainForm().Info.Version.ToString(), ".")
+        ' Drops the revision part; fewer than three parts throws IndexOutOfRangeException.
+        text2 = array(0) + "." + array(1) + "." + array(2)
+        Return text2
+    End Function
+End Module

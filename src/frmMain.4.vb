@@ -1,0 +1,84 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _primaryButton As System.Windows.Forms.Button
+    Public WithEvents _firstLabel As System.Windows.Forms.Label
+    Public WithEvents _secondLabel As System.Windows.Forms.Label
+    Public WithEvents _settingsLabel3 As System.Windows.Forms.Label
+    Public WithEvents _fourthLabel As System.Windows.Forms.Label
+    Public WithEvents _fifthLabel As System.Windows.Forms.Label
+    Public WithEvents _actionButton0 As System.Windows.Forms.Button
+    Public WithEvents _actionTextBox As System.Windows.Forms.TextBox
+    Public WithEvents _actionButton1 As System.Windows.Forms.Button
+    Public WithEvents _actionLabel As System.Windows.Forms.Label
+    Public WithEvents _actionButton2 As System.Windows.Forms.Button
+    Friend WithEvents _printControl As RTBPrintCtrl.RTBPrintCtrl.RTBPrintCtrl
+    Friend WithEvents _firstMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _firstPanel As System.Windows.Forms.Panel
+    Friend WithEvents _firstRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents _optionRadio1 As System.Windows.Forms.RadioButton
+    Friend WithEvents _optionCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents _radioPanel As System.Windows.Forms.Panel
+    Friend WithEvents _radioOption2 As System.Windows.Forms.RadioButton
+    Friend WithEvents _fourthRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents _menuItem298 As System.Windows.Forms.ToolStripMenuItem
+
+    ''' <summary>
+    ''' Browsers are tried in a fixed order. The first Process.Start that does not throw wins. If
+    ''' every one throws, the click does nothing.
+    ''' </summary>
+    Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs) Handles _printControl.LinkClicked
+        Me.Cursor = Cursors.WaitCursor
+        Try
+            ' A failed start leaves BrowserProcess holding whatever it held before.
+            Me.BrowserProcess = Process.Start("iexplore.exe", e.LinkText)
+        Catch
+            Try
+                Me.BrowserProcess = Process.Start("360SE.exe", e.LinkText)
+            Catch
+                Try
+                    Me.BrowserProcess = Process.Start("QQBrowser.exe", e.LinkText)
+                Catch
+                    Try
+                        Me.BrowserProcess = Process.Start("chrome.exe", e.LinkText)
+                    Catch
+                    End Try
+                End Try
+            End Try
+        End Try
+        ' This runs on every path, since the innermost Catch swallows the last failure.
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Each bound falls back to its own default when its registry value reads back as Nothing, so
+    ''' stored and default values can mix.
+    ''' </summary>
+    Private Sub LoadWindowBounds()
+        Dim key As String = "HKEY_CURRENT_USER\Software\ExampleSoft .net\CalveDor221"
+        If AppInstances.GetAppHost().Registry.GetValue(key, "MainLeft", Nothing) Is Nothing Then
+            Me.Left = 40
+        Else
+            ' CInt throws if the stored value cannot be converted to an Integer.
+            Me.Left = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainLeft", Nothing))
+        End If
+        If AppInstances.GetAppHost().Registry.GetValue(key, "MainTop", Nothing) Is Nothing Then
+            Me.Top = 40
+        Else
+            Me.Top = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainTop", Nothing))
+        End If
+        If AppInstances.GetAppHost().Registry.GetValue(key, "MainWidth", Nothing) Is Nothing Then
+            ' &H3E8 is 1000 pixels.
+            Me.Width = &H3E8
+        Else
+            Me.Width = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainWidth", Nothing))
+        End If
+        If AppInstances.GetAppHost().Registry.GetValue(key, "MainHeight", Nothing) Is Nothing Then
+            ' &H2D0 is 720 pixels, so the default window is 1000 x 720 at (40, 40).
+            Me.Height = &H2D0
+        Else
+            Me.Height = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainHeight", Nothing))
+        End If
+    End Sub
+
+End Class

@@ -1,0 +1,639 @@
+Imports System.IO
+
+Partial Friend Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Reads every display option from the current user's registry key. Each value is passed
+    ''' through CBool or CSng, so a stored value that is not a number or "true"/"false" throws
+    ''' InvalidCastException and stops the load.
+    ''' </summary>
+    Private Sub LoadSettingsFromRegistry()
+
+        ' The default applies only when the value name is missing. If the whole key is missing,
+        ' GetValue returns Nothing, CBool(Nothing) is False, and every option below ends up off,
+        ' including those whose default is "1".
+        BaziChart.UseAltRule74 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkGanzhishsha", "1"))
+        BaziChart.UseAltRule75 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkXiaoyun", "1"))
+        BaziChart.UseAltRule76 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkliunianliuyue", "1"))
+        BaziChart.UseAltRule77 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkliunianshensha", "1"))
+        BaziChart.UseAltRule78 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkchonghe", "1"))
+        BaziChart.UseAltRule79 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkzhongdaguankou", "1"))
+        BaziChart.UseAltRule80 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkMinggong", "1"))
+        BaziChart.UseAltRule81 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkChenggu", "1"))
+        BaziChart.UseAltRule82 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "chkLiuNianJiRi", "1"))
+
+        BaziChart.UseAltRule83 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaZhongshenGua", "1"))
+        BaziChart.UseAltRule84 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLNYCh_ShSh", "1"))
+        BaziChart.UseAltRule85 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaGuiguzi", "1"))
+        BaziChart.UseAltRule86 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaXingge", "1"))
+        BaziChart.UseAltRule87 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaHunyin", "1"))
+        BaziChart.UseAltRule88 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaXiongdijm", "1"))
+        BaziChart.UseAltRule89 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaZinv", "1"))
+        BaziChart.UseAltRule90 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaCaiyun", "1"))
+        BaziChart.UseAltRule91 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaShiye", "1"))
+        BaziChart.UseAltRule92 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaYizhangjing", "1"))
+        BaziChart.UseAltRule93 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaWuxingBingli", "1"))
+        BaziChart.UseAltRule94 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaZuyefumu", "1"))
+        BaziChart.UseAltRule95 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaHoutianbujiu", "1"))
+        ' This and a few later options default to "0", so they stay off on a fresh install; the
+        ' rest default to "1" and start on.
+        BaziChart.UseAltRule96 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaJianpiliunian", "0"))
+
+        BaziChart.UseAltRule73 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaXiaoerguansha", "1"))
+        BaziChart.UseAltRule97 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng10", "1"))
+        BaziChart.UseAltRule98 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng20", "1"))
+        BaziChart.UseAltRule99 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng30", "1"))
+        BaziChart.UseAltRule100 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng40", "1"))
+        BaziChart.UseAltRule101 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng50", "1"))
+        BaziChart.UseAltRule102 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng60", "1"))
+        BaziChart.UseAltRule103 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng70", "1"))
+        BaziChart.UseAltRule104 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianyuncheng80", "1"))
+        BaziChart.UseAltRule105 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLNWuxingfen", "1"))
+
+        BaziChart.UseAltRule106 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "Fujiafanfuyin", "0"))
+        BaziChart.UseAltRule107 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaRiganLunm", "1"))
+        BaziChart.UseAltRule108 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiafanfuyinSuishu", "1"))
+        BaziChart.UseAltRule109 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaJiarukhzl", "0"))
+        BaziChart.IsLeapMonth = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaYezishi", "0"))
+        BaziChart.UseAltRule111 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaShuzimy", "1"))
+        BaziChart.UseAltRule112 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianGZ", "1"))
+        BaziChart.UseAltRule113 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujianyrsLunming", "1"))
+        BaziChart.UseAltRule114 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaZhqiminggong", "0"))
+
+        ' These three defaults select only the first choice. Nothing here checks that exactly one
+        ' of them is True when the registry holds other values.
+        BaziChart.UseAltRule115 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "rdbBaZiDayunShuZY", "true"))
+        BaziChart.UseAltRule116 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "rdbBaZiDayunShuYZ", "false"))
+        BaziChart.UseAltRule117 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "rdbBaZiDayunHengPai", "false"))
+
+        ' The default "12" gives a scale of 12.0. A missing key gives CSng(Nothing), which is 0,
+        ' not 12.
+        BaziChart.DefaultScale = CSng(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaFontSize", "12"))
+
+    End Sub
+
+
+    ''' <summary>
+    ''' The working file is cleaned up last, after the window bounds are saved and method_321 has
+    ''' run.
+    ''' </summary>
+    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        SaveWindowBounds()
+        method_321()
+        CleanupLockFile()
+    End Sub
+
+    ''' <summary>
+    ''' Close raises FormClosed, whose handler again saves the bounds and cleans up. On this path
+    ''' both steps therefore run twice before End.
+    ''' </summary>
+    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        SaveWindowBounds()
+        CleanupLockFile()
+        ' End stops the program as soon as Close returns, so nothing queued on the message loop
+        ' after this point runs.
+        Me.Close()
+        End
+    End Sub
+    Sub OnExitClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' ExitApplication ignores its sender, so the button passed here only fills the parameter.
+        ExitApplication(GetPrimaryButton, New System.EventArgs())
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the shared working file only if this is the sole running copy of the program. Any
+    ''' other copy keeps the file.
+    ''' </summary>
+    Private Sub CleanupLockFile()
+        Dim array As Process()
+        array = System.Diagnostics.Process.GetProcesses
+
+        For index As Integer = 0 To array.Length - 1
+            ' Every process on the machine is checked; the field is only a holder for the current
+            ' one.
+            BrowserProcess = array(index)
+
+
+            ' ProcessName has no extension, which matches how _processName is stored. If
+            ' _processName is Nothing, nothing matches.
+            If _processName = BrowserProcess.ProcessName Then
+                _matchingProcessCount = _matchingProcessCount + 1
+            End If
+
+        Next
+
+        ' The file is deleted only when the count is exactly 1. With two copies running the count
+        ' is 2 and the file stays. A count of 0 also leaves the file in place.
+        If File.Exists(DatabaseSetup.DatabasePath) And (_matchingProcessCount = 1) Then
+            File.Delete(DatabaseSetup.DatabasePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Only disables items and never re-enables them. Calling this again after the flags turn True
+    ''' does not restore the menus.
+    ''' </summary>
+    Sub DisableControlsIfLocked()
+        If Not CalendarOptions.bool_0 Then
+            MenuItem29.Enabled = False
+            MenuItem22.Enabled = False
+            MenuItem35.Enabled = False
+            MenuItem34.Enabled = False
+            MenuItem23.Enabled = False
+            MenuItem24.Enabled = False
+            MenuItem26.Enabled = False
+            MenuItem25.Enabled = False
+            MenuItem27.Enabled = False
+            MenuItem28.Enabled = False
+            MenuItem30.Enabled = False
+            MenuItem31.Enabled = False
+            MenuItem32.Enabled = False
+            MenuItem33.Enabled = False
+            MenuItem36.Enabled = False
+            MenuItem38.Enabled = False
+            MenuItem39.Enabled = False
+            MenuItem40.Enabled = False
+            MenuItem37.Enabled = False
+            MenuItem42.Enabled = False
+            MenuItem43.Enabled = False
+            MenuItem41.Enabled = False
+        End If
+
+        ' Checked separately from the block above, so MenuItem252 depends only on IsExpanded.
+        If Not BaziChart.IsExpanded Then
+            MenuItem252.Enabled = False
+        End If
+    End Sub
+
+    Private Sub RefreshSelectionButtons()
+
+        ' MenuItem10 is passed as sender, but UpdateSelectionButtons does not use it.
+        UpdateSelectionButtons(MenuItem10, New System.EventArgs())
+
+
+    End Sub
+
+    ''' <summary>
+    ''' MenuItem12 and MenuItem13 are always switched together and follow whether any text is
+    ''' selected in the print control.
+    ''' </summary>
+    Sub UpdateSelectionButtons(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        ' Len returns 0 for Nothing as well as for an empty string, so both cases disable the
+        ' items.
+        If Len(GetPrintControl.SelectedText) = 0 Then
+            MenuItem12.Enabled = False
+            MenuItem13.Enabled = False
+        Else
+            MenuItem12.Enabled = True
+            MenuItem13.Enabled = True
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Loads a fixed sample chart: sets the stored fields, then builds it.
+    ''' </summary>
+    Sub ResetToDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        BaziChart.Gender2 = "男"
+        BaziChart.TopPaddingText = "阳"
+        BaziChart.BottomPaddingText = "否"
+
+        ' These fixed values are assigned to the chart as they stand; the build that follows takes
+        ' its input from the fields set here.
+        BaziChart.CellHeightA = 1887
+        BaziChart.CellHeightB = 10
+        BaziChart.CellHeightC = 31
+
+        BirthData.short_3 = 12
+        BirthData.short_4 = 20
+        GetInputTextBox.Text = "蒋介石"
+        ' Set before BuildChart, so the flag is already True while the chart is built.
+        _isActive = True
+        BuildChart()
+        ' When UseAltRule126 is True the print control is emptied, and the report save and pillar
+        ' refresh are skipped.
+        If BaziChart.UseAltRule126 = True Then
+            GetPrintControl.Text = ""
+        Else
+            SaveHighlightedReport()
+            RefreshPillarTextBoxes()
+
+        End If
+    End Sub
+
+    Sub ShowOptionsDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        ' The My.Forms default instance is reused on every call, and ShowDialog blocks until it
+        ' closes. A form shown this way is not disposed on close, so its fields carry over to the
+        ' next opening.
+        My.Forms.FrmSetup.ShowDialog()
+    End Sub
+
+
+    ''' <summary>
+    ''' Each call creates a separate, non-modal window. Earlier windows stay open.
+    ''' </summary>
+    Sub OpenNewWindow(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        Dim frm As New frmNewWindow
+        ' Falls back to a default title only when the new form has none of its own.
+        If frm.Text = "" Then
+            frm.Text = "新窗口"
+        End If
+        frm.Show()
+
+    End Sub
+
+    ''' <summary>
+    ''' This handler and the similar ones below only pass a fixed display title and a content key to
+    ''' ShowTextbookContent. The key is not derived from the title, so changing one never changes
+    ''' the other.
+    ''' </summary>
+    Sub ShowXinmingge(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "心命歌"
+        contentName = "xinmingge"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+
+    Sub ShowHelpDialog(ByVal sender As Object, ByVal e As System.EventArgs)
+        My.Forms.FrmDwtAlcx.ShowDialog()
+
+    End Sub
+    Sub ShowDizigui(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "弟子规"
+        contentName = "Dizigui"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+    Sub ShowTaishangGanying(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "太上感应篇"
+        contentName = "TaishangGYP"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+    Sub ShowLiaofanSixun(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "了凡四训"
+        contentName = "liaofansixun"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+    Sub ShowSanshiYinguoJing(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "三世因果经"
+        contentName = "sanshiyinguojing"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+
+    Sub ShowSoftwareProtectionRules(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim title As String
+        Dim contentName As String
+        title = "计算机软件保护条例"
+        contentName = "softprotect"
+        LunarCalendarCalculator.ShowTextbookContent(title, contentName)
+    End Sub
+
+    ''' <summary>
+    ''' The same pattern with literal arguments: title first, content key second.
+    ''' </summary>
+    Sub ShowWuxingShengKe(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        LunarCalendarCalculator.ShowTextbookContent("五行生克", "wuxingshk")
+    End Sub
+
+    Sub ShowWuxingZhiXing(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("五行之性", "wuxingzhix")
+    End Sub
+
+    Sub ShowTianganDizhi(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天干地支", "tiangandizhi")
+    End Sub
+
+    Sub ShowJiaziNayin(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("甲子纳音", "jiazinayin")
+    End Sub
+
+    Sub ShowYearPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("排年柱", "painianzhu")
+    End Sub
+
+    Sub ShowMonthPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("排月柱", "paiyuezhu")
+    End Sub
+
+    Sub ShowDayPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("排日柱", "pairizhu")
+    End Sub
+
+    Sub ShowHourPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("排时柱", "paishizhu")
+    End Sub
+
+    Sub ShowTianyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天元", "tianyuan")
+    End Sub
+
+    Sub ShowDiyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("地元", "diyuan")
+    End Sub
+
+    Sub ShowRenyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("人元", "renyuan")
+    End Sub
+
+    Sub ShowDayStemStrength(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("日干旺衰", "riganwsh")
+    End Sub
+
+    Sub ShowUseGodAndTaboo(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("用神喜忌", "yongshenxiji")
+    End Sub
+
+    Sub ShowTaiyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("胎元", "taiyuan")
+    End Sub
+
+    Sub ShowMinggong(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("命宫", "minggong")
+    End Sub
+
+    Sub ShowDecadeFortunes(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("排大运", "paidayun")
+    End Sub
+
+    Sub ShowTianyiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天乙贵人", "tianyig")
+    End Sub
+
+    Sub ShowTaijiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("太极贵人", "taijig")
+    End Sub
+
+    Sub ShowTiandeYuedeNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天德月德贵人", "tianyuedeg")
+    End Sub
+
+    Sub ShowSanqiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("三奇贵人", "sanqig")
+    End Sub
+
+    Sub ShowWenchangNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("文昌贵人", "wenchangg")
+    End Sub
+
+    Sub ShowKuigangNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("魁罡贵人", "kuigangg")
+    End Sub
+
+    Sub ShowGuoyinNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("国印贵人", "guoying")
+    End Sub
+    Sub ShowXuetangCiguan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("学堂词馆", "xuetangcg")
+    End Sub
+
+    Sub ShowYiMa(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("驿马", "yinma")
+    End Sub
+
+    Sub ShowHuaGai(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("华盖", "huagai")
+    End Sub
+
+    Sub ShowJiangXing(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("将星", "jiangxing")
+    End Sub
+
+    Sub ShowJinYu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("金舆", "jinyu")
+    End Sub
+
+    Sub ShowJinShen(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("金神", "jinshen")
+    End Sub
+
+    Sub ShowTianYi(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天医", "tianyi")
+    End Sub
+
+    Sub ShowLuShen(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("禄神", "lushen")
+    End Sub
+
+    Sub ShowGongLu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("拱禄", "gonglu")
+    End Sub
+
+    Sub ShowTianShe(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天赦", "tianshe")
+    End Sub
+
+    Sub ShowTianLuoDiWang(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天罗地网", "tianluodw")
+    End Sub
+
+    Sub ShowYangRen(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("羊刃", "yangren")
+    End Sub
+
+    Sub ShowWangShen(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("亡神", "wangshen")
+    End Sub
+
+    Sub ShowJieSha(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("劫煞", "jiesha")
+    End Sub
+
+    Sub ShowZaiSha(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("灾煞", "zaisha")
+    End Sub
+    Sub ShowGouJiaoSha(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("勾绞煞", "goujiaosha")
+    End Sub
+
+    Sub ShowGuChengGuaSu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("孤辰寡宿", "guchengx")
+    End Sub
+
+    Sub ShowYuanChen(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("元辰", "yuanchen")
+    End Sub
+
+    Sub ShowKongWang(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("空亡", "kongwang")
+    End Sub
+
+    Sub ShowShiEDaBai(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("十恶大败", "shiedb")
+    End Sub
+
+    Sub ShowXianChi(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("咸池", "xianchi")
+    End Sub
+
+    Sub ShowGuLuanSha(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("孤鸾煞", "guluansh")
+    End Sub
+
+    Sub ShowYinYangChaCuo(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("阴阳差错", "yinyangchc")
+    End Sub
+
+    Sub ShowSiFei(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("四废", "sifei")
+    End Sub
+
+    Sub ShowPiMa(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("披麻、吊客、丧门", "pima")
+    End Sub
+
+    ''' <summary>
+    ''' Unlike the handlers around it, this one is private and takes no sender or EventArgs.
+    ''' </summary>
+    Private Sub ShowFanYinFuYin()
+        LunarCalendarCalculator.ShowTextbookContent("反吟伏吟", "fanyinfuyin")
+    End Sub
+
+    Sub ShowHongLuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("红鸾、天喜", "hongluan")
+    End Sub
+
+    Sub ShowLiushijiaziGanZhi(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("六十日甲子干支信息", "LiushijiaziGZ")
+    End Sub
+
+    Sub ShowShishenTexing(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("十神特性诀", "Shishentexing")
+    End Sub
+
+    Sub ShowShishenUsage(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("十神用法", "ShishenYF")
+    End Sub
+
+    Sub ShowLiushiriUsage(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("六十日用法诗诀", "Liushiri")
+    End Sub
+
+    Sub ShowShishenEssay(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("十神专论", "Shishenzhuanlun")
+    End Sub
+
+    Sub ShowMinggongForecast(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("预测命宫诗诀", "YuceMinggong")
+
+    End Sub
+
+    Sub ShowBaizhangKejiaSong(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("百章论科甲歌", "baizhanglkjg")
+    End Sub
+
+    Sub ShowBiyuanFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("碧渊赋", "biyuanfu")
+    End Sub
+
+    Sub ShowDitiansui(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("滴天髓", "ditiansui")
+    End Sub
+
+    Sub ShowJieqiDuan(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("节气断", "jieqiduan")
+    End Sub
+
+    Sub ShowJinyuFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("金玉赋", "jinyufu")
+    End Sub
+
+    Sub ShowJishanPian(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("善继篇", "jishanpian")
+    End Sub
+
+    Sub ShowLuoyiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("络绎赋", "luoyifu")
+    End Sub
+
+    Sub ShowMingtongFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("明通赋", "mingtongfu")
+    End Sub
+
+    Sub ShowNvmingJingweiPian(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("女命泾渭篇", "nvmingjwp")
+    End Sub
+
+    Sub ShowRenjianLun(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("人鉴论", "renjianlun")
+    End Sub
+
+    Sub ShowSanmingZhimiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("三命指谜赋", "sanmingzhmf")
+    End Sub
+
+    Sub ShowTianyuanFuAnnotation(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天元赋注解", "tianyuanfuzhujie")
+    End Sub
+
+    Sub ShowTianyuanYiZiGe(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("天元一字歌", "tianyuanyizige")
+    End Sub
+
+    Sub ShowWanjinFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("万金赋", "wanjinfu")
+    End Sub
+
+    Sub ShowWuxingShengKeFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("五行生克赋", "wuxingshkufu")
+    End Sub
+
+    Sub ShowWuxingYuanliXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("五行原理消息赋", "wuxingylxxf")
+    End Sub
+
+    Sub ShowXiangLunWuxing(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("详论五行", "xianglunwuxing")
+    End Sub
+
+    Sub ShowXiangxinFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("相心赋", "xiangxinfu")
+    End Sub
+
+    Sub ShowXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("消息赋", "xiaoxifu")
+    End Sub
+
+    Sub ShowXijiPian(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("喜忌篇", "xijipian")
+    End Sub
+
+    Sub ShowXingjiaShiyao(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("星家十要", "xingjiashiyao")
+    End Sub
+
+    Sub ShowXinjingGe(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("心境歌", "xinjingge")
+    End Sub
+
+    Sub ShowXuanjiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("玄机赋", "xuanjifu")
+    End Sub
+
+    Sub ShowYaoxiangFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("妖祥赋", "yaoxiangfu")
+    End Sub
+
+    Sub ShowYouweiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("幽微赋", "youweifu")
+    End Sub
+
+    Sub ShowYuanliFu(ByVal sender As Object, ByVal e As System.EventArgs)
+        LunarCalendarCalculator.ShowTextbookContent("原理赋", "yuanlifu")
+    End Sub
+
+End Class
