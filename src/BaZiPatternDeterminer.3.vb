@@ -1,6 +1,4 @@
 Partial Module BaZiPatternDeterminer
-    Public Const Limit As Short = 3S
-    Public HasTransformation As Boolean
 
     ''' <summary>
     ''' Checks the chart against each named pattern in turn and returns the matching description, or

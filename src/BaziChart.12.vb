@@ -1,6 +1,6 @@
 Imports System.Management
 
-Module BaziChart
+Partial Module BaziChart
 
     Public Function GetMajorMinorBuild() As String
         Dim text2 As String

@@ -10,8 +10,6 @@ Partial Class frmMain
     ''' to any of these fields moves those handlers from the old instance to the new one, and
     ''' setting a field to Nothing detaches them.
     ''' </summary>
-    Public WithEvents _separator10 As ToolStripSeparator
-    Public WithEvents _menuItem283 As ToolStripMenuItem
     Friend WithEvents _documentToPrint As PrintDocument
     Friend WithEvents _pageSetup As PageSetupDialog
     Friend WithEvents _printer As PrintDialog
@@ -35,7 +33,6 @@ Partial Class frmMain
     Friend WithEvents _navigationTree As TreeView
     Friend WithEvents _mainPanel As Panel
     Friend WithEvents _inputGroup As GroupBox
-    Friend WithEvents _inputTextBox As TextBox
     Friend WithEvents _inputLabel As Label
     Friend WithEvents _inputButton As Button
     Friend WithEvents _settingsGroup As GroupBox

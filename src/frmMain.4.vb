@@ -1,33 +1,22 @@
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents _primaryButton As System.Windows.Forms.Button
-    Public WithEvents _firstLabel As System.Windows.Forms.Label
-    Public WithEvents _secondLabel As System.Windows.Forms.Label
     Public WithEvents _settingsLabel3 As System.Windows.Forms.Label
-    Public WithEvents _fourthLabel As System.Windows.Forms.Label
-    Public WithEvents _fifthLabel As System.Windows.Forms.Label
     Public WithEvents _actionButton0 As System.Windows.Forms.Button
     Public WithEvents _actionTextBox As System.Windows.Forms.TextBox
     Public WithEvents _actionButton1 As System.Windows.Forms.Button
     Public WithEvents _actionLabel As System.Windows.Forms.Label
     Public WithEvents _actionButton2 As System.Windows.Forms.Button
-    Friend WithEvents _printControl As RTBPrintCtrl.RTBPrintCtrl.RTBPrintCtrl
-    Friend WithEvents _firstMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents _firstPanel As System.Windows.Forms.Panel
-    Friend WithEvents _firstRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents _optionRadio1 As System.Windows.Forms.RadioButton
-    Friend WithEvents _optionCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents _radioPanel As System.Windows.Forms.Panel
     Friend WithEvents _radioOption2 As System.Windows.Forms.RadioButton
-    Friend WithEvents _fourthRadioButton As System.Windows.Forms.RadioButton
     Friend WithEvents _menuItem298 As System.Windows.Forms.ToolStripMenuItem
 
     ''' <summary>
     ''' Browsers are tried in a fixed order. The first Process.Start that does not throw wins. If
     ''' every one throws, the click does nothing.
     ''' </summary>
-    Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs) Handles _printControl.LinkClicked
+    Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs) Handles PrintControl.LinkClicked
         Me.Cursor = Cursors.WaitCursor
         Try
             ' A failed start leaves BrowserProcess holding whatever it held before.

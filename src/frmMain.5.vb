@@ -635,7 +635,7 @@ Partial Friend Class frmMain
             ' adds nothing.
             If BaziChart.UseAltRule73 = True Then
                 BaziChart.BuildGateNames()
-                If Right(BaziChart.DayNameText, 1) = "、" Then BaziChart.WarningText = BaziChart.WarningText & Mid(BaziChart.DayNameText, 1, Len(BaziChart.DayNameText) - 1) & vbCrLf
+                If Strings.Right(BaziChart.DayNameText, 1) = "、" Then BaziChart.WarningText = BaziChart.WarningText & Mid(BaziChart.DayNameText, 1, Len(BaziChart.DayNameText) - 1) & vbCrLf
             End If
             BaziChart.WarningText = BaziChart.WarningText & "五行用事：" & BaziChart.GetElementInCharge() & vbCrLf
             BaziChart.WarningText = BaziChart.WarningText & vbCrLf & BaZiPatternDeterminer.MonthLabel & FlagRegistry.SharedText & vbCrLf & vbCrLf

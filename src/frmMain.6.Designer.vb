@@ -4,7 +4,6 @@ Partial Class frmMain
     Public WithEvents _menuItem219 As ToolStripMenuItem
     Public WithEvents _menuItem220 As ToolStripMenuItem
     Public WithEvents _menuItem221 As ToolStripMenuItem
-    Public WithEvents _menuItem222 As ToolStripMenuItem
     Public WithEvents _menuItem223 As ToolStripMenuItem
     Public WithEvents _menuItem224 As ToolStripMenuItem
     Public WithEvents _menuItem225 As ToolStripMenuItem
@@ -14,7 +13,6 @@ Partial Class frmMain
     Public WithEvents _menuItem229 As ToolStripMenuItem
     Public WithEvents _menuItem230 As ToolStripMenuItem
     Public WithEvents _menuItem231 As ToolStripMenuItem
-    Public WithEvents _menuItem232 As ToolStripMenuItem
     Friend WithEvents _menuItem233 As ToolStripMenuItem
     Friend WithEvents _menuItem234 As ToolStripMenuItem
     Friend WithEvents _menuItem235 As ToolStripMenuItem
@@ -24,7 +22,6 @@ Partial Class frmMain
     Friend WithEvents _menuItem239 As ToolStripMenuItem
     Friend WithEvents _menuItem240 As ToolStripMenuItem
     Friend WithEvents _menuItem241 As ToolStripMenuItem
-    Friend WithEvents _menuItem242 As ToolStripMenuItem
     Friend WithEvents _menuItem243 As ToolStripMenuItem
     Friend WithEvents _menuItem244 As ToolStripMenuItem
     Friend WithEvents _menuItem245 As ToolStripMenuItem
@@ -34,5 +31,4 @@ Partial Class frmMain
     Friend WithEvents _menuItem249 As ToolStripMenuItem
     Friend WithEvents _menuItem250 As ToolStripMenuItem
     Friend WithEvents _menuItem251 As ToolStripMenuItem
-    Friend WithEvents _menuItem252 As ToolStripMenuItem
 End Class

@@ -243,7 +243,7 @@ Partial Friend Class frmPaiBazi
         ' expects.
         Me.YearBox.Text = CStr(Year(Now))
         Me.MonthBox.Text = CStr(Month(Now))
-        Me.DayBox.Text = CStr(Day(Now))
+        Me.DayBox.Text = CStr(DateAndTime.Day(Now))
         Me.HourBox.Text = CStr(Hour(Now))
         Me.MinuteBox.Text = CStr(Minute(Now))
         Me.LeapMonthBox.Text = "否"

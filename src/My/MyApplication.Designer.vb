@@ -16,12 +16,12 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.frmMain
+            Me.MainForm = Global.Calvedor.frmMain
         End Sub
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.frmSplash
+            Me.SplashScreen = Global.Calvedor.frmSplash
         End Sub
     End Class
 End Namespace

@@ -1,0 +1,24 @@
+' Stand-in for the third-party RTBPrintCtrl control (a RichTextBox that can print), which no
+' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
+' text from charFrom to charTo out on the page inside the margins and returns the first character
+' that did not fit, so the caller can print the rest on the next page.
+Imports System.Drawing.Printing
+
+Namespace Global.RTBPrintCtrl.RTBPrintCtrl
+    Public Class RTBPrintCtrl
+        Inherits RichTextBox
+
+        Public Function Print(charFrom As Integer, charTo As Integer, e As PrintPageEventArgs) As Integer
+            If charFrom >= charTo Then Return charTo
+            Dim fitted, lines As Integer
+            Dim rest As String = Me.Text.Substring(charFrom, charTo - charFrom)
+            Dim area As New SizeF(e.MarginBounds.Width, e.MarginBounds.Height)
+            Using layout As New StringFormat(StringFormatFlags.LineLimit)
+                e.Graphics.MeasureString(rest, Me.Font, area, layout, fitted, lines)
+                If fitted = 0 Then fitted = 1
+                e.Graphics.DrawString(rest.Substring(0, fitted), Me.Font, Brushes.Black, e.MarginBounds, layout)
+            End Using
+            Return charFrom + fitted
+        End Function
+    End Class
+End Namespace
