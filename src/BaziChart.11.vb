@@ -120,7 +120,7 @@ Partial Module BaziChart
             LifeStageCalculator.IsBranchSixCombination(PillarNames(2), PillarNames(6)) = False And LifeStageCalculator.IsBranchSixCombination(PillarNames(4), PillarNames(6)) = False And LifeStageCalculator.IsBranchSixCombination(PillarNames(6), PillarNames(8)) = False And
             LifeStageCalculator.IsThreeHarmony(PillarNames(2), PillarNames(4), PillarNames(6)) = False And LifeStageCalculator.IsThreeHarmony(PillarNames(8), PillarNames(4), PillarNames(6)) = False And
             LifeStageCalculator.IsDirectionalTriad(PillarNames(2), PillarNames(4), PillarNames(6)) = False And LifeStageCalculator.IsDirectionalTriad(PillarNames(8), PillarNames(4), PillarNames(6)) = False Then CaptionText = CaptionText & "不逢冲来刑合破，女人纯真又淳厚。" & vbNewLine
-        If FourPillarsChart.BranchTenGodFlags(2, 6) And StarRules.IsNobleStar(PillarNames(5), PillarNames(6)) And StarRules.IsGeneralStar(PillarNames(2), PillarNames(6)) Then CaptionText = CaptionText & "偏财将星天乙贵，生来就是名门后(日坐偏财)。" & vbNewLine
+        If FourPillarsChart.BranchTenGodFlags(2, 6) And StarRules.IsNoblemanBranch(PillarNames(5), PillarNames(6)) And StarRules.IsGeneralStar(PillarNames(2), PillarNames(6)) Then CaptionText = CaptionText & "偏财将星天乙贵，生来就是名门后(日坐偏财)。" & vbNewLine
         ' This is true when any one of the six combined or clashed flags is set. Those are exactly
         ' the flags that must all be False for the 女 verse above.
         If FourPillarsChart.BranchTenGodFlags(2, 6) And (PillarRelations.Branch2And6Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined Or PillarRelations.Branch2And6Clashed Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch6And8Clashed) Then CaptionText = CaptionText & "偏财若要逢刑冲，恐怕夫妻没长寿(日坐偏财)。" & vbNewLine
@@ -175,7 +175,7 @@ Partial Module BaziChart
         If FourPillarsChart.BranchTenGodFlags(2, 1) And FourPillarsChart.TenGodInStems(5) Then CaptionText = CaptionText & "正官若要逢正财，此人必然有权柄，一生荣华能富贵，威名远震人尊敬。(日坐正官)" & vbNewLine
         If FourPillarsChart.BranchTenGodFlags(2, 1) And FourPillarsChart.TenGodInStems(3) Then CaptionText = CaptionText & "正官若要逢伤官，运行伤官有灾星。(日坐正官)" & vbNewLine
         If FourPillarsChart.BranchTenGodFlags(2, 1) And FourPillarsChart.TenGodInStems(4) Then CaptionText = CaptionText & "正官若要逢食神，衣食丰足命里逢。(日坐正官)" & vbNewLine
-        If FourPillarsChart.BranchTenGodFlags(2, 1) And StarRules.IsNobleStar(PillarNames(5), PillarNames(6)) Then CaptionText = CaptionText & "正官若逢天乙贵，众有钦佩有高名。(日坐正官)" & vbNewLine
+        If FourPillarsChart.BranchTenGodFlags(2, 1) And StarRules.IsNoblemanBranch(PillarNames(5), PillarNames(6)) Then CaptionText = CaptionText & "正官若逢天乙贵，众有钦佩有高名。(日坐正官)" & vbNewLine
         ' Any one of the three virtue tests is enough. Heavenly virtue is checked against the day
         ' stem only, while monthly virtue is checked against both the day stem and the day branch.
         If FourPillarsChart.BranchTenGodFlags(2, 1) And (StarRules.IsHeavenlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsMonthlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsMonthlyVirtue(PillarNames(4), PillarNames(6))) Then CaptionText = CaptionText & "天月二德同一柱，一生不会受官刑。(日坐正官)" & vbNewLine

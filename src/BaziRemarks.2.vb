@@ -24,7 +24,7 @@ Partial Module BaziRemarks
             PrimaryText += "　　" & FirstShortValue & "、比劫多，一生少病，体健聪明。" & vbCrLf
         End If
 
-        If (StarRules.HeavenlyVirtue And StarRules.MonthlyVirtue) Then
+        If (StarRules.HeavenlyVirtueFlag And StarRules.MonthlyVirtueFlag) Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、柱临天月二德，终生少病，且一生无大灾祸。" & vbCrLf
         End If
@@ -159,7 +159,7 @@ Partial Module BaziRemarks
             PrimaryText += "　　" & FirstShortValue & "、枭夺食而有病。" & vbCrLf
         End If
 
-        If StarRules.GoldenSpirit <> 0 And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" Then
+        If StarRules.GoldenGodCount <> 0 And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、金神遇水，贫寒带疾之人。" & vbCrLf
         End If
@@ -236,12 +236,12 @@ Partial Module BaziRemarks
         End If
 
         ' A sum of 0 is taken as neither virtue being present.
-        If FourPillarsChart.TenGodInStems(3) And BaziChart.Gender2 = "女" And (StarRules.HeavenlyVirtue + StarRules.MonthlyVirtue) = 0 Then
+        If FourPillarsChart.TenGodInStems(3) And BaziChart.Gender2 = "女" And (StarRules.HeavenlyVirtueFlag + StarRules.MonthlyVirtueFlag) = 0 Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、女犯伤官，产厄带疾。" & vbCrLf
         End If
 
-        If (StarRules.HeavenlyVirtue And StarRules.MonthlyVirtue) And (BaziChart.Gender2 = "女") Then
+        If (StarRules.HeavenlyVirtueFlag And StarRules.MonthlyVirtueFlag) And (BaziChart.Gender2 = "女") Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、女命逢天月二德，大多生产顺利。" & vbCrLf
         End If
@@ -249,7 +249,7 @@ Partial Module BaziRemarks
         ' VB And and Or evaluate every operand, so all four star lookups run for every chart, not
         ' only women's. Entries 6 and 8 must each hit the hook or strangle star against entry 2.
         ' The last argument is the parity of entry 2's branch index.
-        If ((StarRules.HeavenlyVirtue + StarRules.MonthlyVirtue) = 0 And BaziChart.Gender2 = "女") And (StarRules.IsHookStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) Or StarRules.IsStrangleStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2)) And (StarRules.IsHookStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) Or StarRules.IsStrangleStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2)) Then
+        If ((StarRules.HeavenlyVirtueFlag + StarRules.MonthlyVirtueFlag) = 0 And BaziChart.Gender2 = "女") And (StarRules.IsGouSha(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) Or StarRules.IsJiaoSha(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2)) And (StarRules.IsGouSha(BaziChart.PillarNames(2), BaziChart.PillarNames(8), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) Or StarRules.IsJiaoSha(BaziChart.PillarNames(2), BaziChart.PillarNames(8), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2)) Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、日时犯勾绞，多产厄。" & vbCrLf
         End If
@@ -438,7 +438,7 @@ Partial Module BaziRemarks
 
         ' The six flags cover every pair among entries 2, 4, 6 and 8, since 4 choose 2 is 6. Any
         ' single clash is enough.
-        If (StarRules.HeavenNet Or StarRules.EarthNet) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And6Clashed Or PillarRelations.Branch2And8Clashed Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And8Clashed Or PillarRelations.Branch6And8Clashed) Then
+        If (StarRules.HasHeavenNet Or StarRules.HasEarthNet) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And6Clashed Or PillarRelations.Branch2And8Clashed Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And8Clashed Or PillarRelations.Branch6And8Clashed) Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、命中带罗网，刑，宜多防伤病之灾。" & vbCrLf
         End If

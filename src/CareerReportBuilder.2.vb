@@ -65,7 +65,7 @@ Partial Module CareerReportBuilder
             IsActive = True
         End If
 
-        If StarRules.LiteraryScore >= 1 And (StarRules.CanopyScore >= 1 Or StarRules.StarScore3 >= 1 Or StarRules.StarScore4 >= 1) And (StarRules.NoblemanScore >= 1 Or StarRules.PeachBlossomScore >= 1 Or StarRules.StarScore17 >= 1 Or StarRules.StarScore18 >= 1) _
+        If StarRules.LiteraryScore >= 1 And (StarRules.CanopyCount >= 1 Or StarRules.StarScore3 >= 1 Or StarRules.StarScore4 >= 1) And (StarRules.NobleCount >= 1 Or StarRules.PeachBlossomCount >= 1 Or StarRules.StarScore17 >= 1 Or StarRules.StarScore18 >= 1) _
             And IsActive = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、八字有文昌等文上吉星，可获得较高学历或有较高学识及文化水平。" & vbCrLf
@@ -215,10 +215,10 @@ Partial Module CareerReportBuilder
         ' turn, and any one group is enough. Branch row 2 has no stem flag beside it, and stem row
         ' 2 goes with branch row 3, the same pairing used at 205 and 247. And and Or do not
         ' short-circuit, so every helper call here runs even after an earlier group has matched.
-        If (FourPillarsChart.StemTenGodFlags(0, 7) Or FourPillarsChart.BranchTenGodFlags(0, 7)) And (StarRules.HasLiteraryStar(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.HasLiteraryStar(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) _
-            Or (FourPillarsChart.StemTenGodFlags(1, 7) Or FourPillarsChart.BranchTenGodFlags(1, 7)) And (StarRules.HasLiteraryStar(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.HasLiteraryStar(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) _
-            Or FourPillarsChart.BranchTenGodFlags(2, 7) And (StarRules.HasLiteraryStar(BaziChart.PillarNames(1), BaziChart.PillarNames(6)) Or StarRules.HasLiteraryStar(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6))) _
-            Or (FourPillarsChart.StemTenGodFlags(2, 7) Or FourPillarsChart.BranchTenGodFlags(3, 7)) And (StarRules.HasLiteraryStar(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.HasLiteraryStar(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.HasEmptyBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.HasCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
+        If (FourPillarsChart.StemTenGodFlags(0, 7) Or FourPillarsChart.BranchTenGodFlags(0, 7)) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) _
+            Or (FourPillarsChart.StemTenGodFlags(1, 7) Or FourPillarsChart.BranchTenGodFlags(1, 7)) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) _
+            Or FourPillarsChart.BranchTenGodFlags(2, 7) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(6)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6))) _
+            Or (FourPillarsChart.StemTenGodFlags(2, 7) Or FourPillarsChart.BranchTenGodFlags(3, 7)) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、华盖或文昌或空亡同正印同柱，其人可在学术界，文化界，或宗教团体有所成就。" & vbCrLf
         End If
@@ -319,12 +319,12 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺财轻，适合作技术工作。" & vbCrLf
 
         End If
-        If StarRules.TravelHorseScore <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
+        If StarRules.TravelHorseCount <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
 
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、有财星和驿马，做事容易得到收益，且适合做交通，运输，买卖，资讯方面的职业。" & vbCrLf
         End If
-        If StarRules.VoidScore <> 0 And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1)) And StemBranchRules.ElementTally50 > 8 Then
+        If StarRules.VoidCount <> 0 And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1)) And StemBranchRules.ElementTally50 > 8 Then
 
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺偏财旺，带空破，可做一小商人，或是善于外交辞令的商人。" & vbCrLf
@@ -354,22 +354,22 @@ Partial Module CareerReportBuilder
 
         End If
         ' Only an exact match of Gender2 with 女 takes this line. Any other value skips it.
-        If BaziChart.Gender2 = "女" And StarRules.PeachBlossomScore <> 0 And StarRules.NoblemanScore <> 0 And StarRules.CanopyScore <> 0 Then
+        If BaziChart.Gender2 = "女" And StarRules.PeachBlossomCount <> 0 And StarRules.NobleCount <> 0 And StarRules.CanopyCount <> 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、女命带桃花，贵人，华盖，适合演艺界。" & vbCrLf
 
         End If
         ' The same precedence applies here. Each BranchTenGodFlags row is paired only with its own
-        ' HasRobberyStar calls, and the outer parentheses make SpareFlag13 a requirement for every
+        ' IsRobberyStar calls, and the outer parentheses make SpareFlag13 a requirement for every
         ' group.
-        If (FourPillarsChart.BranchTenGodFlags(0, 1) And StarRules.HasRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(2, 1) And StarRules.HasRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(1, 1) And (StarRules.HasRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.HasRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) _
-            Or FourPillarsChart.BranchTenGodFlags(3, 1) And (StarRules.HasRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.HasRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8)))) And FourPillarsChart.SpareFlag13 Then
+        If (FourPillarsChart.BranchTenGodFlags(0, 1) And StarRules.IsRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(2, 1) And StarRules.IsRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(1, 1) And (StarRules.IsRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) _
+            Or FourPillarsChart.BranchTenGodFlags(3, 1) And (StarRules.IsRobberyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsRobberyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8)))) And FourPillarsChart.SpareFlag13 Then
 
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、劫煞与正官并，且正官为喜用，其人长相威严，人人敬畏，比较偏向军事或较需要有果断判决性的官职。" & vbCrLf
 
         End If
-        If StarRules.PeachBlossomScore <> 0 And StarRules.VoidScore <> 0 Then
+        If StarRules.PeachBlossomCount <> 0 And StarRules.VoidCount <> 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、命带空亡与桃花，心灵手巧，可成为不错的艺人。" & vbCrLf
         End If
@@ -435,12 +435,12 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺，有食伤生财为喜用，如行运吉顺，最易致富。" & vbCrLf
         End If
         ' This and 395 share every condition except the branch helper they call.
-        If (BaZiPatternDeterminer.PillarWeights(1) < 18 And BaZiPatternDeterminer.PillarWeights(4) > 40) And StarRules.HasLuBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 1) = False And FourPillarsChart.StemTenGodFlags(2, 2) = False And FourPillarsChart.BranchTenGodFlags(2, 1) = False And FourPillarsChart.BranchTenGodFlags(2, 2) = False Then
+        If (BaZiPatternDeterminer.PillarWeights(1) < 18 And BaZiPatternDeterminer.PillarWeights(4) > 40) And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 1) = False And FourPillarsChart.StemTenGodFlags(2, 2) = False And FourPillarsChart.BranchTenGodFlags(2, 1) = False And FourPillarsChart.BranchTenGodFlags(2, 2) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、财多身弱，得禄于时支，且日支和时干无官杀星来破坏，如行运吉顺，最易致富。" & vbCrLf
         End If
 
-        If (BaZiPatternDeterminer.PillarWeights(1) < 18 And BaZiPatternDeterminer.PillarWeights(4) > 40) And StarRules.HasYangBladeBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 1) = False And FourPillarsChart.StemTenGodFlags(2, 2) = False And FourPillarsChart.BranchTenGodFlags(2, 1) = False And FourPillarsChart.BranchTenGodFlags(2, 2) = False Then
+        If (BaZiPatternDeterminer.PillarWeights(1) < 18 And BaZiPatternDeterminer.PillarWeights(4) > 40) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 1) = False And FourPillarsChart.StemTenGodFlags(2, 2) = False And FourPillarsChart.BranchTenGodFlags(2, 1) = False And FourPillarsChart.BranchTenGodFlags(2, 2) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、财多身弱，得刃于时支，且日支和时干无官杀星来破坏，如行运吉顺，最易致富。" & vbCrLf
         End If

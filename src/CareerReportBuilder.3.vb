@@ -96,7 +96,7 @@ Partial Module CareerReportBuilder
         End If
         ' The two tallies must sum to 3 or more, and at least one of the three star scores must be
         ' nonzero.
-        If StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 >= 3 And (StarRules.CanopyStarScore <> 0 Or StarRules.VoidStarScore <> 0 Or StarRules.TaijiStarScore <> 0) Then
+        If StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 >= 3 And (StarRules.CanopyCount <> 0 Or StarRules.VoidCount <> 0 Or StarRules.TaijiStarScore <> 0) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、比劫多，又有华盖空亡或太极，最适宜信息预测，或宗教哲学。" & vbCrLf
         End If
@@ -106,14 +106,14 @@ Partial Module CareerReportBuilder
         End If
         ' The score meets Booleans through And, so any nonzero score passes and a zero score
         ' blocks.
-        If (FourPillarsChart.TenGodInStems(3) And FourPillarsChart.TenGodInStems(4)) And StarRules.CanopyStarScore Then
+        If (FourPillarsChart.TenGodInStems(3) And FourPillarsChart.TenGodInStems(4)) And StarRules.CanopyCount Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中食伤并透，又带华盖，喜文学、宗教、五术玄学等。" & vbCrLf
         End If
-        ' Inside the outer parentheses And binds tighter than Or. The IsPostHorse checks on (2, 4)
+        ' Inside the outer parentheses And binds tighter than Or. The IsTravelHorse checks on (2, 4)
         ' and (6, 4) stand on their own. Each later check also needs IsSameBranchElement or
         ' IsBranchCompoundSet on its branch. ElementTotals(2) >= 3 gates all of them.
-        If (FourPillarsChart.ElementTotals(2) >= 3 And (StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(2))) Or StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(6))) Or (StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(8), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(8))))) Then
+        If (FourPillarsChart.ElementTotals(2) >= 3 And (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(2))) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(6))) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.IsSameBranchElement(BaziChart.PillarNames(8), BaziChart.PillarNames(4)) Or LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(8))))) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中水多马星旺，喜好五数玄学。" & vbCrLf
         End If
@@ -196,9 +196,9 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中金木交战，身弱，有一技之长。" & vbCrLf
         End If
-        ' Stem flags 1 and 7 must both be set. Each IsPostHorse result counts only together with a
+        ' Stem flags 1 and 7 must both be set. Each IsTravelHorse result counts only together with a
         ' Branch…Combined flag that involves the branch index given as its second argument.
-        If (FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(7)) And (StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch2And6Combined Or PillarRelations.Branch2And8Combined) Or (StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch4And8Combined) Or StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (PillarRelations.Branch2And6Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Or (StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And (PillarRelations.Branch2And8Combined Or PillarRelations.Branch4And8Combined Or PillarRelations.Branch6And8Combined)) Then
+        If (FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(7)) And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch2And6Combined Or PillarRelations.Branch2And8Combined) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch4And8Combined) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (PillarRelations.Branch2And6Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And (PillarRelations.Branch2And8Combined Or PillarRelations.Branch4And8Combined Or PillarRelations.Branch6And8Combined)) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、官印相生，马星逢冲，适合外交外贸职务。" & vbCrLf
         End If
@@ -221,18 +221,18 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、印重重无官，清高有艺。" & vbCrLf
         End If
         ' A score of 1 passes the earlier 华盖 rules but not this one.
-        If StarRules.CanopyStarScore >= 2 Then
+        If StarRules.CanopyCount >= 2 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、华盖重重，喜文学艺术，宗教哲学医卜等。" & vbCrLf
         End If
-        ' PostHorseScore is used bare in an And, so any nonzero score passes.
-        If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StarRules.PostHorseScore Then
+        ' TravelHorseCount is used bare in an And, so any nonzero score passes.
+        If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StarRules.TravelHorseCount Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺见马，利在交通界服务，利从军。" & vbCrLf
         End If
-        ' GetVoidMark's result meets a flag through And, so any nonzero mark counts. Each
+        ' IsVoidBranch's result meets a flag through And, so any nonzero mark counts. Each
         ' branch-flag row is checked only against the void marks in its own clause.
-        If FourPillarsChart.BranchTenGodFlags(0, 2) And StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(1, 2) And (StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) Or FourPillarsChart.BranchTenGodFlags(2, 2) And StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(3, 2) And (StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) Then
+        If FourPillarsChart.BranchTenGodFlags(0, 2) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(1, 2) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) Or FourPillarsChart.BranchTenGodFlags(2, 2) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(3, 2) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、七杀逢空，不宜公职，否则易失权位。" & vbCrLf
         End If
@@ -242,11 +242,11 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、正印坐沐浴，职业多变化。" & vbCrLf
         End If
-        If BaziChart.PillarNames(8) = "寅" And (StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsPostHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
+        If BaziChart.PillarNames(8) = "寅" And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、时上寅为马星，多为军人武职。" & vbCrLf
         End If
-        If StarRules.IsPostHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) And (FourPillarsChart.PillarGanZhi(3) = "壬申" Or FourPillarsChart.PillarGanZhi(3) = "癸酉") Then
+        If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) And (FourPillarsChart.PillarGanZhi(3) = "壬申" Or FourPillarsChart.PillarGanZhi(3) = "癸酉") Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、马头带剑镇守边疆。" & vbCrLf
         End If
@@ -258,18 +258,18 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、月上偏印喜偏业。" & vbCrLf
         End If
-        ' The three army rules share the TenGodInStems(2), YangBladeScore and MilitaryStarScore
+        ' The three army rules share the TenGodInStems(2), YangBladeScore and GeneralStarCount
         ' gates and differ only in their two SpareFlag values. SpareFlag24 appears in two of them,
         ' and nothing stops more than one from firing.
-        If FourPillarsChart.SpareFlag27 And FourPillarsChart.SpareFlag23 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.MilitaryStarScore > 0 Then
+        If FourPillarsChart.SpareFlag27 And FourPillarsChart.SpareFlag23 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.GeneralStarCount > 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中喜土金，如果从军，则在陆军，或工作于陆军兵工厂。" & vbCrLf
         End If
-        If FourPillarsChart.SpareFlag24 And FourPillarsChart.SpareFlag26 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.MilitaryStarScore > 0 Then
+        If FourPillarsChart.SpareFlag24 And FourPillarsChart.SpareFlag26 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.GeneralStarCount > 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中喜木火，如果从军，则在空军，或工作于空军兵工厂。" & vbCrLf
         End If
-        If FourPillarsChart.SpareFlag25 And FourPillarsChart.SpareFlag24 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.MilitaryStarScore > 0 Then
+        If FourPillarsChart.SpareFlag25 And FourPillarsChart.SpareFlag24 And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.GeneralStarCount > 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中喜水木，如果从军，则在海军，或工作于海军兵工厂或造船厂。" & vbCrLf
         End If
@@ -302,12 +302,12 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、月癸巳，日乙卯，时丙戌，多为九流术士或行医。" & vbCrLf
         End If
-        If LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5)) = "水" And FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.MilitaryStarScore > 0 Then
+        If LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5)) = "水" And FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.GeneralStarCount > 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、戊己为官星，如果从军，则主管后勤供给工作。" & vbCrLf
         End If
         ' ElementOvercomes takes the year element first; either target pillar suffices.
-        If (LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(1)), LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(3))) Or LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(1)), LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(4)))) And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.MilitaryStarScore > 0 Then
+        If (LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(1)), LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(3))) Or LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(1)), LifeStageCalculator.GetPillarElement(FourPillarsChart.PillarGanZhi(4)))) And FourPillarsChart.TenGodInStems(2) And StarRules.YangBladeScore > 0 And StarRules.GeneralStarCount > 0 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、年柱纳音克日柱或时柱纳音，主有兵权，现在有的专家认为，表示有执法权利或者执法部门工作关系。" & vbCrLf
         End If
@@ -379,8 +379,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、杀旺印轻，出仕定居武将。" & vbCrLf
         End If
-        ' GetVoidMark is compared with 0 here, so any nonzero result blocks.
-        If StarRules.IsNobleBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) And StarRules.IsNobleBranch(BaziChart.PillarNames(7), BaziChart.PillarNames(2)) And StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) = 0 And StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) = 0 And StarRules.GetVoidMark(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) = 0 And Not PillarRelations.Branch2And4Combined And Not PillarRelations.Branch2And8Combined And Not PillarRelations.Branch4And8Combined And Not PillarRelations.Branch6And8Combined And Not PillarRelations.Branch2And6Combined Then
+        ' IsVoidBranch is compared with 0 here, so any nonzero result blocks.
+        If StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(7), BaziChart.PillarNames(2)) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) = 0 And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) = 0 And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) = 0 And Not PillarRelations.Branch2And4Combined And Not PillarRelations.Branch2And8Combined And Not PillarRelations.Branch4And8Combined And Not PillarRelations.Branch6And8Combined And Not PillarRelations.Branch2And6Combined Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、年时贵人交互，且无死绝冲破空亡，如喜用配合得宜，必居极品之贵。" & vbCrLf
         End If
@@ -528,8 +528,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、劫财旺之人，很容易做玩具、游戏娱乐、或赌博性质的行业。" & vbCrLf
         End If
-        ' NobleStarScore must exceed 2, so 2 fails.
-        If StarRules.NobleStarScore > 2 Then
+        ' NobleCount must exceed 2, so 2 fails.
+        If StarRules.NobleCount > 2 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、天乙贵人多，适合做公关人员、招待人员。" & vbCrLf
         End If

@@ -46,7 +46,7 @@ Partial Module CareerReportBuilder
         End If
         ' Any one of the four frame flags is enough. Each flag is paired with a year nayin element
         ' in the rule further down.
-        If (StarRules.GeneralStarCount <> 0) And (StarRules.LostSpiritCount <> 0) And (PillarRelations.FirstElementFlags(0) Or PillarRelations.FirstElementFlags(1) Or PillarRelations.FirstElementFlags(2) Or PillarRelations.FirstElementFlags(3)) Then
+        If (StarRules.GeneralStarCount <> 0) And (StarRules.DeathGodCount <> 0) And (PillarRelations.FirstElementFlags(0) Or PillarRelations.FirstElementFlags(1) Or PillarRelations.FirstElementFlags(2) Or PillarRelations.FirstElementFlags(3)) Then
             _retryCount = _retryCount + 1S
             PrimaryText = PrimaryText & "　　" & _retryCount & "、将星若与亡神临，为国家栋梁。" & ControlChars.CrLf
         End If
@@ -84,7 +84,7 @@ Partial Module CareerReportBuilder
         ' Canopy is judged from both the year branch and the day branch. Neither is tested against
         ' itself. The year column therefore uses only the day reference, and the day column uses
         ' only the year reference.
-        If (StarRules.IsCanopyBranch(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.BranchTenGodFlags(0, 7)) Or ((StarRules.IsCanopyBranch(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsCanopyBranch(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And FourPillarsChart.BranchTenGodFlags(1, 7)) Or (StarRules.IsCanopyBranch(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And FourPillarsChart.BranchTenGodFlags(2, 7)) Or ((StarRules.IsCanopyBranch(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsCanopyBranch(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And FourPillarsChart.BranchTenGodFlags(3, 7)) Then
+        If (StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.BranchTenGodFlags(0, 7)) Or ((StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And FourPillarsChart.BranchTenGodFlags(1, 7)) Or (StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And FourPillarsChart.BranchTenGodFlags(2, 7)) Or ((StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And FourPillarsChart.BranchTenGodFlags(3, 7)) Then
             _retryCount = _retryCount + 1S
             PrimaryText = PrimaryText & "　　" & _retryCount & "、华盖与印星共会，管仲佐霸良臣。" & ControlChars.CrLf
         End If
@@ -194,7 +194,7 @@ Partial Module CareerReportBuilder
             _retryCount = _retryCount + 1S
             PrimaryText = PrimaryText & "　　" & _retryCount & "、庚辛局全巳酉丑，位重权高。" & ControlChars.CrLf
         End If
-        If ((StemBranchRules.ElementTally45 > 8S) And ((((StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) + StemBranchRules.ElementTally33) + StemBranchRules.ElementTally32) = 0) And ((StemBranchRules.ElementTally27 + StemBranchRules.ElementTally29) >= 2S)) And StarRules.NoblemanStar Then
+        If ((StemBranchRules.ElementTally45 > 8S) And ((((StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) + StemBranchRules.ElementTally33) + StemBranchRules.ElementTally32) = 0) And ((StemBranchRules.ElementTally27 + StemBranchRules.ElementTally29) >= 2S)) And StarRules.NobleCount Then
             _retryCount = _retryCount + 1S
             PrimaryText = PrimaryText & "　　" & _retryCount & "、伤官见贵者，官高而足。" & ControlChars.CrLf
         End If
@@ -274,7 +274,7 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、官印无刃无杀，官居高位而清。" & ControlChars.CrLf
         End If
         ' All four pillars must be kuigang. Three are not enough.
-        If StarRules.IsKuiGangPillar(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) And StarRules.IsKuiGangPillar(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) And StarRules.IsKuiGangPillar(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And StarRules.IsKuiGangPillar(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) Then
+        If StarRules.IsKuiGang(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) And StarRules.IsKuiGang(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) And StarRules.IsKuiGang(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And StarRules.IsKuiGang(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) Then
             _retryCount = _retryCount + 1S
             PrimaryText = PrimaryText & "　　" & _retryCount & "、魁罡四日最为贤，叠叠重重掌大权。" & ControlChars.CrLf
         End If

@@ -52,8 +52,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、魁罡遇刑冲，财运起伏大，预防阶段性变成贫寒之士。" & ChrW(13) & ChrW(10))
         End If
-        ' Ten-god counts 2, 3 and 4 must all be non-zero, and VoidScore must be non-zero.
-        If ((((FourPillarsChart.TenGodCounts(2) <> 0S) And (FourPillarsChart.TenGodCounts(3) <> 0S)) And (FourPillarsChart.TenGodCounts(4) <> 0S)) And (StarRules.VoidScore <> 0S)) Then
+        ' Ten-god counts 2, 3 and 4 must all be non-zero, and VoidCount must be non-zero.
+        If ((((FourPillarsChart.TenGodCounts(2) <> 0S) And (FourPillarsChart.TenGodCounts(3) <> 0S)) And (FourPillarsChart.TenGodCounts(4) <> 0S)) And (StarRules.VoidCount <> 0S)) Then
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、命遇乙丙丁，带空亡生旺，山林隐士。" & ChrW(13) & ChrW(10))
         End If
@@ -137,7 +137,7 @@ Partial Module CareerReportBuilder
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、藏印露财自身旺，为人慷慨乐观，口头上对金钱不太重视，然而善於利用储蓄等方式；或者暗中秘谋，寻找手段发展收入，也有成功的典型命例！" & ChrW(13) & ChrW(10))
         End If
-        If ((StemBranchRules.ElementTally24 <> 0S) And (StarRules.ProsperityScore <> 0S) And (StemBranchRules.ElementTally47 > 8S)) Then
+        If ((StemBranchRules.ElementTally24 <> 0S) And (StarRules.ProsperityCount <> 0S) And (StemBranchRules.ElementTally47 > 8S)) Then
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、印有禄护，追求单一学业可成功，在同行中成绩必佳，或者某个区域范围内能够扬名。" & ChrW(13) & ChrW(10))
         End If
@@ -194,14 +194,14 @@ Partial Module CareerReportBuilder
         ' Both Boolean tests are converted to Short and combined bitwise with the
         ' IsProsperityBranch result, then compared with 0S. The day stem (5) is tested against the
         ' hour branch (8).
-        If ((StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And CShort((StarRules.AcademicStarScore <> 0S)) And CShort(((StemBranchRules.ElementTally26 <> 0S) Or (StemBranchRules.ElementTally30 <> 0S)))) <> 0S) Then
+        If ((StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And CShort((StarRules.LiteraryScore <> 0S)) And CShort(((StemBranchRules.ElementTally26 <> 0S) Or (StemBranchRules.ElementTally30 <> 0S)))) <> 0S) Then
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、归禄逢财遇文昌，艺术扬名。" & ChrW(13) & ChrW(10))
         End If
         ' The day stem must have both the prosperity branch and the noble branch in the hour. The
         ' horse star is checked from both the day branch and the year branch against the hour
         ' branch.
-        If ((StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And StarRules.IsNobleBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And (StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)))) <> 0S) Then
+        If ((StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)))) <> 0S) Then
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、贵人禄马在时中，光宗耀祖好儿郎。" & ChrW(13) & ChrW(10))
         End If
@@ -260,10 +260,10 @@ Partial Module CareerReportBuilder
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、桃花与天月德同柱，富贵之命。" & ChrW(13) & ChrW(10))
         End If
-        ' AcademicStarScore must be non-zero. Also, a peach blossom on some branch must coincide
+        ' LiteraryScore must be non-zero. Also, a peach blossom on some branch must coincide
         ' with the index-4 branch flag of that same pillar. Each Boolean flag is converted with
         ' CShort so that it combines bitwise with the peach-blossom result.
-        If (((CShort((StarRules.AcademicStarScore <> 0S)) And ((StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And CShort(FourPillarsChart.BranchTenGodFlags(0, 4))) Or ((StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And CShort(FourPillarsChart.BranchTenGodFlags(1, 4))) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And CShort(FourPillarsChart.BranchTenGodFlags(2, 4))) Or ((StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And CShort(FourPillarsChart.BranchTenGodFlags(3, 4)))))) <> 0S) Then
+        If (((CShort((StarRules.LiteraryScore <> 0S)) And ((StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And CShort(FourPillarsChart.BranchTenGodFlags(0, 4))) Or ((StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And CShort(FourPillarsChart.BranchTenGodFlags(1, 4))) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And CShort(FourPillarsChart.BranchTenGodFlags(2, 4))) Or ((StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And CShort(FourPillarsChart.BranchTenGodFlags(3, 4)))))) <> 0S) Then
             _retryCount += 1S
             PrimaryText = (((PrimaryText & ChrW(12288) & ChrW(12288)) & CStr(_retryCount)) & "、桃花与食神同柱，命局又有文昌，必以文扬名。" & ChrW(13) & ChrW(10))
         End If

@@ -788,7 +788,7 @@ Module ChildrenReading
 
         End If
 
-        If (StarRules.IsLiteraryStar(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.IsLiteraryStar(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) And LifeStageCalculator.BranchGodPresent(3) Then
+        If (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) And LifeStageCalculator.BranchGodPresent(3) Then
             itemNumber = itemNumber + 1
             Report = Report & "　　" & itemNumber & "、时柱带文昌，主子女聪明有学位、技术、专长或者比较好的文凭。" & vbCrLf
 

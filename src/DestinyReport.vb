@@ -469,7 +469,7 @@ Friend Module DestinyReport
     ''' </summary>
     Public Sub AddStarNotes()
         '桃花，天乙，文昌
-        If StarRules.PeachBlossomCount <> 0 And StarRules.NobleCount <> 0 And StarRules.ScholarStarCount <> 0 Then
+        If StarRules.PeachBlossomCount <> 0 And StarRules.NobleCount <> 0 And StarRules.LiteraryScore <> 0 Then
             ' All three star counts must be nonzero. A zero count for any one suppresses the
             ' entry.
             entryNumber += 1
@@ -477,7 +477,7 @@ Friend Module DestinyReport
         End If
 
         '天月二德
-        If StarRules.HeavenlyVirtueCount <> 0 And StarRules.MonthlyVirtueCount <> 0 Then
+        If StarRules.HeavenlyVirtueFlag <> 0 And StarRules.MonthlyVirtueFlag <> 0 Then
             entryNumber += 1
             StarText += "　　" & entryNumber & "、命带天月二德，其人平易近人，为人至诚至厚，做事公道，一生少病，对法律法规有一定的认识和警醒，大多数时逢凶化吉。（重点）" & vbCrLf
         End If

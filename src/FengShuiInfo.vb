@@ -32,24 +32,30 @@ Module FengShuiInfo
     ''' 桃花方位
     ''' </summary>
     Public Sub ComputePeachBlossomPosition()
-        PeachBlossomText = "桃花位在"
-        ' Each group of three branches leads to one direction. A branch in no group leaves only
-        ' the "桃花位在" prefix.
-        If BaziChart.PillarNames(2) = "寅" Or BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(2) = "戌" Then
-            PeachBlossomText = PeachBlossomText & "卯"
-        End If
-        If BaziChart.PillarNames(2) = "申" Or BaziChart.PillarNames(2) = "子" Or BaziChart.PillarNames(2) = "辰" Then
-            PeachBlossomText = PeachBlossomText & "酉"
-        End If
-
-        If BaziChart.PillarNames(2) = "亥" Or BaziChart.PillarNames(2) = "卯" Or BaziChart.PillarNames(2) = "未" Then
-            PeachBlossomText = PeachBlossomText & "子"
-        End If
-
-        If BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "酉" Or BaziChart.PillarNames(2) = "丑" Then
-            PeachBlossomText = PeachBlossomText & "午"
-        End If
+        PeachBlossomText = "桃花位在" & GetPeachBlossomBranch(BaziChart.PillarNames(2))
     End Sub
+    ''' <summary>
+    ''' 桃花（咸池）地支：StarRules reads the symbolic stars of the three-harmony groups off this table.
+    ''' </summary>
+    Public Function GetPeachBlossomBranch(ByRef branch As String) As String
+        GetPeachBlossomBranch = ""
+        ' Each group of three branches leads to one direction. A branch in no group gives "", so
+        ' only the "桃花位在" prefix is printed.
+        If branch = "寅" Or branch = "午" Or branch = "戌" Then
+            GetPeachBlossomBranch = "卯"
+        End If
+        If branch = "申" Or branch = "子" Or branch = "辰" Then
+            GetPeachBlossomBranch = "酉"
+        End If
+
+        If branch = "亥" Or branch = "卯" Or branch = "未" Then
+            GetPeachBlossomBranch = "子"
+        End If
+
+        If branch = "巳" Or branch = "酉" Or branch = "丑" Then
+            GetPeachBlossomBranch = "午"
+        End If
+    End Function
     ''' <summary>
     ''' 文昌方
     ''' </summary>

@@ -482,13 +482,13 @@ Partial Module FortuneReportBuilder
 
             ' The luck branch, current or incoming, must be a horse star from the year or day
             ' branch. The current luck branch 顺序 must also clash the annual branch.
-            If (StarRules.IsHorseStar(BaziChart.PillarNames(2), 顺序词综(临时计数)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), 顺序词综(临时计数)) Or StarRules.IsHorseStar(BaziChart.PillarNames(2), 倒序词综(临时计数)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), 倒序词综(临时计数))) And LifeStageCalculator.IsBranchClash(顺序词综(临时计数), 岁运模糊综(临时计数)) Then
+            If (StarRules.IsTravelHorse(BaziChart.PillarNames(2), 顺序词综(临时计数)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), 顺序词综(临时计数)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), 倒序词综(临时计数)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), 倒序词综(临时计数))) And LifeStageCalculator.IsBranchClash(顺序词综(临时计数), 岁运模糊综(临时计数)) Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年冲大运马星，此年多外出走动或有搬家之事。" & vbCrLf
             End If
             If (StarRules.IsWenChang(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or StarRules.IsWenChang(BaziChart.PillarNames(1), 岁运模糊综(临时计数))) And 临时计数 > 7 And 临时计数 < 20 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇文昌，此年利考学。（有招工、职称、评奖、参军等，个别包括说媒等人际关系的好事）" & vbCrLf
             End If
-            If StarRules.IsMonthVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数)) And 临时计数 > 11 And 临时计数 < 60 Then
+            If StarRules.IsMonthlyVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数)) And 临时计数 > 11 And 临时计数 < 60 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇月德，此年多有喜事。（有招工、职称、评奖、调动、参军等，个别包括说媒等人际关系的好事）" & vbCrLf
             End If
             ' The stem is compared with 顺序 only. In a change-over year, the branch clash may come
@@ -511,10 +511,10 @@ Partial Module FortuneReportBuilder
 
             ' Each chart branch is tested as a horse star only from the other reference branch.
             ' The hour-branch case waits until offset 9.
-            If (StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(2), 岁运模糊综(临时计数))) Or
-                ((StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(4), 岁运模糊综(临时计数))) Or
-                (StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(6), 岁运模糊综(临时计数))) Or
-                ((StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(8), 岁运模糊综(临时计数)) And 临时计数 > 8) Then
+            If (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(2), 岁运模糊综(临时计数))) Or
+                ((StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(4), 岁运模糊综(临时计数))) Or
+                (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(6), 岁运模糊综(临时计数))) Or
+                ((StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(8), 岁运模糊综(临时计数)) And 临时计数 > 8) Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年冲八字马星，此年多外出走动或有搬家之事。" & vbCrLf
             End If
 
@@ -603,14 +603,14 @@ Partial Module FortuneReportBuilder
                 ((LifeStageCalculator.GetBranchElement(顺序词综(临时计数)) = "土" Or LifeStageCalculator.GetBranchElement(倒序词综(临时计数)) = "土") And FourPillarsChart.SpareFlag27) Or
                 ((LifeStageCalculator.GetBranchElement(顺序词综(临时计数)) = "金" Or LifeStageCalculator.GetBranchElement(倒序词综(临时计数)) = "金") And FourPillarsChart.SpareFlag23)) And ActiveFlags(临时计数)) And
                 (StarRules.IsWenChang(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
-                StarRules.IsHeavenlyNoble(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyNoble(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
+                StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
                 StarRules.IsGeneralStar(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsGeneralStar(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
                 StarRules.IsCanopyStar(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
-                StarRules.IsHorseStar(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
+                StarRules.IsTravelHorse(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
                 StarRules.IsStudyHall(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
                 StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数)) Or
                 StarRules.IsNobleSeal(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsNobleSeal(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
-                StarRules.IsMonthVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数))) And 临时计数 >= 14 And 临时计数 <= 20 And CareerReportBuilder.IsActive Then
+                StarRules.IsMonthlyVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数))) And 临时计数 >= 14 And 临时计数 <= 20 And CareerReportBuilder.IsActive Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　喜用神到位，吉神加临，此年利升学考试，勤奋好学，则会大有希望。" & vbCrLf
                 IsInitialized = True
             End If
@@ -621,11 +621,11 @@ Partial Module FortuneReportBuilder
                 (StarRules.IsWenChang(BaziChart.PillarNames(1), 顺序词综(临时计数)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), 顺序词综(临时计数)) Or
                 StarRules.IsWenChang(BaziChart.PillarNames(1), 倒序词综(临时计数)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), 倒序词综(临时计数)) Or
                 StarRules.IsWenChang(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), 岁运模糊综(临时计数))) And
-                (StarRules.IsHeavenlyNoble(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyNoble(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
+                (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) Or
                 StarRules.IsGeneralStar(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsGeneralStar(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
                 StarRules.IsCanopyStar(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or
                 StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数)) Or
-                StarRules.IsMonthVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数))) And 临时计数 >= 14 And 临时计数 <= 20 And CareerReportBuilder.IsActive And Not IsInitialized Then
+                StarRules.IsMonthlyVirtue(BaziChart.PillarNames(4), 岁运模糊干(临时计数))) And 临时计数 >= 14 And 临时计数 <= 20 And CareerReportBuilder.IsActive And Not IsInitialized Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运流年吉神加临，此年利升学考试，勤奋好学，则会大有希望。" & vbCrLf
             End If
             If 流年干六亲(临时计数) = "枭" And StarRules.IsYangBlade(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) And 临时计数 > 1 Then
@@ -650,10 +650,10 @@ Partial Module FortuneReportBuilder
                 (StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchClash(岁运模糊综(临时计数), BaziChart.PillarNames(8)))) And 临时计数 > 1 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年冲克羊刃，主此年大多都有不顺之事。身旺，防止血光、意外伤害、失策； 身弱，防止病症、其他意外破产、失财！但是，贵人到位灾祸为轻！有诗为证：羊刃之神最怕冲，一冲灾病多极凶！" & vbCrLf
             End If
-            If StarRules.HorseStarFlag And 流年干六亲(临时计数) = "财" And (FourPillarsChart.SpareFlag21 Or FourPillarsChart.SpareFlag22) And 临时计数 > 25 And 临时计数 < 60 Then
+            If StarRules.TravelHorseCount And 流年干六亲(临时计数) = "财" And (FourPillarsChart.SpareFlag21 Or FourPillarsChart.SpareFlag22) And 临时计数 > 25 And 临时计数 < 60 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　柱有马星，遇财年，则大发其财。" & vbCrLf
             End If
-            If StarRules.HorseStarFlag And 流年干六亲(临时计数) = "才" And (FourPillarsChart.SpareFlag21 Or FourPillarsChart.SpareFlag22) And 临时计数 > 25 And 临时计数 < 60 Then
+            If StarRules.TravelHorseCount And 流年干六亲(临时计数) = "才" And (FourPillarsChart.SpareFlag21 Or FourPillarsChart.SpareFlag22) And 临时计数 > 25 And 临时计数 < 60 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　柱有马星，遇才年，则大发其财。" & vbCrLf
             End If
             ' BranchElementCounts and StemElementCounts use slots 金 0, 木 1, 水 2, 火 3, 土 4, as the
@@ -727,7 +727,7 @@ Partial Module FortuneReportBuilder
             If (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), 岁运模糊综(临时计数)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), 岁运模糊综(临时计数))) And StarRules.IsYangBlade(BaziChart.PillarNames(5), 岁运模糊综(临时计数)) And Not LockedFlags(临时计数) And 临时计数 > 16 And 临时计数 < 55 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇桃花羊刃，且为忌神，易因桃花而发生纠纷，甚至动武。" & vbCrLf
             End If
-            If StarRules.IsRedPhoenix(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) And 临时计数 > 14 And 临时计数 < 27 Then
+            If StarRules.IsRedLuan(BaziChart.PillarNames(2), 岁运模糊综(临时计数)) And 临时计数 > 14 And 临时计数 < 27 Then
                 If StarRules.GetRomanceKind(BaziChart.PillarNames(2), 岁运模糊综(临时计数), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) = 0 Then
                     QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇红鸾，此年多有异性缘，应当妥善处理和异性的交往方式，防患于未然。" & vbCrLf
                 Else
@@ -752,13 +752,13 @@ Partial Module FortuneReportBuilder
             End If
 
             ' Requires LockedFlags for this offset.
-            If (StarRules.IsHeavenlyNoble(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyNoble(BaziChart.PillarNames(5), 岁运模糊综(临时计数))) And LockedFlags(临时计数) And 临时计数 > 7 And 临时计数 < 80 Then
+            If (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), 岁运模糊综(临时计数))) And LockedFlags(临时计数) And 临时计数 > 7 And 临时计数 < 80 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇天乙贵人，可得贵人帮助。" & vbCrLf
             End If
 
             ' Requires no clash or punishment between the annual branch and any chart branch or
             ' the current luck branch. Limited to offsets 19 to 49.
-            If (StarRules.IsHeavenlyNoble(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsHeavenlyNoble(BaziChart.PillarNames(5), 岁运模糊综(临时计数))) And
+            If (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), 岁运模糊综(临时计数)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), 岁运模糊综(临时计数))) And
                 Not LifeStageCalculator.IsBranchClash(岁运模糊综(临时计数), BaziChart.PillarNames(2)) And Not LifeStageCalculator.IsBranchClash(岁运模糊综(临时计数), BaziChart.PillarNames(4)) And
                 Not LifeStageCalculator.IsBranchClash(岁运模糊综(临时计数), BaziChart.PillarNames(6)) And Not LifeStageCalculator.IsBranchClash(岁运模糊综(临时计数), BaziChart.PillarNames(8)) And
                 Not LifeStageCalculator.IsBranchClash(顺序词综(临时计数), 岁运模糊综(临时计数)) And

@@ -352,9 +352,9 @@ Partial Module FortuneReportBuilder
                 QuinaryValues(age) = QuinaryValues(age) & "　　身弱坐墓库，逢墓库之年，防灾厄。" & vbCrLf
             End If
             If (FourPillarsChart.SpareFlag17 Or FourPillarsChart.SpareFlag18) And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), yearBranches(age)) And age > 24 And age < 54 Then
-                ' IsTravelingHorse is compared with 0 here. A zero for both the year and day
+                ' IsTravelHorse is compared with 0 here. A zero for both the year and day
                 ' branches selects the wording without the horse-star clause.
-                If StarRules.IsTravelingHorse(BaziChart.PillarNames(2), yearBranches(age)) = 0 And StarRules.IsTravelingHorse(BaziChart.PillarNames(6), yearBranches(age)) = 0 Then
+                If StarRules.IsTravelHorse(BaziChart.PillarNames(2), yearBranches(age)) = 0 And StarRules.IsTravelHorse(BaziChart.PillarNames(6), yearBranches(age)) = 0 Then
                     QuinaryValues(age) = QuinaryValues(age) & "　　八字喜比劫，遇流年禄地，此年顺利。" & vbCrLf
                 Else
                     QuinaryValues(age) = QuinaryValues(age) & "　　八字喜比劫，遇流年禄地，此年顺利，流年临马星，有奋进之象。" & vbCrLf
@@ -557,7 +557,7 @@ Partial Module FortuneReportBuilder
                 noted(17) = True
             End If
             ' Either luck branch must be 巳 or 午, with fire favourable and a 金神 in the chart.
-            If StarRules.HasGoldenSpirit And FourPillarsChart.SpareFlag26 And (luckBranches(age) = "巳" Or luckBranches(age) = "午" Or luckStartBranches(age) = "巳" Or luckStartBranches(age) = "午") And age > 20 And age < 60 And (Not noted(18) Or noted(18) And (age - startAge - 1) Mod 10 = 0) Then
+            If StarRules.GoldenGodCount And FourPillarsChart.SpareFlag26 And (luckBranches(age) = "巳" Or luckBranches(age) = "午" Or luckStartBranches(age) = "巳" Or luckStartBranches(age) = "午") And age > 20 And age < 60 And (Not noted(18) Or noted(18) And (age - startAge - 1) Mod 10 = 0) Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　金神遇火乡，富贵天下响。" & vbCrLf
                 noted(18) = True
             End If
@@ -675,16 +675,16 @@ Partial Module FortuneReportBuilder
                 End If
             End If
             ' Printed once per life.
-            If FourPillarsChart.TenGodInStems(1) And StarRules.HasOfficialProsperity And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), luckBranches(age)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), luckStartBranches(age))) And age > 24 And age < 50 And Not noted(25) Then
+            If FourPillarsChart.TenGodInStems(1) And StarRules.ProsperityCount And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), luckBranches(age)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), luckStartBranches(age))) And age > 24 And age < 50 And Not noted(25) Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　命中带官禄，行运又遇禄，加官晋职。" & vbCrLf
                 noted(25) = True
             End If
             ' The rule at 526 repeats the travel-horse test without LockedFlags, so a year passing
             ' here gets both lines.
-            If (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), yearBranches(age))) And LockedFlags(age) And age > 14 And age < 56 Then
+            If (StarRules.IsTravelHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), yearBranches(age))) And LockedFlags(age) And age > 14 And age < 56 Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　流年驿马喜用神到位，此年多有学业或工作变动或升职发财等喜事。" & vbCrLf
             End If
-            If (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), yearBranches(age))) And age > 14 And age < 56 Then
+            If (StarRules.IsTravelHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), yearBranches(age))) And age > 14 And age < 56 Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　流年逢驿马，此年多有学业或工作变动或较大的财务变化，出差旅游机会多。" & vbCrLf
             End If
             If (FourPillarsChart.SpareFlag17 Or FourPillarsChart.SpareFlag18) And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), yearBranches(age)) And age > 14 And age < 56 Then
@@ -786,7 +786,7 @@ Partial Module FortuneReportBuilder
             If (LifeStageCalculator.IsStemControlling(BaziChart.LongTextA(age + 1), yearStems(age)) Or LifeStageCalculator.IsStemControlling(yearStems(age), BaziChart.LongTextA(age + 1))) And LifeStageCalculator.IsBranchClash(BaziChart.LongTextB(age + 1), yearBranches(age)) And age < startAge Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　行大运前，流年与小运天克地冲，此年多有疾病。也有部分命例遇吉利之动。" & vbCrLf
             End If
-            If (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), yearBranches(age))) And (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), luckBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), luckBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(2), luckStartBranches(age)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), luckStartBranches(age))) And age > 50 Then
+            If (StarRules.IsTravelHorse(BaziChart.PillarNames(2), yearBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), yearBranches(age))) And (StarRules.IsTravelHorse(BaziChart.PillarNames(2), luckBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), luckBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), luckStartBranches(age)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), luckStartBranches(age))) And age > 50 Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　老年岁运遇马星，主气虚，腰脚之疾。" & vbCrLf
             End If
             ' Requires a yang day stem, a man, 比肩 in the stems, and a 才 year stem. The rule at 619

@@ -117,10 +117,10 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年干坐帝旺临官之地，祖上富贵。" & vbCr & vbLf
         End If
-        ' With no extra parentheses this reads as (any overcoming set And NoblemanCount > 0) Or
+        ' With no extra parentheses this reads as (any overcoming set And NobleCount > 0) Or
         ' (any weakening set And ElementTally23 > 0). Each group's four calls pair the day stem
         ' with every way to pick three of the four branches.
-        If (FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And StarRules.NoblemanCount > 0 Or (FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally23 > 0 Then
+        If (FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or FourPillarsChart.IsOvercomingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And StarRules.NobleCount > 0 Or (FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or FourPillarsChart.IsWeakeningPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally23 > 0 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年月日合贵或马，印无伤，祖上荣华富贵。" & vbCr & vbLf
         End If
@@ -191,7 +191,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日旺无依，离祖迁居。" & vbCr & vbLf
         End If
-        If StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And PillarRelations.Branch2And4Combined Or StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And (PillarRelations.Branch6And8Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And PillarRelations.Branch6And8Combined Then
+        If StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And PillarRelations.Branch2And4Combined Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And (PillarRelations.Branch6And8Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And PillarRelations.Branch6And8Combined Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、禄被冲破，别祖离乡。" & vbCr & vbLf
         End If
@@ -321,13 +321,13 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年柱偏官有制，多出生军人武职世家。" & vbCr & vbLf
         End If
-        If StarRules.IsNobleman(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or StarRules.IsNobleman(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Then
+        If StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年上或月上遇贵人，双亲貌秀而文雅。" & vbCr & vbLf
         End If
         ' The first term needs no ten-god flag. The month and hour terms need god 7 in that
         ' pillar's stem.
-        If StarRules.IsTravelingHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsTravelingHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelingHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
+        If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年柱或正印坐驿马，祖父或父母多外出经营。" & vbCr & vbLf
         End If
@@ -355,11 +355,11 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支官星遇将星，双亲贵显忠厚。" & vbCr & vbLf
         End If
-        If (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) And (StarRules.IsNobleman(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) <> "土" And FourPillarsChart.SpareFlag21 Then
+        If (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) And (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) <> "土" And FourPillarsChart.SpareFlag21 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支财星得禄得贵，主双亲荣华富贵。" & vbCr & vbLf
         End If
-        If StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And StarRules.IsNobleman(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Then
+        If StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支为禄，且年支为年干贵人，谓得贵得禄，主双亲富豪。" & vbCr & vbLf
         End If
@@ -369,7 +369,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支或正印临桃花，母亲貌美聪慧。" & vbCr & vbLf
         End If
-        If StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(2, 6) Then
+        If StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(2, 6) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、偏财归禄，父必峥嵘。" & vbCr & vbLf
         End If
@@ -406,13 +406,13 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年上正印旺，父母有文才，或技艺高。" & vbCr & vbLf
         End If
-        If FourPillarsChart.BranchTenGodFlags(2, 7) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
+        If FourPillarsChart.BranchTenGodFlags(2, 7) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日支正印逢空，与母亲缘差。" & vbCr & vbLf
         End If
-        ' The first term alone is enough. The second term repeats its IsCanopy call with god 7
+        ' The first term alone is enough. The second term repeats its IsCanopyStar call with god 7
         ' added, so the year-stem seal version never changes the result.
-        If StarRules.IsCanopy(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsCanopy(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsCanopy(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsCanopy(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsCanopy(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsCanopy(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
+        If StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支或正印坐华盖，母亲慧而性孤。" & vbCr & vbLf
         End If
@@ -422,7 +422,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、辰戌丑未全，骨肉刑悲，父母不足。" & vbCr & vbLf
         End If
-        If (StemBranchRules.ElementTally44 > 8 Or StemBranchRules.ElementTally41 > 8) And (FourPillarsChart.BranchTenGodFlags(0, 6) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(1, 6) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) Or FourPillarsChart.BranchTenGodFlags(2, 6) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(3, 6) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)))) Then
+        If (StemBranchRules.ElementTally44 > 8 Or StemBranchRules.ElementTally41 > 8) And (FourPillarsChart.BranchTenGodFlags(0, 6) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or FourPillarsChart.BranchTenGodFlags(1, 6) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) Or FourPillarsChart.BranchTenGodFlags(2, 6) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or FourPillarsChart.BranchTenGodFlags(3, 6) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、偏财空，而印旺，早岁父有大灾。" & vbCr & vbLf
         End If
@@ -476,15 +476,15 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、四柱纯阴，柱有刑或冲，时干克年干，父寿不长。" & vbCr & vbLf
         End If
-        If FourPillarsChart.StemTenGodFlags(1, 7) And StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Then
+        If FourPillarsChart.StemTenGodFlags(1, 7) And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐建禄，母贤安泰。" & vbCr & vbLf
         End If
-        If StarRules.IsProsperity(BaziChart.PillarNames(3), BaziChart.PillarNames(6)) Or StarRules.IsProsperity(BaziChart.PillarNames(3), BaziChart.PillarNames(8)) Then
+        If StarRules.IsProsperityBranch(BaziChart.PillarNames(3), BaziChart.PillarNames(6)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(3), BaziChart.PillarNames(8)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日柱或时柱地支中有月禄，父辈富贵，可得父母之力。" & vbCr & vbLf
         End If
-        If StarRules.IsProsperity(BaziChart.FetalPillars(0), BaziChart.PillarNames(6)) Or StarRules.IsProsperity(BaziChart.FetalPillars(0), BaziChart.PillarNames(8)) Then
+        If StarRules.IsProsperityBranch(BaziChart.FetalPillars(0), BaziChart.PillarNames(6)) Or StarRules.IsProsperityBranch(BaziChart.FetalPillars(0), BaziChart.PillarNames(8)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日柱或时柱地支中有胎禄，祖上辛勤劳动，白手起家。" & vbCr & vbLf
         End If
@@ -521,7 +521,7 @@ Module InheritanceAnalyzer
         End If
         ' As above, each branch row is checked against the void tests and relation flags that
         ' touch that pillar's branch.
-        If FourPillarsChart.BranchTenGodFlags(0, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined) Or FourPillarsChart.BranchTenGodFlags(1, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined) Or FourPillarsChart.BranchTenGodFlags(2, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Or FourPillarsChart.BranchTenGodFlags(3, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Then
+        If FourPillarsChart.BranchTenGodFlags(0, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined) Or FourPillarsChart.BranchTenGodFlags(1, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined) Or FourPillarsChart.BranchTenGodFlags(2, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Or FourPillarsChart.BranchTenGodFlags(3, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐空亡或刑冲，不利母，与母不和。" & vbCr & vbLf
         End If
@@ -633,7 +633,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐天月二德，母亲非常仁慈。" & vbCr & vbLf
         End If
-        If (FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 7) And StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or (FourPillarsChart.StemTenGodFlags(2, 7) And StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) Then
+        If (FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 7) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or (FourPillarsChart.StemTenGodFlags(2, 7) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐贵人，母亲多有荣华机会，母贵。" & vbCr & vbLf
         End If
@@ -641,7 +641,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐羊刃，母亲性格暴躁，身心多有伤害。" & vbCr & vbLf
         End If
-        If FourPillarsChart.StemTenGodFlags(0, 7) And (StarRules.IsMourningCloth(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsMourningCloth(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsMourningCloth(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsMourningCloth(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsMourningCloth(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
+        If FourPillarsChart.StemTenGodFlags(0, 7) And (StarRules.IsSackcloth(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsSackcloth(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsSackcloth(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsSackcloth(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsSackcloth(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐披麻或吊客，父母中，防止一位多病或者意外早丧。" & vbCr & vbLf
         End If
@@ -656,7 +656,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日柱纳音克命宫纳音，祖上或父母不太富裕。" & vbCr & vbLf
         End If
-        If StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.StemTenGodFlags(0, 3) Or FourPillarsChart.BranchTenGodFlags(0, 3)) Then
+        If StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.StemTenGodFlags(0, 3) Or FourPillarsChart.BranchTenGodFlags(0, 3)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年支空亡与父母缘薄，无祖业，幼时贫苦，祖父或祖母有一位寿不长。" & vbCr & vbLf
         End If
@@ -783,7 +783,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、三丙入火乡，母在产中亡。" & vbCr & vbLf
         End If
-        If LifeStageCalculator.PillarStems(2, 1) = "枭" And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
+        If LifeStageCalculator.PillarStems(2, 1) = "枭" And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、日支偏印逢空，本人出生时父亲多半在外地。" & vbCr & vbLf
         End If
@@ -821,7 +821,7 @@ Module InheritanceAnalyzer
         End If
         ' The year branch must be 土 by element. The wealth god must sit in the year or hour stem
         ' with a void branch, and ElementTally50 must be at most 8.
-        If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "土" And (FourPillarsChart.StemTenGodFlags(0, 6) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StemBranchRules.ElementTally50 <= 8 Or FourPillarsChart.StemTenGodFlags(2, 6) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally50 <= 8) Then
+        If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "土" And (FourPillarsChart.StemTenGodFlags(0, 6) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StemBranchRules.ElementTally50 <= 8 Or FourPillarsChart.StemTenGodFlags(2, 6) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally50 <= 8) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、父亲先去世（偏财坐空亡，且不得令，年干坐墓地）。" & vbCr & vbLf
             NoteFlags(1) = True
@@ -830,7 +830,7 @@ Module InheritanceAnalyzer
         ' "who dies first" parent lines appears. NoteFlags(1) is cleared only in
         ' BuildInheritanceReport. Calling this sub again without a fresh build keeps the old
         ' value, and that can hold this item back.
-        If Not NoteFlags(1) And (FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StemBranchRules.ElementTally44 < 8 Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally44 < 8) Then
+        If Not NoteFlags(1) And (FourPillarsChart.StemTenGodFlags(0, 7) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StemBranchRules.ElementTally44 < 8 Or FourPillarsChart.StemTenGodFlags(2, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8))) And StemBranchRules.ElementTally44 < 8) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、母亲先去世（正印坐空亡，且不得令）。" & vbCr & vbLf
         End If
@@ -841,8 +841,8 @@ Module InheritanceAnalyzer
             ReportText &= "　　" & ItemNumber & "、年干自坐长生，祖上长寿。" & vbCr & vbLf
         End If
         ' The year stem must hold god 5, 6, 1 or 7. The year branch must hold one of those or be
-        ' the day stem's prosperity branch. IsNobleman must hold as well.
-        If (FourPillarsChart.StemTenGodFlags(0, 5) Or FourPillarsChart.StemTenGodFlags(0, 6) Or FourPillarsChart.StemTenGodFlags(0, 1) Or FourPillarsChart.StemTenGodFlags(0, 7)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6) Or FourPillarsChart.BranchTenGodFlags(0, 1) Or FourPillarsChart.BranchTenGodFlags(0, 7) Or StarRules.IsProsperity(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) And StarRules.IsNobleman(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Then
+        ' the day stem's prosperity branch. IsNoblemanBranch must hold as well.
+        If (FourPillarsChart.StemTenGodFlags(0, 5) Or FourPillarsChart.StemTenGodFlags(0, 6) Or FourPillarsChart.StemTenGodFlags(0, 1) Or FourPillarsChart.StemTenGodFlags(0, 7)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6) Or FourPillarsChart.BranchTenGodFlags(0, 1) Or FourPillarsChart.BranchTenGodFlags(0, 7) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) And StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、财、正印、正官、贵人、禄等集于年柱，大都表示祖辈辛勤，有明暗帮扶作用的贵人，辈份可能比你高。" & vbCr & vbLf
         End If
@@ -856,8 +856,8 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年干自坐绝、死、墓，或年支遭冲克，表示祖业虚花、衰败，祖父或祖母有一位寿不长。" & vbCr & vbLf
         End If
-        ' Same as above: any non-zero IsTravelingHorse result counts.
-        If StarRules.IsTravelingHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) <> 0 Then
+        ' Same as above: any non-zero IsTravelHorse result counts.
+        If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) <> 0 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、年柱见驿马，祖父或祖母寿于外乡客地，而非寿于故乡之地。" & vbCr & vbLf
         End If
@@ -989,9 +989,9 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、印星透干太弱，且自坐死绝，不利母亲，或母亲健康不佳。" & vbCr & vbLf
         End If
-        ' Each pair of IsMourningDoor or IsMourningGuest calls is summed, and the sum is compared
+        ' Each pair of IsFuneralDoor or IsMourningGuest calls is summed, and the sum is compared
         ' with 0, so either call in a pair can make the pair count.
-        If FourPillarsChart.BranchTenGodFlags(1, 2) And FourPillarsChart.SpareFlag14 = False And ((StarRules.IsMourningDoor(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) + StarRules.IsMourningDoor(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) <> 0 Or (StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) + StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) <> 0) Then
+        If FourPillarsChart.BranchTenGodFlags(1, 2) And FourPillarsChart.SpareFlag14 = False And ((StarRules.IsFuneralDoor(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) + StarRules.IsFuneralDoor(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) <> 0 Or (StarRules.IsMourningGuest(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) + StarRules.IsMourningGuest(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) <> 0) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、月支七杀又是丧门或吊客，且为忌神，早克双亲，或双亲多病。" & vbCr & vbLf
         End If
@@ -1091,17 +1091,17 @@ Module InheritanceAnalyzer
         End If
         ' The whole Boolean expression is compared with 0. A VB True converts to -1, so <> 0 holds
         ' exactly when the expression is True.
-        If (FourPillarsChart.BranchTenGodFlags(0, 7) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And Not PillarRelations.Branch2And4Harmed Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And Not PillarRelations.Branch2And4Harmed And Not PillarRelations.Branch4And6Harmed) <> 0 Then
+        If (FourPillarsChart.BranchTenGodFlags(0, 7) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And Not PillarRelations.Branch2And4Harmed Or FourPillarsChart.StemTenGodFlags(1, 7) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And Not PillarRelations.Branch2And4Harmed And Not PillarRelations.Branch4And6Harmed) <> 0 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印落空亡，性格因素，与母亲关系不太好。" & vbCr & vbLf
         End If
-        If (FourPillarsChart.BranchTenGodFlags(0, 6) And StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And Not PillarRelations.Branch2And4Harmed Or FourPillarsChart.StemTenGodFlags(1, 6) And (StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And Not PillarRelations.Branch2And4Harmed And Not PillarRelations.Branch4And6Harmed) <> 0 Then
+        If (FourPillarsChart.BranchTenGodFlags(0, 6) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And Not PillarRelations.Branch2And4Harmed Or FourPillarsChart.StemTenGodFlags(1, 6) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And Not PillarRelations.Branch2And4Harmed And Not PillarRelations.Branch4And6Harmed) <> 0 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、偏财落空亡，与父亲关系不好，也表示多方面与父亲不同，自己也难掌财权。" & vbCr & vbLf
         End If
         ' The void test on the month branch combines with god 6 or 7 in the month branch row, and
         ' the result is compared with 0.
-        If ((StarRules.IsVoid(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoid(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 6) Or FourPillarsChart.BranchTenGodFlags(1, 7))) <> 0 Then
+        If ((StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 6) Or FourPillarsChart.BranchTenGodFlags(1, 7))) <> 0 Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、月柱落空亡，生父或生母有一位健康不良。" & vbCr & vbLf
         End If

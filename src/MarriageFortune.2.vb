@@ -70,8 +70,8 @@ Partial Module MarriageFortune
         ' SpareFlag17 is the favourable flag used for 比 in its temperament rule. This note appears
         ' only when that flag is False.
         If BaziChart.Gender2 = "男" And FourPillarsChart.SpareFlag17 = False And _
-                (StarRules.LuBranchMatch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Or _
-                StarRules.BladeBranchMatch(BaziChart.PillarNames(5), BaziChart.PillarNames(6))) Then
+                (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Or _
+                StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(6))) Then
             NoteCount += 1S
             Report &= "　　" & NoteCount & "、日支见禄刃，不利妻子，或妻子脾气暴躁。要多忍让、顺从。" & vbCrLf
         End If

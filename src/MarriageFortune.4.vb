@@ -71,7 +71,7 @@ Partial Friend Module MarriageFortune
         ' Each Or-separated group pairs one stem/branch pair of PillarNames with the
         ' StemTenGodFlags row for that pillar: (1,2) with row 0, (3,4) with row 1, (7,8) with row
         ' 2. Pair (5,6) is not tested.
-        If (BaziChart.Gender2 = "女") And (StarRules.SitsOnYangBlade(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(0, 2) Or StarRules.SitsOnYangBlade(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) And FourPillarsChart.StemTenGodFlags(1, 2) Or StarRules.SitsOnYangBlade(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 2)) Then
+        If (BaziChart.Gender2 = "女") And (StarRules.IsYangBlade(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(0, 2) Or StarRules.IsYangBlade(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) And FourPillarsChart.StemTenGodFlags(1, 2) Or StarRules.IsYangBlade(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 2)) Then
             NoteCount += 1
             Report &= "　　" & NoteCount & "、七杀坐羊刃，丈夫性格暴躁。" & vbCrLf
         End If

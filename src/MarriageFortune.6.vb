@@ -251,23 +251,23 @@ Partial Module MarriageFortune
             SectionFour += "　　" + CStr(NoteCount) + "、日坐吊客，不利妻子。" & vbCrLf & ""
         End If
         ' /////////////////////////////////  月日时构成阴阳差错的圆圈舞，异路相逢
-        If (Gender2 = "男") And PeachBlossomCount <> 0 And YinYangErrorCount <> 0 And ((GetLifeStage2(PillarNames(5), PillarNames(2)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(4)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(6)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(8)) = "帝")) Then
+        If (Gender2 = "男") And PeachBlossomCount <> 0 And YinYangErrorDay <> 0 And ((GetLifeStage2(PillarNames(5), PillarNames(2)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(4)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(6)) = "帝") Or (GetLifeStage2(PillarNames(5), PillarNames(8)) = "帝")) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、命逢阴阳差错，又带桃花，又有日干的帝旺，只要这三个条件具备，易因女人之事而吃官司。诗云：阴阳差错理更微，桃花帝旺莫相随，惹起官司因妇女，不因外祖便因妻。" & vbCrLf & ""
         End If
         ' //////////////////////////////////////////// 正财坐驿马或三合驿马，妻哪怕远方女子，如许多现代的年轻女子，远嫁他乡
 
-        If (Gender2 = "男") And ((IsPostHorse(PillarNames(6), PillarNames(2)) And (BranchTenGodFlags(0, 5) Or BranchTenGodFlags(0, 6))) Or ((IsPostHorse(PillarNames(2), PillarNames(4)) Or IsPostHorse(PillarNames(6), PillarNames(4))) And (BranchTenGodFlags(1, 5) Or BranchTenGodFlags(1, 6))) Or (IsPostHorse(PillarNames(2), PillarNames(6)) And (BranchTenGodFlags(2, 5) Or BranchTenGodFlags(2, 6))) Or ((IsPostHorse(PillarNames(2), PillarNames(8)) Or IsPostHorse(PillarNames(6), PillarNames(8))) And (BranchTenGodFlags(3, 5) Or BranchTenGodFlags(3, 6)))) Then
+        If (Gender2 = "男") And ((IsTravelHorse(PillarNames(6), PillarNames(2)) And (BranchTenGodFlags(0, 5) Or BranchTenGodFlags(0, 6))) Or ((IsTravelHorse(PillarNames(2), PillarNames(4)) Or IsTravelHorse(PillarNames(6), PillarNames(4))) And (BranchTenGodFlags(1, 5) Or BranchTenGodFlags(1, 6))) Or (IsTravelHorse(PillarNames(2), PillarNames(6)) And (BranchTenGodFlags(2, 5) Or BranchTenGodFlags(2, 6))) Or ((IsTravelHorse(PillarNames(2), PillarNames(8)) Or IsTravelHorse(PillarNames(6), PillarNames(8))) And (BranchTenGodFlags(3, 5) Or BranchTenGodFlags(3, 6)))) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、马星临财，主娶远方女子为妻。" & vbCrLf & ""
         End If
         '//////////////////////////////////////////////////////////////////////////////////// 正财坐三合马星只是正财行马运会吉，本身正财坐马星，妻子的品行更好。本条就是这样的道理，正财坐马星，求容易帮助自己，贤能
-        If (Gender2 = "男") And ((IsPostHorse(PillarNames(6), PillarNames(2)) And StemTenGodFlags(0, 5)) Or ((IsPostHorse(PillarNames(2), PillarNames(4)) Or IsPostHorse(PillarNames(6), PillarNames(4))) And StemTenGodFlags(1, 5)) Or ((IsPostHorse(PillarNames(2), PillarNames(8)) Or IsPostHorse(PillarNames(6), PillarNames(8))) And StemTenGodFlags(2, 5))) Then
+        If (Gender2 = "男") And ((IsTravelHorse(PillarNames(6), PillarNames(2)) And StemTenGodFlags(0, 5)) Or ((IsTravelHorse(PillarNames(2), PillarNames(4)) Or IsTravelHorse(PillarNames(6), PillarNames(4))) And StemTenGodFlags(1, 5)) Or ((IsTravelHorse(PillarNames(2), PillarNames(8)) Or IsTravelHorse(PillarNames(6), PillarNames(8))) And StemTenGodFlags(2, 5))) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、正财坐马星，妻子贤能。" & vbCrLf & ""
         End If
         '//////////////////////////////////// 正财坐羊刃，难得阴柔的贤妻
-        If (Gender2 = "男") And ((IsGoatBlade(PillarNames(1), PillarNames(2)) And StemTenGodFlags(0, 5)) Or (IsGoatBlade(PillarNames(3), PillarNames(4)) And StemTenGodFlags(1, 5)) Or (IsGoatBlade(PillarNames(7), PillarNames(8)) And StemTenGodFlags(2, 5))) Then
+        If (Gender2 = "男") And ((IsYangBlade(PillarNames(1), PillarNames(2)) And StemTenGodFlags(0, 5)) Or (IsYangBlade(PillarNames(3), PillarNames(4)) And StemTenGodFlags(1, 5)) Or (IsYangBlade(PillarNames(7), PillarNames(8)) And StemTenGodFlags(2, 5))) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、正财坐羊刃，难得贤妻。" & vbCrLf & ""
         End If
@@ -292,7 +292,7 @@ Partial Module MarriageFortune
             SectionFour += "　　" + CStr(NoteCount) + "、偏财坐建禄，父或妻发达荣华。" & vbCrLf & ""
         End If
         '/////////////////////////////////////////////// 偏财坐空亡，则很可能妻子早夭
-        If (Gender2 = "男") And ((IsVoid(PillarGanZhi(3), PillarNames(2)) And StemTenGodFlags(0, 6)) Or (IsVoid(PillarGanZhi(3), PillarNames(4)) And StemTenGodFlags(1, 6)) Or (IsVoid(PillarGanZhi(3), PillarNames(8)) And StemTenGodFlags(2, 6))) Then
+        If (Gender2 = "男") And ((IsVoidBranch(PillarGanZhi(3), PillarNames(2)) And StemTenGodFlags(0, 6)) Or (IsVoidBranch(PillarGanZhi(3), PillarNames(4)) And StemTenGodFlags(1, 6)) Or (IsVoidBranch(PillarGanZhi(3), PillarNames(8)) And StemTenGodFlags(2, 6))) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、偏财坐空亡，妻易早丧。" & vbCrLf & ""
         End If
@@ -358,7 +358,7 @@ Partial Module MarriageFortune
             SectionFour += "　　" + CStr(NoteCount) + "、七杀无制，易受男子欺，难守贞节。" & vbCrLf & ""
         End If
         '/////////////////////////////////////  时柱七杀，日坐羊刃，不利丈夫，如作助产士可解
-        If (Gender2 = "女" And StemTenGodFlags(2, 2)) And IsGoatBlade(PillarNames(5), PillarNames(6)) Then
+        If (Gender2 = "女" And StemTenGodFlags(2, 2)) And IsYangBlade(PillarNames(5), PillarNames(6)) Then
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、时柱七杀，日坐羊刃，不利丈夫，如作助产士可解。" & vbCrLf & ""
         End If

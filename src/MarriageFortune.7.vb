@@ -352,7 +352,7 @@ Partial Module MarriageFortune
         ' This check and the void-pair check further down both test IsVoidBranch on
         ' PillarGanZhi(1) with PillarNames(6). The later check adds a second void test in place of
         ' the widow test, so both notes can appear together.
-        If BaziChart.Gender2 = "男" And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And StarRules.IsWidowBranch(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Then
+        If BaziChart.Gender2 = "男" And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And StarRules.IsWidowStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Then
             NoteCount += 1
             SectionFour = SectionFour & ChrW(12288) & ChrW(12288) & NoteCount & "、日逢空寡，妻多生离。" & Chr(13) & Chr(10)
         End If

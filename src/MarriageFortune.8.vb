@@ -16,14 +16,14 @@ Partial Module MarriageFortune
         ' BranchTenGodFlags row of the same pillar: row 0 with PillarNames(2), 1 with (4), 2 with
         ' (6), 3 with (8). The year branch is compared only with PillarGanZhi(3) and the day
         ' branch only with PillarGanZhi(1). The month and hour branches are compared with both.
-        If BaziChart.Gender2 = "男" And (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) Or (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) Or (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6))) Then
+        If BaziChart.Gender2 = "男" And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) Or (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) Or (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6))) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、男命财落空亡，适宜晚婚，夫妻感情易变，否则于事业家庭有阻碍。" & vbCrLf
         End If
 
         ' Uses the same pillar-to-row pairing as the male rule. It also needs Tally23 + Tally22 to
         ' be exactly 1, so a total of zero or of two or more suppresses the note.
-        If BaziChart.Gender2 = "女" And StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 = 1 And (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 1) Or FourPillarsChart.BranchTenGodFlags(0, 2)) Or (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 1) Or FourPillarsChart.BranchTenGodFlags(1, 2)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 1) Or FourPillarsChart.BranchTenGodFlags(2, 2)) Or (StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsSameBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 1) Or FourPillarsChart.BranchTenGodFlags(3, 2))) Then
+        If BaziChart.Gender2 = "女" And StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 = 1 And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 1) Or FourPillarsChart.BranchTenGodFlags(0, 2)) Or (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 1) Or FourPillarsChart.BranchTenGodFlags(1, 2)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 1) Or FourPillarsChart.BranchTenGodFlags(2, 2)) Or (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 1) Or FourPillarsChart.BranchTenGodFlags(3, 2))) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、女命官杀落空亡，夫缘差，适宜晚婚，否则于事业家庭有阻碍。" & vbCrLf
         End If
@@ -237,11 +237,11 @@ Partial Module MarriageFortune
             SectionFour &= "　　" & NoteCount & "、弃命从杀，必配名家。" & vbCrLf
         End If
 
-        ' The second IsHorseStar argument is the branch being tested, and the first is the year or
+        ' The second IsTravelHorse argument is the branch being tested, and the first is the year or
         ' day branch used as reference. Each target is paired only with combinations touching its
         ' own position: year with 2And4; month with 2And4 or 4And6; day with 4And6 or 6And8; hour
         ' with 6And8.
-        If BaziChart.Gender2 = "女" And (StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And PillarRelations.Branch2And4Combined Or (StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Or (StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And PillarRelations.Branch6And8Combined) Then
+        If BaziChart.Gender2 = "女" And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And PillarRelations.Branch2And4Combined Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And PillarRelations.Branch6And8Combined) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、马逢冲为人轻浮。" & vbCrLf
         End If
@@ -272,7 +272,7 @@ Partial Module MarriageFortune
             SectionFour &= "　　" & NoteCount & "、八字火炎土燥，自身约束力差，容易和异性发生关系。" & vbCrLf
         End If
 
-        If BaziChart.Gender2 = "女" And StarRules.HeavenVirtueCount <> 0 And StarRules.MonthVirtueCount <> 0 And FourPillarsChart.TenGodInStems(7) Then
+        If BaziChart.Gender2 = "女" And StarRules.HeavenlyVirtueFlag <> 0 And StarRules.MonthlyVirtueFlag <> 0 And FourPillarsChart.TenGodInStems(7) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、天月二德逢印，贵为高官之妇，两国之封。" & vbCrLf
         End If
@@ -331,12 +331,12 @@ Partial Module MarriageFortune
 
         ' Each horse-star target is paired with the stem flag row of the same pillar: year row 0,
         ' month row 1, hour row 2. The day branch is never the target here.
-        If BaziChart.Gender2 = "女" And (StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(0, 1) Or (StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And FourPillarsChart.StemTenGodFlags(1, 1) Or (StarRules.IsHorseStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsHorseStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And FourPillarsChart.StemTenGodFlags(2, 1)) Then
+        If BaziChart.Gender2 = "女" And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.StemTenGodFlags(0, 1) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) And FourPillarsChart.StemTenGodFlags(1, 1) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) And FourPillarsChart.StemTenGodFlags(2, 1)) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、明官骑马，丈夫增荣，黄金满柜。" & vbCrLf
         End If
 
-        If BaziChart.Gender2 = "女" And StarRules.IsSelfRecord(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And FourPillarsChart.TenGodInStems(4) Then
+        If BaziChart.Gender2 = "女" And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And FourPillarsChart.TenGodInStems(4) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、专禄食神，必受诰命。" & vbCrLf
         End If
@@ -360,7 +360,7 @@ Partial Module MarriageFortune
 
         ' Every star count and Tally23 must be non-zero, and at least one of Tally26 and Tally30
         ' must be non-zero.
-        If BaziChart.Gender2 = "女" And StarRules.YangBladeScore <> 0 And StarRules.DeathGodCount <> 0 And StarRules.RobberyShaCount <> 0 And StarRules.NobleCount <> 0 And StemBranchRules.ElementTally23 <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
+        If BaziChart.Gender2 = "女" And StarRules.YangBladeScore <> 0 And StarRules.DeathGodCount <> 0 And StarRules.RobberyStarCount <> 0 And StarRules.NobleCount <> 0 And StemBranchRules.ElementTally23 <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、亡劫及羊刃，天乙同生禄马乡，色绝过人贞且洁。" & vbCrLf
         End If

@@ -124,9 +124,9 @@ Partial Module MarriageFortune
             NoteCount = NoteCount + 1
             SpouseNotes &= "　　" & NoteCount & "、柱中食神多，易早恋，早婚。" & vbCrLf
         End If
-        ' Not binds looser than =, so this reads as New_Tjtd13 <> 0. VB's And/Or do not
+        ' Not binds looser than =, so this reads as PeachBlossomCount <> 0. VB's And/Or do not
         ' short-circuit, so every operand is evaluated.
-        If (PillarRelations.ActiveCombinationFlags(0) Or PillarRelations.ActiveCombinationFlags(1) Or PillarRelations.ActiveCombinationFlags(2)) And Not StarRules.New_Tjtd13 = 0 And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And6Clashed Or PillarRelations.Branch2And8Clashed Or PillarRelations.Branch4And8Clashed Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch6And8Clashed) Then
+        If (PillarRelations.ActiveCombinationFlags(0) Or PillarRelations.ActiveCombinationFlags(1) Or PillarRelations.ActiveCombinationFlags(2)) And Not StarRules.PeachBlossomCount = 0 And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And6Clashed Or PillarRelations.Branch2And8Clashed Or PillarRelations.Branch4And8Clashed Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch6And8Clashed) Then
             NoteCount = NoteCount + 1
             SpouseNotes &= "　　" & NoteCount & "、命带桃花，干合支刑，异性缘佳，但交友心意不定，应当妥善处理与异性关系，防患于未然。" & vbCrLf
         End If

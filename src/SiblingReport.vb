@@ -91,7 +91,7 @@ Module SiblingReport
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、比劫得长生，主手足健康而长寿。" & vbCrLf
         End If
-        If (StemBranchRules.SlotFlags(3) Or StemBranchRules.SlotFlags(4)) And (StarRules.ProsperityScore <> 0) Then
+        If (StemBranchRules.SlotFlags(3) Or StemBranchRules.SlotFlags(4)) And (StarRules.ProsperityCount <> 0) Then
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、日主弱而得比禄，主手足兴家，和睦。" & vbCrLf
         End If
@@ -214,7 +214,7 @@ Module SiblingReport
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、月上正官，兄弟荣耀，为正气官星，正直尽责。" & vbCrLf
         End If
-        If FourPillarsChart.TenGodInStems(9) And (StarRules.ProsperityScore <> 0) Then
+        If FourPillarsChart.TenGodInStems(9) And (StarRules.ProsperityCount <> 0) Then
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、比肩逢禄，兄弟名高。" & vbCrLf
         End If
@@ -408,7 +408,7 @@ Module SiblingReport
         End If
         ' All five parts must hold. The TwelveStageCounts entries are read by fixed index, and the
         ' two star scores must be positive, not merely non-zero.
-        If FourPillarsChart.TwelveStageCounts(12) >= 1 And FourPillarsChart.TwelveStageCounts(6) >= 1 And (FourPillarsChart.TwelveStageCounts(3) > 0 Or FourPillarsChart.TwelveStageCounts(9) > 0 Or FourPillarsChart.TwelveStageCounts(11) > 0) And StarRules.CanopyScore > 0 And StarRules.VoidScore > 0 Then
+        If FourPillarsChart.TwelveStageCounts(12) >= 1 And FourPillarsChart.TwelveStageCounts(6) >= 1 And (FourPillarsChart.TwelveStageCounts(3) > 0 Or FourPillarsChart.TwelveStageCounts(9) > 0 Or FourPillarsChart.TwelveStageCounts(11) > 0) And StarRules.CanopyCount > 0 And StarRules.VoidCount > 0 Then
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、命带巳亥，再带华盖空亡，多是双生，或庶出过房，或妨害父母兄弟。" & vbCrLf
         End If

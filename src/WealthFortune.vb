@@ -69,12 +69,12 @@ Module WealthFortune
             WealthText = WealthText & "　　" & ItemNumber & "、七杀条件好，会拼、冲、节俭、自励、理智的将钱一点一点堆积起来。" & vbNewLine
         End If
         ' At least one branch row, 0 to 3, must carry flag 5 or 6, and one of four alternatives
-        ' must also hold. Each alternative pairs a smethod_10 test on branch PillarNames(2), (4),
-        ' (6) or (8) with an Or of three terms of the form "smethod_16(PillarNames(5), other
+        ' must also hold. Each alternative pairs a IsTravelHorse test on branch PillarNames(2), (4),
+        ' (6) or (8) with an Or of three terms of the form "IsProsperityBranch(PillarNames(5), other
         ' branch) And IsBranchCompoundSet(other branch, tested branch)". The second and fourth
-        ' alternatives accept either of two smethod_10 tests. Because And outranks Or, each
-        ' smethod_16/IsBranchCompoundSet pair groups before the Ors are applied.
-        If (FourPillarsChart.BranchTenGodFlags(0, 6) Or FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6) Or FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6) Or FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6) Or FourPillarsChart.BranchTenGodFlags(3, 5)) And (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(2)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(2))) Or (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(4))) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(6))) Or (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or StarRules.smethod_16(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(8)))) Then
+        ' alternatives accept either of two IsTravelHorse tests. Because And outranks Or, each
+        ' IsProsperityBranch/IsBranchCompoundSet pair groups before the Ors are applied.
+        If (FourPillarsChart.BranchTenGodFlags(0, 6) Or FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6) Or FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6) Or FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6) Or FourPillarsChart.BranchTenGodFlags(3, 5)) And (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(2)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(2))) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(4))) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(8), BaziChart.PillarNames(6))) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) And LifeStageCalculator.IsBranchCompoundSet(BaziChart.PillarNames(6), BaziChart.PillarNames(8)))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财禄生马，必是经商之人（地支有财，禄生马星）。" & vbNewLine
         End If
@@ -96,7 +96,7 @@ Module WealthFortune
         ' Throughout both routines, SlotFlags 0–2 gate the statements whose text says 身旺 and
         ' SlotFlags 3–4 gate those that say 身弱. Some rules use only 0 and 1, which is a narrower
         ' set.
-        If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StemBranchRules.ElementTally50 > 8 And StarRules.short_12 = 0 Then
+        If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StemBranchRules.ElementTally50 > 8 And StarRules.VoidCount = 0 Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、身旺偏财旺，无空破，乃巨商之命。" & vbNewLine
         End If
@@ -203,7 +203,7 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财藏官库，富贵易得。" & vbNewLine
         End If
-        If (StarRules.smethod_2(BaziChart.PillarNames(4), BaziChart.PillarNames(5)) Or StarRules.smethod_2(BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or StarRules.smethod_3(BaziChart.PillarNames(4), BaziChart.PillarNames(5))) And (StarRules.smethod_2(BaziChart.PillarNames(4), BaziChart.PillarNames(7)) Or StarRules.smethod_2(BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or StarRules.smethod_3(BaziChart.PillarNames(4), BaziChart.PillarNames(7))) And StemBranchRules.ElementTally23 <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
+        If (StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(5)) Or StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or StarRules.IsMonthlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(5))) And (StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(7)) Or StarRules.IsHeavenlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or StarRules.IsMonthlyVirtue(BaziChart.PillarNames(4), BaziChart.PillarNames(7))) And StemBranchRules.ElementTally23 <> 0 And (StemBranchRules.ElementTally26 <> 0 Or StemBranchRules.ElementTally30 <> 0) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、时日俱置天月二德，又逢财官，定主富家。" & vbNewLine
         End If
@@ -249,11 +249,11 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、柱中金刚木弱，多为经商之人。" & vbNewLine
         End If
-        ' Each alternative ties a smethod_10 test on one branch to the matching BranchTenGodFlags
+        ' Each alternative ties a IsTravelHorse test on one branch to the matching BranchTenGodFlags
         ' row: row 0 with PillarNames(2), row 1 with (4), row 2 with (6), row 3 with (8). The four
         ' alternatives sit inside their own parentheses, so the tally and SlotFlags tests apply to
         ' all of them.
-        If (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) Or (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) Or (StarRules.smethod_10(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.smethod_10(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6))) And (StemBranchRules.ElementTally46 > 8 Or StemBranchRules.ElementTally50 > 8) And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) Then
+        If (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) Or (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6))) And (StemBranchRules.ElementTally46 > 8 Or StemBranchRules.ElementTally50 > 8) And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、马星临财，多为富商之命。" & vbNewLine
         End If
@@ -292,7 +292,7 @@ Module WealthFortune
             If StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30 >= 3 Then WealthText = WealthText & "柱中财多，求财辛苦，到处奔波。" & vbNewLine
             If StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30 < 3 Then WealthText = WealthText & "柱中财少，求财欲反而不太强。" & vbNewLine
         End If
-        If ((FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6))) And (StarRules.smethod_0(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.smethod_0(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Then
+        If ((FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6))) And (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财坐建禄，坐贵，大富之命。" & vbNewLine
         End If
@@ -302,13 +302,13 @@ Module WealthFortune
         End If
         ' StemTenGodFlags rows map to PillarNames pairs as row 0 → (1, 2), row 1 → (3, 4), row 2 →
         ' (7, 8). The pair (5, 6) has no stem row; PillarNames(5) is used instead as the first
-        ' argument of smethod_16, smethod_23 and GetStemElement. The outer parentheses make the
+        ' argument of IsProsperityBranch, IsYangBlade and GetStemElement. The outer parentheses make the
         ' gender test apply to all three alternatives.
         If BaziChart.Gender2 = "男" And (((FourPillarsChart.StemTenGodFlags(0, 5) Or FourPillarsChart.StemTenGodFlags(0, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) = "墓" And LifeStageCalculator.GetStemPolarity(BaziChart.PillarNames(1)) = "阳" And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch2And6Combined Or PillarRelations.Branch2And8Combined)) Or ((FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) = "墓" And LifeStageCalculator.GetStemPolarity(BaziChart.PillarNames(3)) = "阳" And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch4And8Combined)) Or ((FourPillarsChart.StemTenGodFlags(2, 5) Or FourPillarsChart.StemTenGodFlags(2, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) = "墓" And LifeStageCalculator.GetStemPolarity(BaziChart.PillarNames(7)) = "阳" And (PillarRelations.Branch2And8Combined Or PillarRelations.Branch4And8Combined Or PillarRelations.Branch6And8Combined))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财坐墓，逢冲则发，但为人欠大方，妻子可能矮小或多病。" & vbNewLine
         End If
-        If BaziChart.Gender2 = "男" And (((FourPillarsChart.StemTenGodFlags(0, 5) Or FourPillarsChart.StemTenGodFlags(0, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) = "墓") And (StarRules.smethod_0(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.smethod_0(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or ((FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) = "墓") And (StarRules.smethod_0(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.smethod_0(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or ((FourPillarsChart.StemTenGodFlags(2, 5) Or FourPillarsChart.StemTenGodFlags(2, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) = "墓") And (StarRules.smethod_0(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.smethod_0(BaziChart.PillarNames(5), BaziChart.PillarNames(8)))) Then
+        If BaziChart.Gender2 = "男" And (((FourPillarsChart.StemTenGodFlags(0, 5) Or FourPillarsChart.StemTenGodFlags(0, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) = "墓") And (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or ((FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(3), BaziChart.PillarNames(4)) = "墓") And (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or ((FourPillarsChart.StemTenGodFlags(2, 5) Or FourPillarsChart.StemTenGodFlags(2, 6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(7), BaziChart.PillarNames(8)) = "墓") And (StarRules.IsNoblemanBranch(BaziChart.PillarNames(1), BaziChart.PillarNames(8)) Or StarRules.IsNoblemanBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财坐天乙贵人，因贵人帮助而发。" & vbNewLine
         End If
@@ -316,9 +316,9 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、比劫同透，一生会因兄弟姐妹或朋友、小人等破财，克父。" & vbNewLine
         End If
-        ' And outranks Or, so each stem row's flags pair only with the smethod_23 test on that
+        ' And outranks Or, so each stem row's flags pair only with the IsYangBlade test on that
         ' row's own branch: row 0 with PillarNames(2), row 1 with (4), row 2 with (8).
-        If ((FourPillarsChart.StemTenGodFlags(0, 6) Or FourPillarsChart.StemTenGodFlags(0, 5)) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or (FourPillarsChart.StemTenGodFlags(1, 6) Or FourPillarsChart.StemTenGodFlags(1, 5)) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Or (FourPillarsChart.StemTenGodFlags(2, 6) Or FourPillarsChart.StemTenGodFlags(2, 5)) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) Then
+        If ((FourPillarsChart.StemTenGodFlags(0, 6) Or FourPillarsChart.StemTenGodFlags(0, 5)) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or (FourPillarsChart.StemTenGodFlags(1, 6) Or FourPillarsChart.StemTenGodFlags(1, 5)) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Or (FourPillarsChart.StemTenGodFlags(2, 6) Or FourPillarsChart.StemTenGodFlags(2, 5)) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财坐羊刃，易破财。" & vbNewLine
         End If
@@ -403,7 +403,7 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、偏财坐比劫，易有色情风波，不利婚，父妻多病。" & vbNewLine
         End If
-        If BaziChart.Gender2 = "男" And ((FourPillarsChart.StemTenGodFlags(0, 6) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 6) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or (FourPillarsChart.StemTenGodFlags(2, 6) And StarRules.smethod_23(BaziChart.PillarNames(5), BaziChart.PillarNames(8)))) Then
+        If BaziChart.Gender2 = "男" And ((FourPillarsChart.StemTenGodFlags(0, 6) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 6) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(4))) Or (FourPillarsChart.StemTenGodFlags(2, 6) And StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(8)))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、偏财坐羊刃，父和妻性情暴躁，易遭伤灾。" & vbNewLine
         End If
@@ -419,7 +419,7 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、食神逢羊刃多，劳苦之人。" & vbNewLine
         End If
-        If (FourPillarsChart.StemTenGodFlags(0, 4) And StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 4) And (StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.smethod_32(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)))) Or (FourPillarsChart.StemTenGodFlags(2, 4) And (StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.smethod_32(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)))) Then
+        If (FourPillarsChart.StemTenGodFlags(0, 4) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 4) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)))) Or (FourPillarsChart.StemTenGodFlags(2, 4) And (StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(8)))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、食坐空亡、刑冲等，福份受影响。" & vbNewLine
         End If
@@ -436,7 +436,7 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、三壬富不久（暗示一生在财富上有大起大落）。" & vbNewLine
         End If
-        If StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) And StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Then
+        If StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(8)) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、年月时皆空亡，富贵可得。" & vbNewLine
         End If
@@ -458,14 +458,14 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、八字印多，走财运可发。" & vbNewLine
         End If
-        If StarRules.smethod_32(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StarRules.smethod_32(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
+        If StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) And StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6)) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、年日柱互见空亡，有破败之兆。" & vbNewLine
         End If
         ' This follows the same precedence pattern: each branch row's flags pair with the
-        ' smethod_12 tests whose second argument is that row's branch, PillarNames(2), (4), (6) or
+        ' IsGeneralStar tests whose second argument is that row's branch, PillarNames(2), (4), (6) or
         ' (8).
-        If (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) And StarRules.smethod_12(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) And (StarRules.smethod_12(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.smethod_12(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) Or (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) And StarRules.smethod_12(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6)) And (StarRules.smethod_12(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.smethod_12(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
+        If (FourPillarsChart.BranchTenGodFlags(0, 5) Or FourPillarsChart.BranchTenGodFlags(0, 6)) And StarRules.IsGeneralStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) Or (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6)) And (StarRules.IsGeneralStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsGeneralStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) Or (FourPillarsChart.BranchTenGodFlags(2, 5) Or FourPillarsChart.BranchTenGodFlags(2, 6)) And StarRules.IsGeneralStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or (FourPillarsChart.BranchTenGodFlags(3, 5) Or FourPillarsChart.BranchTenGodFlags(3, 6)) And (StarRules.IsGeneralStar(BaziChart.PillarNames(2), BaziChart.PillarNames(8)) Or StarRules.IsGeneralStar(BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、将星临财，可掌财政大权。" & vbNewLine
         End If
