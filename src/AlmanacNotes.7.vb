@@ -201,7 +201,7 @@ Partial Module AlmanacNotes
                 lineIndex = lineIndex + 1
             End If
             '吉凶关系
-            If FourPillarsChart.TenGodInStems(8) And StarRules.YangBladeScore And luckStemGods(yearIndex) = "枭" And StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(yearIndex)) And yearIndex > 1 And yearIndex < 70 Then
+            If FourPillarsChart.TenGodInStems(8) And StarRules.YangBladeScore <> 0 And luckStemGods(yearIndex) = "枭" And StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(yearIndex)) And yearIndex > 1 And yearIndex < 70 Then
                 eventLines(lineIndex) = eventLines(lineIndex) & BaseYear + yearIndex & "(" & yearStems(yearIndex) & yearBranches(yearIndex) & ")" & vbCrLf
                 lineIndex = lineIndex + 1
             End If

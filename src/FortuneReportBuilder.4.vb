@@ -522,7 +522,7 @@ Partial Module FortuneReportBuilder
             End If
             ' Requires a Yang Blade in the luck branch (outgoing or incoming) and in the year
             ' branch together.
-            If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StarRules.YangBladeScore And (StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(age)) Or StarRules.IsYangBlade(BaziChart.PillarNames(5), luckStartBranches(age))) And StarRules.IsYangBlade(BaziChart.PillarNames(5), yearBranches(age)) And age > 20 And age < 67 Then
+            If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And StarRules.YangBladeScore <> 0 And (StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(age)) Or StarRules.IsYangBlade(BaziChart.PillarNames(5), luckStartBranches(age))) And StarRules.IsYangBlade(BaziChart.PillarNames(5), yearBranches(age)) And age > 20 And age < 67 Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　柱中羊刃，运行羊刃岁运相逢，财物耗散。柱有财重，无财轻。" & vbCrLf
             End If
             If ((StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1)) And BaziChart.Gender2 = "女") And StarRules.IsYangBlade(BaziChart.PillarNames(5), yearBranches(age)) And age > 25 And age < 67 Then
@@ -632,7 +632,7 @@ Partial Module FortuneReportBuilder
                 noted(23) = True
             End If
             ' Printed once per life.
-            If FourPillarsChart.TenGodInStems(8) And StarRules.YangBladeScore And luckStemGods(age) = "枭" And StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(age)) And age > 1 And age < 80 And Not noted(24) Then
+            If FourPillarsChart.TenGodInStems(8) And StarRules.YangBladeScore <> 0 And luckStemGods(age) = "枭" And StarRules.IsYangBlade(BaziChart.PillarNames(5), luckBranches(age)) And age > 1 And age < 80 And Not noted(24) Then
                 QuinaryValues(age) = QuinaryValues(age) & "　　枭刃复行枭刃，主防奇祸。" & vbCrLf
                 noted(24) = True
             End If
