@@ -97,32 +97,6 @@ Module StarRules
     ''' </summary>
     Public YearStarNotes(100) As String
 
-    ' frmMain.7 and frmMain.10 size their colour spans with these names for the texts above.
-    Public ReadOnly Property YearPillarText As String
-        Get
-            Return StarSummary
-        End Get
-    End Property
-    Public ReadOnly Property CommonStarsText As String
-        Get
-            Return StarNotes
-        End Get
-    End Property
-    Public ReadOnly Property LuckStartText As String
-        Get
-            Return StarDetails
-        End Get
-    End Property
-    Public ReadOnly Property FetalStarsText1 As String
-        Get
-            Return FetalStars
-        End Get
-    End Property
-    Public ReadOnly Property FetalStarsText2 As String
-        Get
-            Return PalaceStars
-        End Get
-    End Property
 
     ' Stem tables, indexed by BaziChart.GetStemIndex (甲 = 1); slot 0 holds nothing.
     Private ReadOnly NobleTable() As String = {"", "丑未", "子申", "亥酉", "亥酉", "丑未", "子申", "丑未", "寅午", "卯巳", "卯巳"}

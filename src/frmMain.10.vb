@@ -648,18 +648,18 @@ Partial Friend Class frmMain
             frm.Editor.SelectionLength = 7
             frm.Editor.SelectionColor = Color.Red
         End If
-        ' Searches for the label "年柱：" but colours Len(StarRules.YearPillarText) characters from
+        ' Searches for the label "年柱：" but colours Len(StarRules.StarSummary) characters from
         ' there. The two texts must start at the same place for the colour to fit.
         pos = InStr(frm.Editor.Text, "年柱：")
         If pos <> 0 Then
             frm.Editor.SelectionStart = pos - 1
-            frm.Editor.SelectionLength = Len(StarRules.YearPillarText)
+            frm.Editor.SelectionLength = Len(StarRules.StarSummary)
             frm.Editor.SelectionColor = Color.Blue
         End If
         pos = InStr(frm.Editor.Text, "常用神煞：")
         If pos <> 0 Then
             frm.Editor.SelectionStart = pos - 1
-            frm.Editor.SelectionLength = Len(StarRules.CommonStarsText)
+            frm.Editor.SelectionLength = Len(StarRules.StarNotes)
             frm.Editor.SelectionColor = Color.Blue
         End If
         ' 8 is exactly the length of "六十甲子纳音表：", the heading written by LoadReferenceTables.

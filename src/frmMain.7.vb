@@ -112,7 +112,7 @@ Partial Class frmMain
             GetPrintControl().SelectionStart = pos - 1
             ' The span is the text length minus 4. A 30-character text gives 26, a text exactly 4
             ' long gives 0 (nothing is coloured), and anything shorter gives 1.
-            If Len(StarRules.YearPillarText) >= 4 Then GetPrintControl().SelectionLength = Len(StarRules.YearPillarText) - 4 Else GetPrintControl().SelectionLength = 1
+            If Len(StarRules.StarSummary) >= 4 Then GetPrintControl().SelectionLength = Len(StarRules.StarSummary) - 4 Else GetPrintControl().SelectionLength = 1
             GetPrintControl().SelectionColor = Color.Blue
             GetPrintControl().SelectionFont = New Font("宋体", BaziChart.DefaultScale, FontStyle.Regular)
         End If
@@ -240,15 +240,15 @@ Partial Class frmMain
             GetPrintControl().SelectionStart = pos - 1
             ' The span is 12 fixed characters plus both fetal star texts; for example, texts of 20
             ' and 15 give 47.
-            GetPrintControl().SelectionLength = 12 + Len(StarRules.FetalStarsText1) + Len(StarRules.FetalStarsText2)
+            GetPrintControl().SelectionLength = 12 + Len(StarRules.FetalStars) + Len(StarRules.PalaceStars)
             GetPrintControl().SelectionColor = Color.Blue
         End If
         pos = InStr(GetPrintControl().Text, "常用神煞", CompareMethod.Binary)
         If pos <> 0 Then
             GetPrintControl().SelectionStart = pos - 1
-            ' The span starts at the label but is sized by CommonStarsText, so that text is
+            ' The span starts at the label but is sized by StarNotes, so that text is
             ' expected to begin at the label.
-            GetPrintControl().SelectionLength = Len(StarRules.CommonStarsText)
+            GetPrintControl().SelectionLength = Len(StarRules.StarNotes)
 
             GetPrintControl().SelectionColor = Color.Blue
         End If
@@ -258,7 +258,7 @@ Partial Class frmMain
             GetPrintControl().SelectionStart = pos - 1
             ' The span is the length minus 7, following the same pattern as the year pillar step.
             ' A text exactly 7 long gives 0, and shorter texts give 1.
-            If Len(StarRules.LuckStartText) >= 7 Then GetPrintControl().SelectionLength = Len(StarRules.LuckStartText) - 7 Else GetPrintControl().SelectionLength = 1
+            If Len(StarRules.StarDetails) >= 7 Then GetPrintControl().SelectionLength = Len(StarRules.StarDetails) - 7 Else GetPrintControl().SelectionLength = 1
             GetPrintControl().SelectionColor = Color.Blue
         End If
         pos = InStr(GetPrintControl().Text, "六十年流年干支：", CompareMethod.Binary)
