@@ -1,0 +1,185 @@
+Imports Calvedor
+
+<TestFixture>
+Public Class ReportSectionTests
+    ' Eight characters, year stem first: "庚辰戊子丙申己丑".
+    Private Sub SetChart(ByVal pillars As String)
+        For index As Integer = 1 To 8
+            BaziChart.PillarNames(index) = Mid(pillars, index, 1)
+        Next
+    End Sub
+
+    Private Function LineStartingWith(ByVal text As String, ByVal start As String) As String
+        Return Split(text, vbCrLf).FirstOrDefault(Function(line) line.StartsWith(start))
+    End Function
+
+    ' BaziChart
+
+    <Test>
+    Public Sub LuRemarksNameThePillarTheyStandIn()
+        SetChart("庚辰戊寅甲寅丙寅")
+        StringAssert.StartsWith("月令建禄：月支寅为日干甲之禄", BaziChart.GetMonthBranchRemark("甲", "寅"))
+        Assert.AreEqual("", BaziChart.GetYearBranchRemark("甲", "辰"))
+        BaziChart.BuildExtraRemarks()
+        StringAssert.Contains("日坐专禄", BaziChart.ListTextB)
+        StringAssert.Contains("时上归禄", BaziChart.ListTextB)
+        SetChart("庚辰戊子甲子丙子")
+        BaziChart.BuildExtraRemarks()
+        Assert.AreEqual("", BaziChart.ListTextB)
+    End Sub
+
+    <Test>
+    Public Sub DayBranchClashesAndThreeShaDirection()
+        SetChart("壬午己酉甲子丙寅")
+        BaziChart.BuildChongText("甲子")
+        StringAssert.StartsWith("六冲：日支子冲年支午，", BaziChart.ChongText)
+        BaziChart.BuildShaText("甲子")
+        Assert.AreEqual("三煞：申子辰日，煞在南方巳午未。", BaziChart.ShaText)
+        SetChart("壬辰己酉甲子丙寅")
+        BaziChart.BuildChongText("甲子")
+        Assert.AreEqual("", BaziChart.ChongText)
+    End Sub
+
+    <Test>
+    Public Sub RelativesFollowTheTenGodAndTheSex()
+        SetChart("庚辰戊子甲申丙寅")
+        BaziChart.Gender2 = "男"
+        Dim rows() As String = Split(BaziChart.GetStemRelatives(), vbCrLf)
+        Assert.AreEqual("　甲　　　乙　　　丙　　　丁　　　戊　　　己　　　庚　　　辛　　　壬　　　癸", rows(0))
+        Assert.AreEqual("妻子", Split(rows(2), "　　")(5))
+        Assert.AreEqual("母亲", Split(Split(BaziChart.GetBranchRelatives(), vbCrLf)(2), "　　")(0))
+        BaziChart.Gender2 = "女"
+        Assert.AreEqual("丈夫", Split(Split(BaziChart.GetStemRelatives(), vbCrLf)(2), "　　")(7))
+    End Sub
+
+    <Test>
+    Public Sub NineStarsRuleTheYearByAgeAndSex()
+        BaziChart.BaseYear2 = 1990
+        BaziChart.ColumnCount = 1990
+        BaziChart.Gender2 = "男"
+        Assert.AreEqual("1990年虚岁1岁，罗睺星值年。", BaziChart.GetYearStarText())
+        BaziChart.ColumnCount = 1999
+        BaziChart.Gender2 = "女"
+        StringAssert.Contains("计都星值年", BaziChart.GetYearStarText())
+        BaziChart.Gender2 = ""
+        Assert.AreEqual("", BaziChart.GetYearStarText())
+    End Sub
+
+    <Test>
+    Public Sub EarthRulesTheLastEighteenDaysOfAFinalMonth()
+        BaziChart.PillarNames(4) = "辰"
+        BaziChart.MarginRight = 4
+        BaziChart.YearStemIndex = 5
+        BaziChart.MarginBottom = 8
+        Assert.AreEqual("辰月木旺用事。", BaziChart.GetElementInCharge())
+        BaziChart.MarginBottom = 25
+        Assert.AreEqual("辰月土旺用事。", BaziChart.GetElementInCharge())
+        BaziChart.MarginRight = 5
+        BaziChart.MarginBottom = 3
+        Assert.AreEqual("辰月土旺用事。", BaziChart.GetElementInCharge())
+    End Sub
+
+    <Test>
+    Public Sub LifePalaceSignAndTheFlowingYearsPalace()
+        Assert.AreEqual("子宫，宝瓶宫，命主土星。", BaziChart.GetLifePalaceText("子"))
+        BaziChart.LifePalacePillars(1) = "子"
+        BaziChart.ColumnCount = 2007
+        BaziChart.BuildLifePalaceTrend()
+        StringAssert.StartsWith("命宫子　财帛宫亥　兄弟宫戌", BaziChart.TextC)
+        StringAssert.Contains("2007年丁亥，流年太岁入财帛宫。", BaziChart.TextC)
+    End Sub
+
+    <Test>
+    Public Sub FlowingYearsAndPillarReadings()
+        SetChart("庚辰戊子甲申丙寅")
+        BaziChart.MarginTop = 1984
+        BaziChart.BuildDetailedReading()
+        StringAssert.StartsWith("六十年流年干支：" & vbCrLf & "1984甲子(比)　1985乙丑(劫)", BaziChart.TextG)
+        Assert.AreEqual(12, Split(BaziChart.TextG, vbCrLf).Length)
+        BaziChart.BuildSameTimeText()
+        StringAssert.Contains("年柱庚辰为根，主祖上与一至十五岁，干为杀，支为财。", BaziChart.ListTextD)
+        StringAssert.Contains("时柱丙寅为果", BaziChart.ListTextD)
+    End Sub
+
+    <Test>
+    Public Sub NumberReadingsReduceToOneDigit()
+        Assert.AreEqual("15日生人，化为六，重责任，顾家有爱心。", BaziChart.GetSolarBirthdayReading(15))
+        BaziChart.BuildHolisticNumberText(789)
+        StringAssert.StartsWith("化为六", BaziChart.TextJ)
+        BaziChart.MarginTop = 1984 : BaziChart.MarginRight = 2 : BaziChart.MarginBottom = 3
+        BaziChart.BuildTiesuanText()
+        StringAssert.StartsWith("数字命运：", BaziChart.HighlightText)
+        StringAssert.Contains("化为九", BaziChart.HighlightText)
+    End Sub
+
+    <Test>
+    Public Sub YinYangCountAndScaleNumber()
+        SetChart("甲子丙寅戊辰庚午")
+        BaziChart.BuildYinYangText()
+        Assert.AreEqual("八字阴阳：阳8个，阴0个，四柱纯阳，性情刚烈。", BaziChart.TextI)
+        SetChart("甲子乙丑丙寅丁卯")
+        BaziChart.BuildYinYangText()
+        StringAssert.Contains("阴阳相当", BaziChart.TextI)
+        SetChart("甲子丙寅戊辰甲子")
+        BaziChart.BaseMonth = 1 : BaziChart.BaseDay = 1
+        BaziChart.PrepareScaleNumber()
+        Assert.AreEqual(39, BaziChart.ListIndexA)
+    End Sub
+
+    <Test>
+    Public Sub GodTableListsTheStarsABranchCarries()
+        SetChart("庚辰戊子甲申丙寅")
+        StringAssert.Contains("禄", LineStartingWith(BaziChart.GetGodTable(), "寅："))
+    End Sub
+
+    <Test>
+    Public Sub AddingTheClientAppendsOneEntryLine()
+        BaziChart.ClientDataFile = IO.Path.GetTempFileName()
+        Calvedor.My.MyProject.Forms.frmMain.GetInputTextBox().Text = "张三"
+        BaziChart.TopPaddingText = "阳" : BaziChart.Gender2 = "女"
+        BaziChart.CellHeightA = 1978 : BaziChart.CellHeightB = 4 : BaziChart.CellHeightC = 5
+        BirthData.BirthHour = 4 : BirthData.BirthMinute = 20
+        BaziChart.cmdZhell()
+        BaziChart.TopPaddingText = "阴" : BaziChart.BottomPaddingText = "是" : BaziChart.Gender2 = "男"
+        BaziChart.cmdZhell()
+        Assert.AreEqual("张三：1 1978 4 5 4 20 0" & vbCrLf & "张三：0 1978 4 5 4 20 1 1" & vbCrLf, IO.File.ReadAllText(BaziChart.ClientDataFile))
+    End Sub
+
+    ' SpecialStarReader
+
+    <Test>
+    Public Sub PositionsPrintOnlyTheStarsTheyCarry()
+        SetChart("庚辰戊寅甲申丙子")
+        StringAssert.StartsWith("月支寅：", SpecialStarReader.GetMonthStarText("寅"))
+        StringAssert.Contains("禄", SpecialStarReader.GetMonthStarText("寅"))
+        Assert.AreEqual("", SpecialStarReader.GetDayStarText("甲"))
+    End Sub
+
+    ' TalentReader
+
+    <Test>
+    Public Sub RemedyFollowsTheFavourableElements()
+        FourPillarsChart.SpareFlag23 = False : FourPillarsChart.SpareFlag25 = False
+        FourPillarsChart.SpareFlag26 = False : FourPillarsChart.SpareFlag27 = False
+        FourPillarsChart.SpareFlag24 = True
+        TalentReader.BuildReading()
+        StringAssert.StartsWith("九、后天补救：", TalentReader.ReadingText)
+        StringAssert.Contains("宜向东方发展", TalentReader.ReadingText)
+        StringAssert.Contains("您适合配带的水晶：绿发（木）", TalentReader.ReadingText)
+        FourPillarsChart.SpareFlag24 = False
+        TalentReader.BuildReading()
+        StringAssert.DoesNotContain("水晶", TalentReader.ReadingText)
+    End Sub
+
+    ' HexagramChart
+
+    <Test>
+    Public Sub LifelongHexagramFromYearBranchAndYearStem()
+        SetChart("丙子戊寅甲申丙子")
+        BaziChart.BaseMonth = 1 : BaziChart.BaseDay = 1
+        HexagramChart.ComputeYearHexagram()
+        HexagramChart.BuildYearHexagramText()
+        Assert.AreEqual("终身卦（以年支数起）：本卦火雷噬嗑，四爻动，变卦山雷颐。", HexagramChart.LegacyNote)
+        Assert.AreEqual("终身卦（以年干数起）：本卦风水涣，六爻动，变卦坎为水。", HexagramChart.LegacyTitle)
+    End Sub
+End Class
