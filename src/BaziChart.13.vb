@@ -171,12 +171,12 @@ Partial Module BaziChart
     End Function
 
     ''' <summary>
-    ''' The stars a stem carries in this chart: 天德 and 月德 of the month branch.
+    ''' 天德 and 月德 of the month branch on a stem or branch: the only stars a stem carries here.
     ''' </summary>
-    Public Function GetStemStars(ByVal stem As String) As String
+    Public Function GetVirtueStars(ByVal character As String) As String
         Dim stars As String = ""
-        If StarRules.IsHeavenlyVirtue(PillarNames(4), stem) Then stars = stars & "天德、"
-        If StarRules.IsMonthlyVirtue(PillarNames(4), stem) Then stars = stars & "月德、"
+        If StarRules.IsHeavenlyVirtue(PillarNames(4), character) Then stars = stars & "天德、"
+        If StarRules.IsMonthlyVirtue(PillarNames(4), character) Then stars = stars & "月德、"
         Return EndList(stars)
     End Function
 
@@ -194,7 +194,7 @@ Partial Module BaziChart
         If StarRules.IsPeachBlossom(PillarNames(2), branch) Or StarRules.IsPeachBlossom(PillarNames(6), branch) Then stars = stars & "桃花、"
         If StarRules.IsCanopy(PillarNames(2), branch) Or StarRules.IsCanopy(PillarNames(6), branch) Then stars = stars & "华盖、"
         If StarRules.IsVoid(PillarNames(5) & PillarNames(6), branch) Then stars = stars & "空亡、"
-        If Len(GetStemStars(branch)) <> 0 Then stars = stars & GetStemStars(branch) & "、"
+        If Len(GetVirtueStars(branch)) <> 0 Then stars = stars & GetVirtueStars(branch) & "、"
         Return EndList(stars)
     End Function
 
@@ -205,7 +205,7 @@ Partial Module BaziChart
     Public Function GetGodTable() As String
         Dim table As String = ""
         For index As Short = 1 To 10
-            If Len(GetStemStars(HeavenlyStems(index))) <> 0 Then table = table & HeavenlyStems(index) & "：" & GetStemStars(HeavenlyStems(index)) & vbCrLf
+            If Len(GetVirtueStars(HeavenlyStems(index))) <> 0 Then table = table & HeavenlyStems(index) & "：" & GetVirtueStars(HeavenlyStems(index)) & vbCrLf
         Next
         For index As Short = 1 To 12
             If Len(GetBranchStars(EarthlyBranches(index))) <> 0 Then table = table & EarthlyBranches(index) & "：" & GetBranchStars(EarthlyBranches(index)) & vbCrLf

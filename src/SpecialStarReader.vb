@@ -9,7 +9,7 @@ Module SpecialStarReader
     End Function
 
     Public Function GetDayStarText(ByRef dayStem As String) As String
-        Return BuildStarLine("日干", dayStem, BaziChart.GetStemStars(dayStem))
+        Return BuildStarLine("日干", dayStem, BaziChart.GetVirtueStars(dayStem))
     End Function
 
     Public Function GetMonthStarText(ByRef monthBranch As String) As String
