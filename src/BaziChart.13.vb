@@ -186,14 +186,14 @@ Partial Module BaziChart
     ''' </summary>
     Public Function GetBranchStars(ByVal branch As String) As String
         Dim stars As String = ""
-        If StarRules.IsNobleman(PillarNames(5), branch) Or StarRules.IsNobleman(PillarNames(1), branch) Then stars = stars & "天乙贵人、"
+        If StarRules.IsNoblemanBranch(PillarNames(5), branch) Or StarRules.IsNoblemanBranch(PillarNames(1), branch) Then stars = stars & "天乙贵人、"
         If StarRules.IsWenChang(PillarNames(5), branch) Then stars = stars & "文昌、"
-        If LifeStageCalculator.GetLifeStage2(PillarNames(5), branch) = "临" Then stars = stars & "禄、"
+        If StarRules.IsProsperityBranch(PillarNames(5), branch) Then stars = stars & "禄、"
         If StarRules.IsYangBlade(PillarNames(5), branch) = 1 Then stars = stars & "羊刃、"
         If StarRules.IsTravelHorse(PillarNames(2), branch) Or StarRules.IsTravelHorse(PillarNames(6), branch) Then stars = stars & "驿马、"
         If StarRules.IsPeachBlossom(PillarNames(2), branch) Or StarRules.IsPeachBlossom(PillarNames(6), branch) Then stars = stars & "桃花、"
-        If StarRules.IsCanopy(PillarNames(2), branch) Or StarRules.IsCanopy(PillarNames(6), branch) Then stars = stars & "华盖、"
-        If StarRules.IsVoid(PillarNames(5) & PillarNames(6), branch) Then stars = stars & "空亡、"
+        If StarRules.IsCanopyStar(PillarNames(2), branch) Or StarRules.IsCanopyStar(PillarNames(6), branch) Then stars = stars & "华盖、"
+        If StarRules.IsVoidBranch(PillarNames(5) & PillarNames(6), branch) Then stars = stars & "空亡、"
         If Len(GetVirtueStars(branch)) <> 0 Then stars = stars & GetVirtueStars(branch) & "、"
         Return EndList(stars)
     End Function
