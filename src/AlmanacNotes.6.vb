@@ -19,7 +19,7 @@ Partial Module AlmanacNotes
         If BaziChart.DayIndex = 2018 Then ImportantDaysText = "2018年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         If BaziChart.DayIndex = 2019 Then ImportantDaysText = "2019年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         If BaziChart.DayIndex = 2020 Then ImportantDaysText = "2020年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
-        BaziChart.PrepareChartData()
+        BaziChart.BuildPillarConflicts()
         For day As Short = 1 To 50
             days(day) = 0
         Next
@@ -196,8 +196,8 @@ Partial Module AlmanacNotes
     Public Sub UpdateChosenDay()
         ' These checks run in order and the last match wins. If none match, BaseYear keeps its
         ' earlier value.
-        If BaziChart.GetDayStemBranch(BaziChart.MarginTop) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.MarginTop
-        If BaziChart.GetDayStemBranch(BaziChart.BaseYear2) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2
-        If BaziChart.GetDayStemBranch(BaziChart.BaseYear2 - 1) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2 - 1
+        If LifeStageCalculator.GetGanzhiName(BaziChart.MarginTop) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.MarginTop
+        If LifeStageCalculator.GetGanzhiName(BaziChart.BaseYear2) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2
+        If LifeStageCalculator.GetGanzhiName(BaziChart.BaseYear2 - 1) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2 - 1
     End Sub
 End Module

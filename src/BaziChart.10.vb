@@ -11,9 +11,9 @@ Partial Module BaziChart
         Dim activeLuck(1, 1) As String
         ' Pillars are two characters, stem first and branch second. Mid splits them the same way
         ' for the luck pillars below.
-        Dim yearPillar As String = GetYearPillar(ColumnCount)
+        Dim yearPillar As String = LifeStageCalculator.GetGanzhiName(ColumnCount)
         Dim yearStem As String = Mid(yearPillar, 1, 1)
-        yearPillar = GetYearPillar(ColumnCount)
+        yearPillar = LifeStageCalculator.GetGanzhiName(ColumnCount)
         Dim yearBranch As String = Mid(yearPillar, 2, 1)
         ' Both slots start empty so an unused second slot never holds a leftover value.
         activeLuck(0, 0) = ""

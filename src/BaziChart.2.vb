@@ -152,7 +152,7 @@ Partial Module BaziChart
 
     ''' <summary>
     ''' Measures the span between the start moment and the term moment. It runs forward when the
-    ''' polarity of the year branch agrees with GetGenderValue(Gender2), and backward otherwise. The
+    ''' polarity of the year branch agrees with GetGenderCode(Gender2), and backward otherwise. The
     ''' span is scaled so that 3 days count as one year, one day as four months and one hour as five
     ''' days.
     ''' </summary>
@@ -167,7 +167,7 @@ Partial Module BaziChart
         Dim monthValue, yearValue, hourValue, dayValue As Single
         Dim hourDiff, savedYear, savedMonth, savedDay, savedHour, savedMinute As Short
         Dim roundedValue As Short
-        If (yangYear = 1 And GetGenderValue(Gender2) = 1) Or (yangYear = 0 And GetGenderValue(Gender2) = 0) Then
+        If (yangYear = 1 And GetGenderCode(Gender2) = 1) Or (yangYear = 0 And GetGenderCode(Gender2) = 0) Then
             savedYear = startYear
             savedMonth = startMonth
             savedDay = startDay
@@ -357,7 +357,7 @@ Partial Module BaziChart
             ' By the same division, (age − startAge) / 10 * 10 amounts to age − startAge itself,
             ' not a whole decade.
             yearNumber = BirthHour + (age - startAge) / 10 * 10
-            If sameAsYear Or (sameAsNext And GetYearGanZhi(yearNumber) = LuckPillars(luckIndex)) Then
+            If sameAsYear Or (sameAsNext And LifeStageCalculator.GetGanzhiName(yearNumber) = LuckPillars(luckIndex)) Then
                 ElementNames(noteCount) = AlmanacNotes.BaseYear + age & "年" & age & "岁时岁运并临。 "
                 noteCount = noteCount + 1
             End If

@@ -173,6 +173,23 @@ Module PillarRelations
     End Sub
 
     ''' <summary>
+    ''' Counts the five elements in the order 金, 木, 水, 火, 土. StemRowScores takes the eight
+    ''' characters with each branch as its main element (本气), the totals FourPillarsChart.AnalyzeChart
+    ''' made; BranchRowScores counts the other hidden stems of the four branches (余气).
+    ''' </summary>
+    Sub ScoreHiddenStems()
+        Dim elements() As String = {"金", "木", "水", "火", "土"}
+        For i As Short = 0 To 4
+            StemRowScores(i) = FourPillarsChart.ElementTotals(i)
+            BranchRowScores(i) = 0
+            For row As Short = 0 To 3
+                If LifeStageCalculator.GetStemElement(LifeStageCalculator.PillarBranches(row, 0)) = elements(i) Then BranchRowScores(i) += 1
+                If LifeStageCalculator.GetStemElement(LifeStageCalculator.PillarBranches(row, 2)) = elements(i) Then BranchRowScores(i) += 1
+            Next
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Scores each pair of neighbouring stems in both directions. Controlling costs both stems 1.
     ''' Generating moves 1 from the giver to the receiver. Example from zero: stem 1 controlling
     ''' stem 3 leaves UpperStemScore and MiddleStemScore at -1 each. Stem 1 generating stem 3 leaves

@@ -175,6 +175,47 @@ Module StemBranchRules
     End Sub
 
     ''' <summary>
+    ''' Tallies each ten god of the day stem PillarNames(5). Its own tally counts the year, month
+    ''' and hour stems and the main hidden stem of the four branches; its hidden tally counts the
+    ''' other hidden stems of the branches; its strength is the InteractionScore of its stem against
+    ''' the month and day branches (14, 7 or 3), or 0 when the god is nowhere in the chart; and
+    ''' ElementScores holds tally times strength. Gods follow the FourPillarsChart order 官 杀 伤 食 才
+    ''' 财 印 枭 比 劫. LifeStageCalculator.InitializeTables must have run for this chart.
+    ''' </summary>
+    Public Sub ComputeYearPillarScores()
+        Dim gods() As String = {"", "官", "杀", "伤", "食", "才", "财", "印", "枭", "比", "劫"}
+        Dim tallies(10), hiddenTallies(10), strengths(10) As Short
+        ResetCounters()
+        For stemIndex As Short = 1 To 10
+            Dim stem As String = BaziChart.HeavenlyStems(stemIndex)
+            Dim god As Integer = Array.IndexOf(gods, BaziChart.GetTenGodRelation(BaziChart.PillarNames(5), stem))
+            If BaziChart.PillarNames(1) = stem Then tallies(god) += 1
+            If BaziChart.PillarNames(3) = stem Then tallies(god) += 1
+            If BaziChart.PillarNames(7) = stem Then tallies(god) += 1
+            For row As Short = 0 To 3
+                If LifeStageCalculator.PillarBranches(row, 1) = stem Then tallies(god) += 1
+                If LifeStageCalculator.PillarBranches(row, 0) = stem Then hiddenTallies(god) += 1
+                If LifeStageCalculator.PillarBranches(row, 2) = stem Then hiddenTallies(god) += 1
+            Next
+            If tallies(god) + hiddenTallies(god) > 0 Then
+                EvaluateInteraction(stem, BaziChart.PillarNames(4), BaziChart.PillarNames(6))
+                strengths(god) = InteractionScore
+            End If
+            ElementScores(god) = tallies(god) * strengths(god)
+        Next
+        ElementTally23 = tallies(1) : ElementTally33 = hiddenTallies(1) : ElementTally43 = strengths(1)
+        ElementTally22 = tallies(2) : ElementTally32 = hiddenTallies(2) : ElementTally42 = strengths(2)
+        ElementTally27 = tallies(3) : ElementTally37 = hiddenTallies(3) : ElementTally45 = strengths(3)
+        ElementTally29 = tallies(4) : ElementTally39 = hiddenTallies(4) : ElementTally48 = strengths(4)
+        ElementTally26 = tallies(5) : ElementTally36 = hiddenTallies(5) : ElementTally46 = strengths(5)
+        ElementTally30 = tallies(6) : ElementTally40 = hiddenTallies(6) : ElementTally50 = strengths(6)
+        ElementTally24 = tallies(7) : ElementTally34 = hiddenTallies(7) : ElementTally44 = strengths(7)
+        ElementTally21 = tallies(8) : ElementTally31 = hiddenTallies(8) : ElementTally41 = strengths(8)
+        ElementTally25 = tallies(9) : ElementTally35 = hiddenTallies(9) : ElementTally47 = strengths(9)
+        ElementTally28 = tallies(10) : ElementTally38 = hiddenTallies(10) : ElementTally49 = strengths(10)
+    End Sub
+
+    ''' <summary>
     ''' Returns the largest argument: each later value replaces the running result when it is
     ''' greater or equal. Example: (3, 9, 2, 5) gives 9.
     ''' </summary>

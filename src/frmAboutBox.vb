@@ -18,7 +18,7 @@ Public NotInheritable Class frmAboutBox
         LabelCompanyName.Text = My.Application.Info.CompanyName
 
         '增加用户信息
-        If CalendarOptions.register Then
+        If CalendarOptions.IsRegistered Then
             ' Falls back to the Windows login name when the Name value is absent.
             LabelUser.Text = "本软件使用权属于：" & My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "Name", Environment.UserName)
         Else

@@ -2,8 +2,8 @@ Partial Friend Class frmMain
     Inherits Form
 
     ''' <summary>
-    ''' Each preset overwrites the same fields: gender, the two padding texts, CellHeightA/B/C, Hour
-    ''' and Minute. CellHeightD, OffsetX, OffsetY, MarginLeft and CellWidthD are not touched, so
+    ''' Each preset overwrites the same fields: gender, the two padding texts, CellHeightA/B/C, BirthHour
+    ''' and BirthMinute. CellHeightD, OffsetX, OffsetY, MarginLeft and CellWidthD are not touched, so
     ''' they keep whatever the previous chart or PromptBirthDate left in them.
     ''' </summary>
     Public Sub ApplyPresetChenGuofu(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -13,9 +13,9 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1892
         BaziChart.CellHeightB = 10
         BaziChart.CellHeightC = 27
-        ' Every preset uses Minute = 20; only Hour varies between presets.
-        BirthData.Hour = 16
-        BirthData.Minute = 20
+        ' Every preset uses BirthMinute = 20; only BirthHour varies between presets.
+        BirthData.BirthHour = 16
+        BirthData.BirthMinute = 20
         _isActive = True
         ' The input box shows the preset's name, not a typed date.
         GetInputTextBox.Text = "陈果夫"
@@ -36,8 +36,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1892
         BaziChart.CellHeightB = 11
         BaziChart.CellHeightC = 16
-        BirthData.Hour = 12
-        BirthData.Minute = 20
+        BirthData.BirthHour = 12
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "郭沫若"
         Call BuildChart()
@@ -55,8 +55,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1896
         BaziChart.CellHeightB = 3
         BaziChart.CellHeightC = 22
-        BirthData.Hour = 20
-        BirthData.Minute = 20
+        BirthData.BirthHour = 20
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "贺龙"
         Call BuildChart()
@@ -74,8 +74,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1901
         BaziChart.CellHeightB = 8
         BaziChart.CellHeightC = 26
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "陈毅"
         Call BuildChart()
@@ -93,8 +93,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1904
         BaziChart.CellHeightB = 7
         BaziChart.CellHeightC = 29
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "陈伯达"
         Call BuildChart()
@@ -112,8 +112,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1886
         BaziChart.CellHeightB = 12
         BaziChart.CellHeightC = 1
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "朱德"
         Call BuildChart()
@@ -131,8 +131,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1963
         BaziChart.CellHeightB = 4
         BaziChart.CellHeightC = 26
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "李连杰"
         Call BuildChart()
@@ -150,8 +150,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1935
         BaziChart.CellHeightB = 4
         BaziChart.CellHeightC = 25
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "李敖"
         Call BuildChart()
@@ -169,8 +169,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1923
         BaziChart.CellHeightB = 1
         BaziChart.CellHeightC = 15
-        BirthData.Hour = 3
-        BirthData.Minute = 20
+        BirthData.BirthHour = 3
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "李登辉"
         Call BuildChart()
@@ -188,8 +188,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1936
         BaziChart.CellHeightB = 8
         BaziChart.CellHeightC = 27
-        BirthData.Hour = 20
-        BirthData.Minute = 20
+        BirthData.BirthHour = 20
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "连战"
         Call BuildChart()
@@ -207,8 +207,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1928
         BaziChart.CellHeightB = 6
         BaziChart.CellHeightC = 13
-        BirthData.Hour = 3
-        BirthData.Minute = 20
+        BirthData.BirthHour = 3
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "李嘉诚"
         Call BuildChart()
@@ -226,8 +226,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1911
         BaziChart.CellHeightB = 2
         BaziChart.CellHeightC = 6
-        BirthData.Hour = 2
-        BirthData.Minute = 20
+        BirthData.BirthHour = 2
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "里根"
         Call BuildChart()
@@ -245,8 +245,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1917
         BaziChart.CellHeightB = 5
         BaziChart.CellHeightC = 29
-        BirthData.Hour = 14
-        BirthData.Minute = 20
+        BirthData.BirthHour = 14
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "肯尼迪"
         Call BuildChart()
@@ -264,8 +264,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1924
         BaziChart.CellHeightB = 6
         BaziChart.CellHeightC = 12
-        BirthData.Hour = 12
-        BirthData.Minute = 20
+        BirthData.BirthHour = 12
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "布什"
         Call BuildChart()
@@ -283,8 +283,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1946
         BaziChart.CellHeightB = 7
         BaziChart.CellHeightC = 6
-        BirthData.Hour = 8
-        BirthData.Minute = 20
+        BirthData.BirthHour = 8
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "小布什"
         Call BuildChart()
@@ -302,8 +302,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1889
         BaziChart.CellHeightB = 4
         BaziChart.CellHeightC = 20
-        BirthData.Hour = 18
-        BirthData.Minute = 20
+        BirthData.BirthHour = 18
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "希特勒"
         Call BuildChart()
@@ -321,8 +321,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1896
         BaziChart.CellHeightB = 7
         BaziChart.CellHeightC = 5
-        BirthData.Hour = 22
-        BirthData.Minute = 20
+        BirthData.BirthHour = 22
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "茅盾"
         Call BuildChart()
@@ -340,8 +340,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1899
         BaziChart.CellHeightB = 1
         BaziChart.CellHeightC = 29
-        BirthData.Hour = 18
-        BirthData.Minute = 20
+        BirthData.BirthHour = 18
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "瞿秋白"
         Call BuildChart()
@@ -364,8 +364,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1963
         BaziChart.CellHeightB = 2
         BaziChart.CellHeightC = 17
-        BirthData.Hour = 10
-        BirthData.Minute = 20
+        BirthData.BirthHour = 10
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "乔丹"
         Call BuildChart()
@@ -387,8 +387,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1946
         BaziChart.CellHeightB = 7
         BaziChart.CellHeightC = 6
-        BirthData.Hour = 20
-        BirthData.Minute = 20
+        BirthData.BirthHour = 20
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "史泰龙"
         Call BuildChart()
@@ -407,8 +407,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1926
         BaziChart.CellHeightB = 6
         BaziChart.CellHeightC = 1
-        BirthData.Hour = 10
-        BirthData.Minute = 20
+        BirthData.BirthHour = 10
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "玛丽莲·梦露"
         Call BuildChart()
@@ -428,8 +428,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightA = 1926
         BaziChart.CellHeightB = 4
         BaziChart.CellHeightC = 21
-        BirthData.Hour = 2
-        BirthData.Minute = 20
+        BirthData.BirthHour = 2
+        BirthData.BirthMinute = 20
         _isActive = True
         GetInputTextBox.Text = "伊利沙白女王二世"
         Call BuildChart()

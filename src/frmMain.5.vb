@@ -43,12 +43,12 @@ Partial Friend Class frmMain
         ' CellHeightA, CellHeightB and CellHeightC carry the entered year, month and day. A solar
         ' entry is copied straight into BirthData, while a lunar entry goes through
         ' AdvanceLunarMonth first.
-        If BaziChart.CalendarKind = "阳" Then
+        If BaziChart.TopPaddingText = "阳" Then
             BirthData.SolarYear = BaziChart.CellHeightA
             BirthData.SolarMonth = BaziChart.CellHeightB
             BirthData.SolarDay = BaziChart.CellHeightC
         End If
-        If BaziChart.CalendarKind = "阴" Then
+        If BaziChart.TopPaddingText = "阴" Then
             LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC)
             If BaziChart.IsPrinting = True Then
                 GetOptionCheckBox().Checked = False
@@ -116,9 +116,9 @@ Partial Friend Class frmMain
         BaziChart.ComputeGanzhi(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex)
         BaziChart.ComputeMonthStem(BaziChart.DayStemIndex)
         ' The full-width space for a non-leap month gives the month column the same width as 闰.
-        ' Any other LeapMonthText value leaves the mark empty.
-        If BaziChart.LeapMonthText = "是" Then leapMark = "闰"
-        If BaziChart.LeapMonthText = "否" Then leapMark = "　"
+        ' Any other BottomPaddingText value leaves the mark empty.
+        If BaziChart.BottomPaddingText = "是" Then leapMark = "闰"
+        If BaziChart.BottomPaddingText = "否" Then leapMark = "　"
         BaziChart.IsCalendarLoaded = False
         ' Everything from here up to the final output runs only for a registered copy.
         If CalendarOptions.IsRegistered Then
@@ -211,10 +211,10 @@ Partial Friend Class frmMain
                 _headerText = _headerText & GetInputTextBox().Text & "（" & BaziChart.BlankText & "） "
             End If
             If BirthData.IsPlaceUnknown Then
-                _headerText = _headerText & "出生地区：" & "未知" & vbCrLf & "公历日期：" & BirthData.SolarYear & "年" & BirthData.SolarMonth & "月" & BirthData.SolarDay & "日" & BirthData.SolarHour & "时" & BirthData.SolarMinute & "分出生（北京时间）" & vbCrLf
+                _headerText = _headerText & "出生地区：" & "未知" & vbCrLf & "公历日期：" & BirthData.SolarYear & "年" & BirthData.SolarMonth & "月" & BirthData.SolarDay & "日" & BirthData.BirthHour & "时" & BirthData.BirthMinute & "分出生（北京时间）" & vbCrLf
             Else
                 _headerText = _headerText & "出生地区：" & GetComboBox1().Text & GetComboBox0().Text & "　经度：" & BirthData.Longitude & " 纬度：" & BirthData.Latitude & vbCrLf &
-                    "公历日期：" & BirthData.SolarYear & "年" & BirthData.SolarMonth & "月" & BirthData.SolarDay & "日" & BirthData.SolarHour & "时" & BirthData.SolarMinute & "分出生（北京时间）" & vbCrLf &
+                    "公历日期：" & BirthData.SolarYear & "年" & BirthData.SolarMonth & "月" & BirthData.SolarDay & "日" & BirthData.BirthHour & "时" & BirthData.BirthMinute & "分出生（北京时间）" & vbCrLf &
                     "真太阳时：" & BaziChart.MarginTop & "年" & BaziChart.MarginRight & "月" & BaziChart.MarginBottom & "日" & BaziChart.DayStemIndex & "时" & BaziChart.GridColumnA & "分，" &
                     BaziChart.WeekdayNames(Weekday(CDate(BaziChart.MarginTop & "-" & BaziChart.MarginRight & "-" & BaziChart.MarginBottom), FirstDayOfWeek.Monday)) & vbCrLf
             End If
@@ -609,7 +609,7 @@ Partial Friend Class frmMain
             Else
                 BaziChart.PengZuText = BaziChart.PengZuText & "  四大空亡：无" & vbCrLf & vbCrLf
             End If
-            BaziChart.PengZuText = BaziChart.PengZuText & "胎元数：" & BaziChart.GetGanzhiNumber(BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1)) & "          命宫数：" & BaziChart.GetGanzhiNumber(BaziChart.LifePalacePillars(0) & BaziChart.LifePalacePillars(1)) & vbCrLf
+            BaziChart.PengZuText = BaziChart.PengZuText & "胎元数：" & BaziChart.GetCycleIndex(BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1)) & "          命宫数：" & BaziChart.GetCycleIndex(BaziChart.LifePalacePillars(0) & BaziChart.LifePalacePillars(1)) & vbCrLf
             ' The average uses PillarWeights slots 1..5 only. Example: 10, 20, 30, 40 and 50
             ' average to 30. The format "##.0" always shows one decimal and drops a leading zero,
             ' so 0.5 prints as .5.
@@ -650,7 +650,7 @@ Partial Friend Class frmMain
             ' before the text lookup. Example: a sum of 1020 is shown and looked up as 990, and a
             ' sum of 400 as 560.
             Dim holisticNumber As Short
-            holisticNumber = BaziChart.GetGanzhiNumber(FourPillarsChart.PillarGanZhi(1)) + BaziChart.GetGanzhiNumber(FourPillarsChart.PillarGanZhi(2)) + BaziChart.GetGanzhiNumber(FourPillarsChart.PillarGanZhi(3)) + BaziChart.GetGanzhiNumber(FourPillarsChart.PillarGanZhi(4))
+            holisticNumber = BaziChart.GetCycleIndex(FourPillarsChart.PillarGanZhi(1)) + BaziChart.GetCycleIndex(FourPillarsChart.PillarGanZhi(2)) + BaziChart.GetCycleIndex(FourPillarsChart.PillarGanZhi(3)) + BaziChart.GetCycleIndex(FourPillarsChart.PillarGanZhi(4))
             If holisticNumber < 560 Then
                 holisticNumber = 560
             End If

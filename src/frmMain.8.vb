@@ -136,7 +136,7 @@ Partial Friend Class frmMain
     ''' does not restore the menus.
     ''' </summary>
     Sub DisableControlsIfLocked()
-        If Not CalendarOptions.bool_0 Then
+        If Not CalendarOptions.IsRegistered Then
             MenuItem29.Enabled = False
             MenuItem22.Enabled = False
             MenuItem35.Enabled = False
@@ -208,8 +208,8 @@ Partial Friend Class frmMain
         BaziChart.CellHeightB = 10
         BaziChart.CellHeightC = 31
 
-        BirthData.short_3 = 12
-        BirthData.short_4 = 20
+        BirthData.BirthHour = 12
+        BirthData.BirthMinute = 20
         GetInputTextBox.Text = "蒋介石"
         ' Set before BuildChart, so the flag is already True while the chart is built.
         _isActive = True
