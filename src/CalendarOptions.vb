@@ -8,9 +8,10 @@ Module CalendarOptions
     Public IsRegistered As Boolean
     Public IsEnabled As Boolean
     ''' <summary>
-    ''' True while one of the famous-people sample charts is being built.
+    ''' Set to True while two of the sample charts are built and then given back frmMain's cached
+    ''' text, so it is a String: a Boolean would fail on that text. Nothing reads it.
     ''' </summary>
-    Public IsPresetMode As Boolean
+    Public IsPresetMode As String
     ''' <summary>
     ''' The report's background colour as chosen in the colour dialog and saved to the registry.
     ''' </summary>
