@@ -74,13 +74,10 @@ Public Class ChartCoreTests
         Assert.IsFalse(BaziChart.VerifyRegistrationKey("PC1234567890AB", "34567890"))
     End Sub
 
-    ' Needs the calendar database (CalvedorCld.mdb beside Calvedor.exe); inconclusive without it.
-    <Test, Category("NeedsDatabase")>
+    <Test>
     Public Sub KnownBirthGivesItsFourPillars()
-        Dim shipped As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(BirthData).Assembly.Location), "CalvedorCld.mdb")
-        Assume.That(IO.File.Exists(shipped), "the calendar database is not in the build")
-        DatabaseSetup.DatabasePath = IO.Path.Combine(CalendarOptions.string_9, "pbz1Cale1ndar1.mdb")
-        DatabaseSetup.DecompressFile(shipped, DatabaseSetup.DatabasePath)
+        CalendarOptions.string_9 = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "calvedor-chart")).FullName
+        DatabaseSetup.InitializeDatabase()
         BirthData.SolarYear = 1940 : BirthData.SolarMonth = 12 : BirthData.SolarDay = 19
         BirthData.BirthHour = 2 : BirthData.BirthMinute = 10
         BirthData.IsPlaceUnknown = True
