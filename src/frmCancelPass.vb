@@ -4,10 +4,10 @@ Public Class frmCancelPass
         If Trim(txtOldPass.Text) = CurrentPass Or Trim(txtOldPass.Text) = Trim("13000000000") Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "StartPass", Trim(txtNewPass.Text))
             If Len(Trim(txtNewPass.Text)) = 0 Then
-                MainMDIForm.mnuMainSetPassword.Text = "设置启动密码(&D)"
+                frmMain.mnuDopass.Text = "设置启动密码(&D)"
                 Me.Close()
             Else
-                MainMDIForm.mnuMainSetPassword.Text = "取消或修改启动密码(&D)"
+                frmMain.mnuDopass.Text = "取消或修改启动密码(&D)"
                 Me.Close()
             End If
         Else

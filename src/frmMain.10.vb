@@ -6,7 +6,7 @@ Partial Friend Class frmMain
     ''' and Minute. CellHeightD, OffsetX, OffsetY, MarginLeft and CellWidthD are not touched, so
     ''' they keep whatever the previous chart or PromptBirthDate left in them.
     ''' </summary>
-    Public Sub ApplyPresetChenGuofu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetChenGuofu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem46.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -29,7 +29,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetGuoMoruo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetGuoMoruo(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem47.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -48,7 +48,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetHeLong(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetHeLong(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -67,7 +67,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetChenYi(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetChenYi(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem49.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -86,7 +86,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetChenBoda(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetChenBoda(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem50.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -105,7 +105,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetZhuDe(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetZhuDe(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem51.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -124,7 +124,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetLiLianjie(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetLiLianjie(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem52.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -143,7 +143,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetLiAo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetLiAo(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem53.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -162,7 +162,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetLiDenghui(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetLiDenghui(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem54.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -181,7 +181,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetLianZhan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetLianZhan(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem55.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -200,7 +200,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetLiJiacheng(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetLiJiacheng(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem56.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -219,7 +219,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetReagan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetReagan(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem57.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -238,7 +238,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetKennedy(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetKennedy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem58.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -257,7 +257,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetBush(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetBush(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem59.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -276,7 +276,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetXiaoBush(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetXiaoBush(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_LittleBuShi.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -295,7 +295,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetHitler(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetHitler(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Hittle.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -314,7 +314,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetMaodun(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetMaodun(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_MaoDun.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -333,7 +333,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetQuQiubai(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetQuQiubai(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_QuQiuBai.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -357,7 +357,7 @@ Partial Friend Class frmMain
     ''' <summary>
     ''' Shares CellHeightA with ApplyPresetLiLianjie (1963); the other values differ.
     ''' </summary>
-    Public Sub ApplyPresetJordan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetJordan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_QiaoDan.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -380,7 +380,7 @@ Partial Friend Class frmMain
     ''' Same CellHeightA/B/C as ApplyPresetXiaoBush (1946, 7, 6); only Hour differs (20 here, 8
     ''' there).
     ''' </summary>
-    Public Sub ApplyPresetStallone(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetStallone(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_ShiTaiLong.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -399,7 +399,7 @@ Partial Friend Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub ApplyPresetMarilyn(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetMarilyn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_MarryLian.Click
         ' One of only two presets that set Gender2 to "女"; all the others use "男".
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
@@ -420,7 +420,7 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Public Sub ApplyPresetElizabethII(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ApplyPresetElizabethII(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_YiLiShaBai.Click
         ' Female preset, like ApplyPresetMarilyn.
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
@@ -449,15 +449,19 @@ Partial Friend Class frmMain
     End Sub
 
 
-    Public Sub OpenPrimaryWindow(ByVal sender As Object, ByVal e As EventArgs)
+    Public Sub OpenPrimaryWindow(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem222.Click
         ' The wait cursor covers only Show, which creates the default form instance on first
         ' access.
         Me.Cursor = Cursors.WaitCursor
-        My.Forms.frmPrimary.Show()
+        My.Forms.frmPaiBazi.Show()
         Me.Cursor = Cursors.Default
     End Sub
 
-    Public Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub OpenLiushijiazishu(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem202.Click
+        My.Forms.frmLiushijiazishu.Show()
+    End Sub
+
+    Public Sub ShowSettingsDialog(ByVal sender As Object, ByVal e As EventArgs) Handles MenuItem232.Click
         ' Modal: this call returns only after the settings dialog closes.
         My.Forms.frmSettings.ShowDialog()
     End Sub
@@ -476,7 +480,7 @@ Partial Friend Class frmMain
     ''' All nine Box handlers share this rule: Enter (code 13) clicks GetFourthButton, the same
     ''' button the options and birth-date prompts use to rebuild the chart.
     ''' </summary>
-    Private Sub HandleEnterKeyPressBox1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox6.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -489,7 +493,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox2(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox2(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox5.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -500,7 +504,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox3(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox3(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox4.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -511,7 +515,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox4(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox4(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox2.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -522,7 +526,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox5(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox5(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox3.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -533,7 +537,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox6(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox6(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles InputTextBox.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -544,7 +548,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox7(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox7(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -555,7 +559,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox8(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox8(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox0.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -566,7 +570,7 @@ Partial Friend Class frmMain
             e.Handled = True
         End If
     End Sub
-    Private Sub HandleEnterKeyPressBox9(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub HandleEnterKeyPressBox9(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox0.KeyPress
         Dim keyAscii As Short
         keyAscii = Asc(e.KeyChar)
         If keyAscii = 13 Then
@@ -578,7 +582,7 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Public Sub ComposeEmail(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ComposeEmail(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         CalendarOptions.ShellExecuteA(Me.Handle.ToInt32(), "Open", "mailto:", "", My.Application.Info.DirectoryPath, 1)
     End Sub
 
@@ -586,7 +590,7 @@ Partial Friend Class frmMain
     ''' Window title is "八字大运信息" when PengZuText has content, otherwise "新窗口"; an empty chart still
     ''' opens a window.
     ''' </summary>
-    Private Sub ShowHighlightedChartWindow(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowHighlightedChartWindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SecondButton.Click
         Dim frm As New frmNewWindow()
         If Len(BaziChart.PengZuText) <> 0 Then
             frm.Text = "八字大运信息"
@@ -682,8 +686,8 @@ Partial Friend Class frmMain
         frm.Editor.SelectionLength = 0
     End Sub
 
-    Public Sub ShowOptionsDialog3(ByVal sender As Object, ByVal e As System.EventArgs)
-        My.Forms.frmOptions.ShowDialog()
+    Public Sub ShowOptionsDialog3(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+        My.Forms.FavouredGodsForm.ShowDialog()
         ' ShowDialog blocks, so this reads the flag as the dialog left it. The chart is rebuilt
         ' only when ShowLunarDate is on.
         If BaziChart.ShowLunarDate = True Then
@@ -691,19 +695,19 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Public Sub ToggleStartupPassword(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub ToggleStartupPassword(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem242.Click
         ' Dispatch is by exact menu caption, including the "(&D)" mnemonic. Any other caption
         ' opens no dialog.
         If MenuItem242.Text = "设置启动密码(&D)" Then
-            My.Forms.frmSetPassword.ShowDialog()
+            My.Forms.frmSetPass.ShowDialog()
         ElseIf MenuItem242.Text = "取消或修改启动密码(&D)" Then
-            My.Forms.frmChangePassword.ShowDialog()
+            My.Forms.frmCancelPass.ShowDialog()
         End If
 
     End Sub
 
     Public Sub ShowHelpDialog2(ByVal sender As Object, ByVal e As System.EventArgs)
-        My.Forms.frmHelp.ShowDialog()
+        My.Forms.frmClientHelp.ShowDialog()
     End Sub
 
     ''' <summary>
@@ -719,7 +723,7 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Public Sub PromptBirthDate(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub PromptBirthDate(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
         Dim prompt As String
         Dim title As String
         Dim default_value As String
@@ -783,11 +787,11 @@ Partial Friend Class frmMain
         End If
     End Sub
 
-    Public Sub ShowAnalysisWindow(ByVal sender As Object, ByVal e As System.EventArgs)
-        My.Forms.frmAnalysis.Show()
+    Public Sub ShowAnalysisWindow(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem16.Click
+        My.Forms.frmSearch.Show()
     End Sub
 
-    Private Sub OpenHomepageFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenHomepageFromMenu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem302.Click
         CalendarOptions.ShellExecuteA(Me.Handle.ToInt32(), "open", "http://www.elravex.example", Nothing, Nothing, 0)
     End Sub
     ''' <summary>

@@ -80,7 +80,7 @@ Partial Friend Class frmMain
     ''' start of every print job, preview included. Otherwise a second print or preview would start
     ''' at the end of the text and show no content.
     ''' </summary>
-    Private Sub ResetPrintPosition(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub ResetPrintPosition(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument.BeginPrint
         _counter = 0
     End Sub
     ''' <summary>
@@ -89,7 +89,7 @@ Partial Friend Class frmMain
     ''' and another page is requested. This repeats until the returned index reaches TextLength.
     ''' With empty text, TextLength is 0, so exactly one page is produced.
     ''' </summary>
-    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub OnPrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument.PrintPage
         _counter = GetPrintControl.Print(_counter, GetPrintControl.TextLength, e)
         ' Compare against TextLength and not the previous _counter. Stopping early would drop the
         ' end of the text, and never stopping would print pages forever.
@@ -104,7 +104,7 @@ Partial Friend Class frmMain
     ''' Printing runs only when the dialog returns OK. Printer errors are shown in a message box
     ''' instead of ending the program.
     ''' </summary>
-    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ThirdButton.Click
         Try
             If GetPrintDialog.ShowDialog = DialogResult.OK Then
                 GetPrintDocument.Print()
@@ -119,7 +119,7 @@ Partial Friend Class frmMain
     ''' The dialog edits the document's current default page settings. They are written back only on
     ''' OK, so Cancel leaves the previous layout in force for printing and preview.
     ''' </summary>
-    Private Sub OnPageSetupClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPageSetupClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem3.Click
         With GetPageSetupDialog
             .Document = GetPrintDocument
             .PageSettings = GetPrintDocument.DefaultPageSettings
@@ -134,7 +134,7 @@ Partial Friend Class frmMain
     ''' The preview raises the same print events as real printing, so ResetPrintPosition and
     ''' OnPrintPage also lay out its pages.
     ''' </summary>
-    Private Sub OnPrintPreviewClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnPrintPreviewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Try
             Dim fmpv As New PrintPreviewDialog
             fmpv.Document = GetPrintDocument
@@ -151,25 +151,25 @@ Partial Friend Class frmMain
     ''' The OnSection handlers forward context menu clicks to the matching edit menu handlers. Each
     ''' passes that menu item as sender, so both menus share one implementation.
     ''' </summary>
-    Private Sub OnSection1Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection1Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem284.Click
         UndoEdit(MenuItem11, New System.EventArgs)
     End Sub
-    Private Sub OnSection2Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection2Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem285.Click
         CutSelection(MenuItem12, New System.EventArgs)
     End Sub
-    Private Sub OnSection3Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection3Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem286.Click
         CopySelection(MenuItem13, New System.EventArgs)
     End Sub
-    Private Sub OnSection4Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection4Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem287.Click
         PasteText(MenuItem14, New System.EventArgs)
     End Sub
-    Private Sub OnSection5Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection5Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem288.Click
         SelectAllText(MenuItem15, New System.EventArgs)
     End Sub
-    Private Sub OnSection6Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection6Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem289.Click
         ShowAnalysisWindow(MenuItem16, New System.EventArgs)
     End Sub
-    Private Sub OnSection7Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OnSection7Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem290.Click
         ChooseFont(MenuItem17, New System.EventArgs)
     End Sub
 
@@ -177,7 +177,7 @@ Partial Friend Class frmMain
     ''' Runs as the context menu opens, because the event carries CancelEventArgs. It enables cut
     ''' and copy only while text is selected.
     ''' </summary>
-    Private Sub UpdateEditMenuState(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub UpdateEditMenuState(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenu0.Opening
         If GetPrintControl.SelectedText = "" Then
             GetMenuItem285.Enabled = False
             GetMenuItem286.Enabled = False
@@ -200,7 +200,7 @@ Partial Friend Class frmMain
     ''' Nothing changes if the dialog is cancelled. On OK, the colour is applied to the text
     ''' control, kept in CalendarOptions and saved for the next run.
     ''' </summary>
-    Private Sub ChooseBackColor(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ChooseBackColor(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem18.Click
         Dim fmcr As New ColorDialog
         If fmcr.ShowDialog = DialogResult.OK Then
             GetPrintControl.BackColor = fmcr.Color
@@ -222,70 +222,70 @@ Partial Friend Class frmMain
     ''' passed exactly as written, mixed case included. The ID, not the title, is the only value
     ''' that differs between Wangfengyi25 and Wangfengyi26.
     ''' </summary>
-    Private Sub OpenYixingchsh(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYixingchsh(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot14.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "一行禅师天元赋注解"
         book_ID = "yixingchsh"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenQiongtbj(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenQiongtbj(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot15.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "穷通宝鉴"
         book_ID = "Qiongtbj"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot17.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷一"
         book_ID = "yuanhzp1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp2(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot18.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷二"
         book_ID = "yuanhzp2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp3(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot19.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷三"
         book_ID = "yuanhzp3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp4(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp4(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot20.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷四"
         book_ID = "yuanhzp4"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp5(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp5(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot21.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷五"
         book_ID = "yuanhzp5"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenYuanhzp6(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenYuanhzp6(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot22.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "渊海子平卷六"
         book_ID = "yuanhzp6"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDitiansui1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDitiansui1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot24.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "滴天髓 通神论一"
         book_ID = "ditiansui1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDitiansui2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDitiansui2(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot25.Click
         Dim book_name As String
         Dim book_ID As String
         ' The trailing space is part of the title passed on.
@@ -293,273 +293,273 @@ Partial Friend Class frmMain
         book_ID = "ditiansui2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDitiansui3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDitiansui3(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot26.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "滴天髓 六亲论一"
         book_ID = "ditiansui3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDitiansui4(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDitiansui4(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot27.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "滴天髓 六亲论二"
         book_ID = "ditiansui4"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenQianlmg1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenQianlmg1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot29.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "千里命稿 上篇"
         book_ID = "Qianlmg1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenQianlmg2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenQianlmg2(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot30.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "千里命稿 中篇"
         book_ID = "Qianlmg2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenQianlmg3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenQianlmg3(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot31.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "千里命稿 下篇"
         book_ID = "Qianlmg3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenZipzhqpzh1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenZipzhqpzh1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot33.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "子平真诠评注 上篇"
         book_ID = "zipzhqpzh1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenZipzhqpzh2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenZipzhqpzh2(ByVal sender As Object, ByVal e As System.EventArgs) Handles zipzhqpzh2ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "子平真诠评注 中篇"
         book_ID = "zipzhqpzh2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenZipzhqpzh3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenZipzhqpzh3(ByVal sender As Object, ByVal e As System.EventArgs) Handles zipzhqpzh3ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "子平真诠评注 下篇"
         book_ID = "zipzhqpzh3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDuanyjj(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDuanyjj(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem172.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "断验集锦"
         book_ID = "Duanyjj"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth1(ByVal sender As Object, ByVal e As System.EventArgs) Handles Sanmth1ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷一"
         book_ID = "Sanmth1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Sanmth2ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷二"
         book_ID = "Sanmth2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth3(ByVal sender As Object, ByVal e As System.EventArgs) Handles Sanmth3ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷三"
         book_ID = "Sanmth3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth4(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth4(ByVal sender As Object, ByVal e As System.EventArgs) Handles Sanmth4ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷四"
         book_ID = "Sanmth4"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth5(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth5(ByVal sender As Object, ByVal e As System.EventArgs) Handles Sanmth5ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷五"
         book_ID = "Sanmth5"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth6(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth6(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem102.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷六"
         book_ID = "Sanmth6"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth7(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth7(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem112.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷七"
         book_ID = "Sanmth7"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth8(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth8(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem122.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷八"
         book_ID = "Sanmth8"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth9(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth9(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem132.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷九"
         book_ID = "Sanmth9"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth10(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth10(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem142.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷十"
         book_ID = "Sanmth10"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth11(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth11(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem152.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷十一"
         book_ID = "Sanmth11"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenSanmth12(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenSanmth12(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem162.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "三命通会 卷十二"
         book_ID = "Sanmth12"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenDizhizongbiao(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenDizhizongbiao(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem03.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "地支总表"
         book_ID = "dizhizongbiao"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWuxingzongbiao(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWuxingzongbiao(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem04.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "五行总表"
         book_ID = "wuxingzongbiao"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenChuangyy(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenChuangyy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem05.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "串宫压运推导诀"
         book_ID = "Chuangyy"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi1(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem09.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "王凤仪言行录（序）"
         book_ID = "Wangfengyi1"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi2(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi2ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第一章 童年"
         book_ID = "Wangfengyi2"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi3(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi3(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi3ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第二章 佣工"
         book_ID = "Wangfengyi3"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi4(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi4(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi4ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第三章 实行"
         book_ID = "Wangfengyi4"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi5(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi5(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi5ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第四章 明道"
         book_ID = "Wangfengyi5"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi6(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi6(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi6ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第五章 讲病齐家"
         book_ID = "Wangfengyi6"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi7(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi7(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi7ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第六章 守墓"
         book_ID = "Wangfengyi7"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi8(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi8(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi8ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第七章 度世化人"
         book_ID = "Wangfengyi8"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi9(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi9(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi9ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第八章 倡办女学"
         book_ID = "Wangfengyi9"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi10(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi10(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi10ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第九章 兴学受挫"
         book_ID = "Wangfengyi10"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi11(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi11(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi11ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十章 讲病兴学"
         book_ID = "Wangfengyi11"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi12(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi12(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi12ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十一章 吉林省兴学"
         book_ID = "Wangfengyi12"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi13(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi13(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi13ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十二章 黑龙江省兴学"
         book_ID = "Wangfengyi13"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi14(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi14(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi14ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十三章 兴学大会"
         book_ID = "Wangfengyi14"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi15(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi15(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi15ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         ' The opening parenthesis at the end is part of the title passed on.
@@ -567,70 +567,70 @@ Partial Friend Class frmMain
         book_ID = "Wangfengyi15"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi16(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi16(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi16ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十五章 贮金立业"
         book_ID = "Wangfengyi16"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi17(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi17(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi17ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十六章 家庭教育研究大会"
         book_ID = "Wangfengyi17"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi18(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi18(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi18ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十七章 崇俭结婚"
         book_ID = "Wangfengyi18"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi19(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi19(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi19ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十八章 北平万国道德总会"
         book_ID = "Wangfengyi19"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi20(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi20(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi20ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第十九章 教人行道"
         book_ID = "Wangfengyi20"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi21(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi21(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi21ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第二十章 东北立会"
         book_ID = "Wangfengyi21"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi22(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi22(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi22ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第二十一章 游行讲道"
         book_ID = "Wangfengyi22"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi23(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi23(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi23ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第二十二章 高级班"
         book_ID = "Wangfengyi23"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi24(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi24(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi24ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "第二十三章 圣者仪范"
         book_ID = "Wangfengyi24"
         LunarCalendarCalculator.ShowTextbookContent(book_name, book_ID)
     End Sub
-    Private Sub OpenWangfengyi25(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi25(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi25ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "王凤仪嘉言录"
@@ -640,7 +640,7 @@ Partial Friend Class frmMain
     ''' <summary>
     ''' This shares its title with Wangfengyi25; only book_ID tells the two apart.
     ''' </summary>
-    Private Sub OpenWangfengyi26(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenWangfengyi26(ByVal sender As Object, ByVal e As System.EventArgs) Handles Wangfengyi26ToolStripMenuItem.Click
         Dim book_name As String
         Dim book_ID As String
         book_name = "王凤仪嘉言录"

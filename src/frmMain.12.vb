@@ -9,7 +9,7 @@ Partial Friend Class frmMain
     ''' Renames the selected group or record, together with its record files on disk. A duplicate
     ''' name aborts without any change.
     ''' </summary>
-    Private Sub mnuRightClickMulu_Rename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRightClickMulu_Rename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem294.Click
         Dim str As String
         Dim ls_era As String
         Dim i, j, k, m As Integer
@@ -33,7 +33,7 @@ Partial Friend Class frmMain
                 j = GetTreeView.SelectedNode.Index
             End If
 
-            frmNameRoot.ShowDialog()
+            frmRenameJiedian.ShowDialog()
             If Not (BaziChart.HeaderText = "") And BaziChart.PageIndex = 1 Then
                 If GetTreeView.SelectedNode.Level <> 0 Then '子节点中重命名
                     ' Slot 0 holds the group name, so the group's records sit in slots 1 to
@@ -100,7 +100,7 @@ aa:
     ''' <summary>
     ''' Appends a new group. The name is rejected if it equals an existing group name.
     ''' </summary>
-    Private Sub mnuRightClickMulu_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRightClickMulu_Add_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem295.Click
         Dim i As Integer
         frmaddNode.ShowDialog()
         If Not (BaziChart.ReportTitle = "") And BaziChart.RowCount = 1 Then
@@ -128,7 +128,7 @@ terminate:
     ''' A record selection is moved up to its group, so the count always covers a whole group,
     ''' descendants included.
     ''' </summary>
-    Private Sub mnuRightClick_GetCount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRightClick_GetCount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem296.Click
         If GetTreeView.SelectedNode.Level <> 0 Then
             GetTreeView.SelectedNode = GetTreeView.SelectedNode.Parent
         End If
@@ -139,7 +139,7 @@ terminate:
     ''' <summary>
     ''' Groups have no file, so selecting one loads nothing.
     ''' </summary>
-    Private Sub mnuRightClickRtf_preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRightClickRtf_preview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView.AfterSelect
         Dim rtfMingming As String = ""
         Try
             rtfMingming = BaziChart.PrefixText & GetTreeView.SelectedNode.FullPath & ".rtf"
@@ -156,7 +156,7 @@ terminate:
         End If
     End Sub
 
-    Private Sub mnuRightClick_LoadFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRightClick_LoadFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem292.Click
         '加载文件内容到编辑框
         Dim rtfMingming As String = ""
         Try
@@ -177,9 +177,67 @@ terminate:
     End Sub
 
     ''' <summary>
+    ''' Saves the report as a record named after the name box, in the selected group (or the group
+    ''' of the selected record), where the load handlers look for it. A record of the same name is
+    ''' overwritten.
+    ''' </summary>
+    Private Sub mnuRightClick_SaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem291.Click
+        Dim j, k As Integer
+        Dim rootNode As TreeNode = GetTreeView.SelectedNode
+        Dim strName As String = Trim(GetInputTextBox.Text)
+        If rootNode Is Nothing Or strName = "" Then
+            MessageBox.Show("请先选中一个目录，并在姓名框里输入客户名，再保存。")
+            Exit Sub
+        End If
+        If rootNode.Level <> 0 Then rootNode = rootNode.Parent
+        j = rootNode.Index
+        Try
+            GetPrintControl.SaveFile(BaziChart.PrefixText & rootNode.Text & "." & strName & ".rtf", RichTextBoxStreamType.RichText)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+            Exit Sub
+        End Try
+        For k = 1 To _pageLengths(j) - 1
+            If _pageBuffer(j, k, 1) = strName Then Exit Sub
+        Next
+        ' A new record takes the next slot of its group row, as assigntotv lays them out.
+        _pageBuffer(j, k, 1) = strName
+        _pageLengths(j) = k + 1
+        rootNode.Nodes.Add(New TreeNode(strName))
+        SaveMuluList()
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the selected record and its file. Groups are not deleted.
+    ''' </summary>
+    Private Sub mnuRightClick_DeleteFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem293.Click
+        Dim j, k As Integer
+        If GetTreeView.SelectedNode Is Nothing OrElse GetTreeView.SelectedNode.Level = 0 Then
+            MessageBox.Show("请选中目录里的相应记录，再删除。")
+            Exit Sub
+        End If
+        If MessageBox.Show("您要删除‘" & GetTreeView.SelectedNode.Text & "’吗？", "确定删除", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then Exit Sub
+        Try
+            My.Computer.FileSystem.DeleteFile(BaziChart.PrefixText & GetTreeView.SelectedNode.FullPath & ".rtf")
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        End Try
+        ' The later records of the group move up one slot, as the tree's own nodes do.
+        j = GetTreeView.SelectedNode.Parent.Index
+        For k = GetTreeView.SelectedNode.Index + 1 To _pageLengths(j) - 2
+            _pageBuffer(j, k, 1) = _pageBuffer(j, k + 1, 1)
+        Next
+        _pageLengths(j) = _pageLengths(j) - 1
+        GetTreeView.SelectedNode.Remove()
+        SaveMuluList()
+    End Sub
+
+    ''' <summary>
     ''' Writes the tree list to SuffixText in the format that readtextfile parses.
     ''' </summary>
     Private Sub SaveMuluList()
+        ' savetreeview appends to _cachedInput, so each save starts it empty.
+        _cachedInput = ""
         savetreeview(Me.GetTreeView)
 
         If System.IO.File.Exists(BaziChart.SuffixText) Then

@@ -44,7 +44,7 @@ Partial Class frmMain
     ''' stored and default values can mix.
     ''' </summary>
     Private Sub LoadWindowBounds()
-        Dim key As String = "HKEY_CURRENT_USER\Software\ExampleSoft .net\CalveDor221"
+        Dim key As String = "HKEY_CURRENT_USER\Software\renvario .net\CalveDor221"
         If AppInstances.GetAppHost().Registry.GetValue(key, "MainLeft", Nothing) Is Nothing Then
             Me.Left = 40
         Else

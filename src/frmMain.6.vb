@@ -10,7 +10,7 @@ Imports Microsoft.VisualBasic.Logging
 Partial Friend Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Public Sub PaintDashedBorder(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Sub PaintDashedBorder(ByVal sender As Object, ByVal e As System.EventArgs) Handles FourthButton.Click
         BaziChart.IsPrinting = False
         Me.Cursor = Cursors.WaitCursor
 
@@ -61,6 +61,36 @@ Partial Friend Class frmMain
 
         End If
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Reads the input panel into the fields the presets set, then builds the chart; BuildChart
+    ''' itself reads the name, the place and the flowing year. A year outside the list or a date
+    ''' or time that does not exist stops with frmPaiBazi's message and sets _configShort0, so the
+    ''' caller skips the report save.
+    ''' </summary>
+    Private Sub cmdRefreshPaibazi_Click()
+        _configShort0 = 0
+        If GetSecondRadioButton.Checked Then BaziChart.Gender2 = "男" Else BaziChart.Gender2 = "女"
+        If GetThirdRadioButton.Checked Then BaziChart.TopPaddingText = "阳" Else BaziChart.TopPaddingText = "阴"
+        If GetOptionCheckBox.Checked Then BaziChart.BottomPaddingText = "是" Else BaziChart.BottomPaddingText = "否"
+        If Not Short.TryParse(GetComboBox6.Text, BaziChart.CellHeightA) OrElse BaziChart.CellHeightA < 1882 OrElse BaziChart.CellHeightA > 2060 Then
+            MsgBox("年必须是1882至2060之间", 0, "年不对")
+            _configShort0 = 1
+            Exit Sub
+        End If
+        Try
+            BaziChart.CellHeightB = CShort(GetComboBox5.Text)
+            BaziChart.CellHeightC = CShort(GetComboBox4.Text)
+            BirthData.BirthHour = CShort(GetComboBox2.Text)
+            BirthData.BirthMinute = CShort(GetComboBox3.Text)
+            Dim checkDate As New DateTime(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC, BirthData.BirthHour, BirthData.BirthMinute, 0)
+        Catch
+            MessageBox.Show("日期不对，请重新输入。")
+            _configShort0 = 1
+            Exit Sub
+        End Try
+        Call BuildChart()
     End Sub
 
 

@@ -75,12 +75,54 @@ Partial Friend Class frmMain
 
 
     ''' <summary>
-    ''' The working file is cleaned up last, after the window bounds are saved and method_321 has
-    ''' run.
+    ''' Start-up: the calendar database, the start-up password, the program's folders, the saved
+    ''' window, the input lists, the saved back colour, header and footer and records tree, the
+    ''' registration, and the first chart. A refused password ends the program here.
+    ''' </summary>
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Dim keyName As String = "HKEY_CURRENT_USER\Software\renvario .net\CalveDor221"
+        DatabaseSetup.InitializeDatabase()
+        If CStr(My.Computer.Registry.GetValue(keyName, "StartPass", "")) <> "" Then
+            mnuDopass.Text = "取消或修改启动密码(&D)"
+            frmLogin.ShowDialog()
+            If Not BaziChart.ShowZodiac Then End
+        End If
+        ' The settings read on each build fall back to their defaults only when the key exists.
+        My.Computer.Registry.CurrentUser.CreateSubKey("Software\renvario .net\CalveDor221")
+        ' EmptyText is the help folder; records are PrefixText & "group.record.rtf", listed in SuffixText.
+        BaziChart.EmptyText = AppInstances.GetMainForm().Info.DirectoryPath
+        BaziChart.PrefixText = BaziChart.EmptyText & "\Mulu\"
+        BaziChart.SuffixText = BaziChart.EmptyText & "\Mulu.txt"
+        LoadWindowBounds()
+        LoadUserName()
+        PopulateDateAndRegionItems()
+        If Not My.Computer.Registry.GetValue(keyName, "BackColor_R", Nothing) Is Nothing Then
+            CalendarOptions.R = CInt(My.Computer.Registry.GetValue(keyName, "BackColor_R", Nothing))
+            CalendarOptions.G = CInt(My.Computer.Registry.GetValue(keyName, "BackColor_G", Nothing))
+            CalendarOptions.B = CInt(My.Computer.Registry.GetValue(keyName, "BackColor_B", Nothing))
+            GetPrintControl.BackColor = Color.FromArgb(CalendarOptions.R, CalendarOptions.G, CalendarOptions.B)
+        End If
+        BaziChart.m_frmPersonalInfo()
+        ' On the first run the Designer's groups become the saved list.
+        System.IO.Directory.CreateDirectory(BaziChart.PrefixText)
+        GetTreeView.PathSeparator = "."
+        If Not System.IO.File.Exists(BaziChart.SuffixText) Then SaveMuluList()
+        assignrtfmingming()
+        assigntotv()
+        ' The machine code and the key 注册 stored sit with the owner's name that frmAboutBox reads.
+        CalendarOptions.IsRegistered = BaziChart.VerifyRegistrationKey(CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "PCNB", "0")), CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "RegKey", "")))
+        DisableControlsIfLocked()
+        RefreshSelectionButtons()
+        LoadPresetLeiFeng()
+    End Sub
+
+    ''' <summary>
+    ''' The working file is cleaned up last, after the window bounds and the records tree list are
+    ''' saved.
     ''' </summary>
     Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         SaveWindowBounds()
-        method_321()
+        SaveMuluList()
         CleanupLockFile()
     End Sub
 
@@ -88,7 +130,7 @@ Partial Friend Class frmMain
     ''' Close raises FormClosed, whose handler again saves the bounds and cleans up. On this path
     ''' both steps therefore run twice before End.
     ''' </summary>
-    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitApplication(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrimaryButton.Click
 
         SaveWindowBounds()
         CleanupLockFile()
@@ -97,7 +139,7 @@ Partial Friend Class frmMain
         Me.Close()
         End
     End Sub
-    Sub OnExitClicked(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub OnExitClicked(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
         ' ExitApplication ignores its sender, so the button passed here only fills the parameter.
         ExitApplication(GetPrimaryButton, New System.EventArgs())
     End Sub
@@ -196,7 +238,7 @@ Partial Friend Class frmMain
     ''' <summary>
     ''' Loads a fixed sample chart: sets the stored fields, then builds it.
     ''' </summary>
-    Sub ResetToDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub ResetToDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
 
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
@@ -230,14 +272,14 @@ Partial Friend Class frmMain
         ' The My.Forms default instance is reused on every call, and ShowDialog blocks until it
         ' closes. A form shown this way is not disposed on close, so its fields carry over to the
         ' next opening.
-        My.Forms.FrmSetup.ShowDialog()
+        My.Forms.frmSettings.ShowDialog()
     End Sub
 
 
     ''' <summary>
     ''' Each call creates a separate, non-modal window. Earlier windows stay open.
     ''' </summary>
-    Sub OpenNewWindow(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Sub OpenNewWindow(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem192.Click
 
         Dim frm As New frmNewWindow
         ' Falls back to a default title only when the new form has none of its own.
@@ -253,7 +295,7 @@ Partial Friend Class frmMain
     ''' ShowTextbookContent. The key is not derived from the title, so changing one never changes
     ''' the other.
     ''' </summary>
-    Sub ShowXinmingge(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXinmingge(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Xinming.Click
         Dim title As String
         Dim contentName As String
         title = "心命歌"
@@ -265,28 +307,28 @@ Partial Friend Class frmMain
         My.Forms.FrmDwtAlcx.ShowDialog()
 
     End Sub
-    Sub ShowDizigui(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDizigui(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Dizigui.Click
         Dim title As String
         Dim contentName As String
         title = "弟子规"
         contentName = "Dizigui"
         LunarCalendarCalculator.ShowTextbookContent(title, contentName)
     End Sub
-    Sub ShowTaishangGanying(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTaishangGanying(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_TaishangGYP.Click
         Dim title As String
         Dim contentName As String
         title = "太上感应篇"
         contentName = "TaishangGYP"
         LunarCalendarCalculator.ShowTextbookContent(title, contentName)
     End Sub
-    Sub ShowLiaofanSixun(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowLiaofanSixun(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem07.Click
         Dim title As String
         Dim contentName As String
         title = "了凡四训"
         contentName = "liaofansixun"
         LunarCalendarCalculator.ShowTextbookContent(title, contentName)
     End Sub
-    Sub ShowSanshiYinguoJing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowSanshiYinguoJing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Sanshiyinguo.Click
         Dim title As String
         Dim contentName As String
         title = "三世因果经"
@@ -294,7 +336,7 @@ Partial Friend Class frmMain
         LunarCalendarCalculator.ShowTextbookContent(title, contentName)
     End Sub
 
-    Sub ShowSoftwareProtectionRules(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowSoftwareProtectionRules(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem312.Click
         Dim title As String
         Dim contentName As String
         title = "计算机软件保护条例"
@@ -305,194 +347,194 @@ Partial Friend Class frmMain
     ''' <summary>
     ''' The same pattern with literal arguments: title first, content key second.
     ''' </summary>
-    Sub ShowWuxingShengKe(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWuxingShengKe(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_wuxingshengke.Click
 
         LunarCalendarCalculator.ShowTextbookContent("五行生克", "wuxingshk")
     End Sub
 
-    Sub ShowWuxingZhiXing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWuxingZhiXing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_wuxingzhixing.Click
         LunarCalendarCalculator.ShowTextbookContent("五行之性", "wuxingzhix")
     End Sub
 
-    Sub ShowTianganDizhi(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianganDizhi(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tiangandizhi.Click
         LunarCalendarCalculator.ShowTextbookContent("天干地支", "tiangandizhi")
     End Sub
 
-    Sub ShowJiaziNayin(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJiaziNayin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_jiazinayin.Click
         LunarCalendarCalculator.ShowTextbookContent("甲子纳音", "jiazinayin")
     End Sub
 
-    Sub ShowYearPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYearPillar(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_painianzhu.Click
         LunarCalendarCalculator.ShowTextbookContent("排年柱", "painianzhu")
     End Sub
 
-    Sub ShowMonthPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowMonthPillar(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_paiyuezhu.Click
         LunarCalendarCalculator.ShowTextbookContent("排月柱", "paiyuezhu")
     End Sub
 
-    Sub ShowDayPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDayPillar(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_pairizhu.Click
         LunarCalendarCalculator.ShowTextbookContent("排日柱", "pairizhu")
     End Sub
 
-    Sub ShowHourPillar(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowHourPillar(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_paishizhu.Click
         LunarCalendarCalculator.ShowTextbookContent("排时柱", "paishizhu")
     End Sub
 
-    Sub ShowTianyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianyuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianyuan.Click
         LunarCalendarCalculator.ShowTextbookContent("天元", "tianyuan")
     End Sub
 
-    Sub ShowDiyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDiyuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_diyuan.Click
         LunarCalendarCalculator.ShowTextbookContent("地元", "diyuan")
     End Sub
 
-    Sub ShowRenyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowRenyuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_renyuan.Click
         LunarCalendarCalculator.ShowTextbookContent("人元", "renyuan")
     End Sub
 
-    Sub ShowDayStemStrength(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDayStemStrength(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_riganwangshuai.Click
         LunarCalendarCalculator.ShowTextbookContent("日干旺衰", "riganwsh")
     End Sub
 
-    Sub ShowUseGodAndTaboo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowUseGodAndTaboo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_yongshenxiji.Click
         LunarCalendarCalculator.ShowTextbookContent("用神喜忌", "yongshenxiji")
     End Sub
 
-    Sub ShowTaiyuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTaiyuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_taiyuan.Click
         LunarCalendarCalculator.ShowTextbookContent("胎元", "taiyuan")
     End Sub
 
-    Sub ShowMinggong(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowMinggong(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_minggong.Click
         LunarCalendarCalculator.ShowTextbookContent("命宫", "minggong")
     End Sub
 
-    Sub ShowDecadeFortunes(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDecadeFortunes(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_paidayun.Click
         LunarCalendarCalculator.ShowTextbookContent("排大运", "paidayun")
     End Sub
 
-    Sub ShowTianyiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianyiNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianyiguiren.Click
         LunarCalendarCalculator.ShowTextbookContent("天乙贵人", "tianyig")
     End Sub
 
-    Sub ShowTaijiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTaijiNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_taijiguiren.Click
         LunarCalendarCalculator.ShowTextbookContent("太极贵人", "taijig")
     End Sub
 
-    Sub ShowTiandeYuedeNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTiandeYuedeNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianyuede.Click
         LunarCalendarCalculator.ShowTextbookContent("天德月德贵人", "tianyuedeg")
     End Sub
 
-    Sub ShowSanqiNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowSanqiNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_sanqi.Click
         LunarCalendarCalculator.ShowTextbookContent("三奇贵人", "sanqig")
     End Sub
 
-    Sub ShowWenchangNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWenchangNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_wenchang.Click
         LunarCalendarCalculator.ShowTextbookContent("文昌贵人", "wenchangg")
     End Sub
 
-    Sub ShowKuigangNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowKuigangNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_kuigang.Click
         LunarCalendarCalculator.ShowTextbookContent("魁罡贵人", "kuigangg")
     End Sub
 
-    Sub ShowGuoyinNoble(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowGuoyinNoble(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_guoyin.Click
         LunarCalendarCalculator.ShowTextbookContent("国印贵人", "guoying")
     End Sub
-    Sub ShowXuetangCiguan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXuetangCiguan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_xuetangciguan.Click
         LunarCalendarCalculator.ShowTextbookContent("学堂词馆", "xuetangcg")
     End Sub
 
-    Sub ShowYiMa(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYiMa(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_yima.Click
         LunarCalendarCalculator.ShowTextbookContent("驿马", "yinma")
     End Sub
 
-    Sub ShowHuaGai(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowHuaGai(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_huagai.Click
         LunarCalendarCalculator.ShowTextbookContent("华盖", "huagai")
     End Sub
 
-    Sub ShowJiangXing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJiangXing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_jiangxing.Click
         LunarCalendarCalculator.ShowTextbookContent("将星", "jiangxing")
     End Sub
 
-    Sub ShowJinYu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJinYu(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_jinyu.Click
         LunarCalendarCalculator.ShowTextbookContent("金舆", "jinyu")
     End Sub
 
-    Sub ShowJinShen(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJinShen(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_jinshen.Click
         LunarCalendarCalculator.ShowTextbookContent("金神", "jinshen")
     End Sub
 
-    Sub ShowTianYi(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianYi(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianyi.Click
         LunarCalendarCalculator.ShowTextbookContent("天医", "tianyi")
     End Sub
 
-    Sub ShowLuShen(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowLuShen(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_lushen.Click
         LunarCalendarCalculator.ShowTextbookContent("禄神", "lushen")
     End Sub
 
-    Sub ShowGongLu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowGongLu(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_gonglu.Click
         LunarCalendarCalculator.ShowTextbookContent("拱禄", "gonglu")
     End Sub
 
-    Sub ShowTianShe(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianShe(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianshe.Click
         LunarCalendarCalculator.ShowTextbookContent("天赦", "tianshe")
     End Sub
 
-    Sub ShowTianLuoDiWang(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianLuoDiWang(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_tianluodiwang.Click
         LunarCalendarCalculator.ShowTextbookContent("天罗地网", "tianluodw")
     End Sub
 
-    Sub ShowYangRen(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYangRen(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_yangren.Click
         LunarCalendarCalculator.ShowTextbookContent("羊刃", "yangren")
     End Sub
 
-    Sub ShowWangShen(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWangShen(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_wangshen.Click
         LunarCalendarCalculator.ShowTextbookContent("亡神", "wangshen")
     End Sub
 
-    Sub ShowJieSha(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJieSha(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_jiesha.Click
         LunarCalendarCalculator.ShowTextbookContent("劫煞", "jiesha")
     End Sub
 
-    Sub ShowZaiSha(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowZaiSha(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_zaisha.Click
         LunarCalendarCalculator.ShowTextbookContent("灾煞", "zaisha")
     End Sub
-    Sub ShowGouJiaoSha(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowGouJiaoSha(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_goujiaosha.Click
         LunarCalendarCalculator.ShowTextbookContent("勾绞煞", "goujiaosha")
     End Sub
 
-    Sub ShowGuChengGuaSu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowGuChengGuaSu(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_guchenguaxiu.Click
         LunarCalendarCalculator.ShowTextbookContent("孤辰寡宿", "guchengx")
     End Sub
 
-    Sub ShowYuanChen(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYuanChen(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_yuanchen.Click
         LunarCalendarCalculator.ShowTextbookContent("元辰", "yuanchen")
     End Sub
 
-    Sub ShowKongWang(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowKongWang(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_kongwang.Click
         LunarCalendarCalculator.ShowTextbookContent("空亡", "kongwang")
     End Sub
 
-    Sub ShowShiEDaBai(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowShiEDaBai(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_shierdabai.Click
         LunarCalendarCalculator.ShowTextbookContent("十恶大败", "shiedb")
     End Sub
 
-    Sub ShowXianChi(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXianChi(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_xianchi.Click
         LunarCalendarCalculator.ShowTextbookContent("咸池", "xianchi")
     End Sub
 
-    Sub ShowGuLuanSha(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowGuLuanSha(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_guluansha.Click
         LunarCalendarCalculator.ShowTextbookContent("孤鸾煞", "guluansh")
     End Sub
 
-    Sub ShowYinYangChaCuo(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYinYangChaCuo(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_yinyangchacuo.Click
         LunarCalendarCalculator.ShowTextbookContent("阴阳差错", "yinyangchc")
     End Sub
 
-    Sub ShowSiFei(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowSiFei(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_sifei.Click
         LunarCalendarCalculator.ShowTextbookContent("四废", "sifei")
     End Sub
 
-    Sub ShowPiMa(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowPiMa(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_pima.Click
         LunarCalendarCalculator.ShowTextbookContent("披麻、吊客、丧门", "pima")
     End Sub
 
@@ -503,136 +545,136 @@ Partial Friend Class frmMain
         LunarCalendarCalculator.ShowTextbookContent("反吟伏吟", "fanyinfuyin")
     End Sub
 
-    Sub ShowHongLuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowHongLuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_hongluan.Click
         LunarCalendarCalculator.ShowTextbookContent("红鸾、天喜", "hongluan")
     End Sub
 
-    Sub ShowLiushijiaziGanZhi(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowLiushijiaziGanZhi(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_LiushijiaziGZ.Click
         LunarCalendarCalculator.ShowTextbookContent("六十日甲子干支信息", "LiushijiaziGZ")
     End Sub
 
-    Sub ShowShishenTexing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowShishenTexing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_ShishenTexing.Click
         LunarCalendarCalculator.ShowTextbookContent("十神特性诀", "Shishentexing")
     End Sub
 
-    Sub ShowShishenUsage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowShishenUsage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_ShishenYF.Click
         LunarCalendarCalculator.ShowTextbookContent("十神用法", "ShishenYF")
     End Sub
 
-    Sub ShowLiushiriUsage(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowLiushiriUsage(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Liushiri.Click
         LunarCalendarCalculator.ShowTextbookContent("六十日用法诗诀", "Liushiri")
     End Sub
 
-    Sub ShowShishenEssay(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowShishenEssay(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Shishenzhuanlun.Click
         LunarCalendarCalculator.ShowTextbookContent("十神专论", "Shishenzhuanlun")
     End Sub
 
-    Sub ShowMinggongForecast(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowMinggongForecast(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_YuceMinggong.Click
         LunarCalendarCalculator.ShowTextbookContent("预测命宫诗诀", "YuceMinggong")
 
     End Sub
 
-    Sub ShowBaizhangKejiaSong(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowBaizhangKejiaSong(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot4.Click
         LunarCalendarCalculator.ShowTextbookContent("百章论科甲歌", "baizhanglkjg")
     End Sub
 
-    Sub ShowBiyuanFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowBiyuanFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryFourteen.Click
         LunarCalendarCalculator.ShowTextbookContent("碧渊赋", "biyuanfu")
     End Sub
 
-    Sub ShowDitiansui(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowDitiansui(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryOne.Click
         LunarCalendarCalculator.ShowTextbookContent("滴天髓", "ditiansui")
     End Sub
 
-    Sub ShowJieqiDuan(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJieqiDuan(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryFifteen.Click
         LunarCalendarCalculator.ShowTextbookContent("节气断", "jieqiduan")
     End Sub
 
-    Sub ShowJinyuFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJinyuFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntrySixteen.Click
         LunarCalendarCalculator.ShowTextbookContent("金玉赋", "jinyufu")
     End Sub
 
-    Sub ShowJishanPian(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowJishanPian(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryEleven.Click
         LunarCalendarCalculator.ShowTextbookContent("善继篇", "jishanpian")
     End Sub
 
-    Sub ShowLuoyiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowLuoyiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyFive.Click
         LunarCalendarCalculator.ShowTextbookContent("络绎赋", "luoyifu")
     End Sub
 
-    Sub ShowMingtongFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowMingtongFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntrySeventeen.Click
         LunarCalendarCalculator.ShowTextbookContent("明通赋", "mingtongfu")
     End Sub
 
-    Sub ShowNvmingJingweiPian(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowNvmingJingweiPian(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot6.Click
         LunarCalendarCalculator.ShowTextbookContent("女命泾渭篇", "nvmingjwp")
     End Sub
 
-    Sub ShowRenjianLun(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowRenjianLun(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryThirtyOne.Click
         LunarCalendarCalculator.ShowTextbookContent("人鉴论", "renjianlun")
     End Sub
 
-    Sub ShowSanmingZhimiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowSanmingZhimiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyNine.Click
         LunarCalendarCalculator.ShowTextbookContent("三命指谜赋", "sanmingzhmf")
     End Sub
 
-    Sub ShowTianyuanFuAnnotation(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianyuanFuAnnotation(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentySeven.Click
         LunarCalendarCalculator.ShowTextbookContent("天元赋注解", "tianyuanfuzhujie")
     End Sub
 
-    Sub ShowTianyuanYiZiGe(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowTianyuanYiZiGe(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItemSlot5.Click
         LunarCalendarCalculator.ShowTextbookContent("天元一字歌", "tianyuanyizige")
     End Sub
 
-    Sub ShowWanjinFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWanjinFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryEighteen.Click
         LunarCalendarCalculator.ShowTextbookContent("万金赋", "wanjinfu")
     End Sub
 
-    Sub ShowWuxingShengKeFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWuxingShengKeFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyEight.Click
         LunarCalendarCalculator.ShowTextbookContent("五行生克赋", "wuxingshkufu")
     End Sub
 
-    Sub ShowWuxingYuanliXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowWuxingYuanliXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryThirty.Click
         LunarCalendarCalculator.ShowTextbookContent("五行原理消息赋", "wuxingylxxf")
     End Sub
 
-    Sub ShowXiangLunWuxing(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXiangLunWuxing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_xianglunwuxing.Click
         LunarCalendarCalculator.ShowTextbookContent("详论五行", "xianglunwuxing")
     End Sub
 
-    Sub ShowXiangxinFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXiangxinFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyThree.Click
         LunarCalendarCalculator.ShowTextbookContent("相心赋", "xiangxinfu")
     End Sub
 
-    Sub ShowXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXiaoxiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryNineteen.Click
         LunarCalendarCalculator.ShowTextbookContent("消息赋", "xiaoxifu")
     End Sub
 
-    Sub ShowXijiPian(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXijiPian(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryThirtyTwo.Click
         LunarCalendarCalculator.ShowTextbookContent("喜忌篇", "xijipian")
     End Sub
 
-    Sub ShowXingjiaShiyao(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXingjiaShiyao(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_xingjiashiyao.Click
         LunarCalendarCalculator.ShowTextbookContent("星家十要", "xingjiashiyao")
     End Sub
 
-    Sub ShowXinjingGe(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXinjingGe(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTen.Click
         LunarCalendarCalculator.ShowTextbookContent("心境歌", "xinjingge")
     End Sub
 
-    Sub ShowXuanjiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowXuanjiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentySix.Click
         LunarCalendarCalculator.ShowTextbookContent("玄机赋", "xuanjifu")
     End Sub
 
-    Sub ShowYaoxiangFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYaoxiangFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyOne.Click
         LunarCalendarCalculator.ShowTextbookContent("妖祥赋", "yaoxiangfu")
     End Sub
 
-    Sub ShowYouweiFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYouweiFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyFour.Click
         LunarCalendarCalculator.ShowTextbookContent("幽微赋", "youweifu")
     End Sub
 
-    Sub ShowYuanliFu(ByVal sender As Object, ByVal e As System.EventArgs)
+    Sub ShowYuanliFu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuEntryTwenty.Click
         LunarCalendarCalculator.ShowTextbookContent("原理赋", "yuanlifu")
     End Sub
 

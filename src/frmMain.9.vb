@@ -5,14 +5,14 @@ Friend Partial Class frmMain
     ''' Each opener pairs a display title with a data key and passes both unchanged to
     ''' ShowTextbookContent. The key is passed exactly as written, including its mixed casing.
     ''' </summary>
-    Public Sub OpenYujingaojue(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYujingaojue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot2.Click
         Dim FileName As String = "玉井奥诀"
         Dim FilePath As String = "yujingaojue"
         '输入类型:数据文件来源    
         Call LunarCalendarCalculator.ShowTextbookContent(FileName, FilePath)
     End Sub
 
-    Public Sub OpenYuzhaoshyzhj(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYuzhaoshyzhj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryNine.Click
         Dim FileName As String = "玉照神应真经"
         Dim FilePath As String = "yuzhaoshyzhj"
         '输入类型:数据文件来源    
@@ -20,7 +20,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenZaoweilun(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenZaoweilun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryTwelve.Click
         Dim FileName As String = "造微论"
         Dim FilePath As String = "zaoweilun"
         '输入类型:数据文件来源    
@@ -28,7 +28,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenZengaifu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenZengaifu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryThirteen.Click
         Dim FileName As String = "憎爱赋"
         Dim FilePath As String = "zengaifu"
         '输入类型:数据文件来源    
@@ -36,7 +36,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenZhenbaofu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenZhenbaofu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryTwentyTwo.Click
         Dim FileName As String = "真宝赋"
         Dim FilePath As String = "zhenbaofu"
         '输入类型:数据文件来源    
@@ -44,7 +44,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenZipingjuyaoge(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenZipingjuyaoge(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot3.Click
         Dim FileName As String = "子平举要歌"
         Dim FilePath As String = "zipingjuyaoge"
         '输入类型:数据文件来源    
@@ -52,7 +52,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenGanzhitongtige(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenGanzhitongtige(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot1.Click
         Dim FileName As String = "干支同体歌"
         Dim FilePath As String = "ganzhitongtige"
         '输入类型:数据文件来源    
@@ -60,7 +60,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenLiuNiangejue(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenLiuNiangejue(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_LiuNiangejue.Click
         Dim FileName As String = "流年歌诀"
         ' This key starts with capitals, unlike the lowercase keys of the earlier openers. It is
         ' passed as is.
@@ -70,7 +70,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenYucexingge(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYucexingge(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_yucexingge.Click
         Dim FileName As String = "预测学论性格篇"
         Dim FilePath As String = "yucexingge"
         '输入类型:数据文件来源    
@@ -78,7 +78,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenLiushiJiaziri(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenLiushiJiaziri(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_jixiongshichen.Click
         Dim FileName As String = "六十甲子日吉凶时辰"
         Dim FilePath As String = "LiushiJiaziri"
         '输入类型:数据文件来源    
@@ -86,7 +86,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenShangdengganzhi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenShangdengganzhi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_riganzhiyl.Click
         Dim FileName As String = "日干支优劣层次"
         Dim FilePath As String = "Shangdengganzhi"
         '输入类型:数据文件来源    
@@ -94,7 +94,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenLunshiergong(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenLunshiergong(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Lunshiergong.Click
         Dim FileName As String = "论十二太岁宫星每年安排法"
         Dim FilePath As String = "lunshiergong"
         '输入类型:数据文件来源    
@@ -105,7 +105,7 @@ Friend Partial Class frmMain
     ''' <summary>
     ''' Private, so only code inside frmMain can call it, unlike most of the public openers.
     ''' </summary>
-    Private Sub OpenShierzhuXX(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenShierzhuXX(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Shierxx.Click
         Dim FileName As String = "十二主星宿歌诀"
         Dim FilePath As String = "ShierzhuXX"
         '输入类型:数据文件来源    
@@ -113,7 +113,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenMinjian(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenMinjian(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot12.Click
         Dim FileName As String = "民间命理绝学"
         Dim FilePath As String = "Minjian"
         '输入类型:数据文件来源    
@@ -121,7 +121,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenShiershenjx(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenShiershenjx(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Shiershenjx.Click
         Dim FileName As String = "十二神所主吉凶歌"
         Dim FilePath As String = "Shiershenjx"
         '输入类型:数据文件来源    
@@ -129,7 +129,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenTaishugj(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenTaishugj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Taishugj.Click
         Dim FileName As String = "论胎数歌诀"
         Dim FilePath As String = "Taishugj"
         '输入类型:数据文件来源    
@@ -137,7 +137,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenShichengsh(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenShichengsh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Shichengsh.Click
         Dim FileName As String = "时辰六亲灵机歌"
         Dim FilePath As String = "Shichengsh"
         '输入类型:数据文件来源    
@@ -145,7 +145,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenSizhuliushen(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenSizhuliushen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_SizhuLiushen.Click
         Dim FileName As String = "四柱六神用法问答"
         Dim FilePath As String = "sizhuliushen"
         '输入类型:数据文件来源    
@@ -153,7 +153,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenJiangmingJJF(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenJiangmingJJF(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntrySeven.Click
         Dim FileName As String = "讲命捷径赋"
         Dim FilePath As String = "JiangmingJJF"
         '输入类型:数据文件来源    
@@ -161,7 +161,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenLiushenpian(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenLiushenpian(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Liushenpian.Click
         Dim FileName As String = "六神篇"
         Dim FilePath As String = "Liushenpian"
         '输入类型:数据文件来源    
@@ -169,7 +169,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenYuzhaoDZHJ(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYuzhaoDZHJ(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryEight.Click
         Dim FileName As String = "玉照定真经"
         Dim FilePath As String = "YuzhaoDZHJ"
         '输入类型:数据文件来源    
@@ -177,7 +177,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenShenqubafa(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenShenqubafa(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_Shenqubafa.Click
         Dim FileName As String = "神趣八法"
         Dim FilePath As String = "Shenqubafa"
         '输入类型:数据文件来源    
@@ -185,7 +185,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenYaquanNanming(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYaquanNanming(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryFive.Click
         Dim FileName As String = "崖泉男命赋"
         Dim FilePath As String = "YaquanNanming"
         '输入类型:数据文件来源    
@@ -193,14 +193,14 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenYaquanNvming(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYaquanNvming(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntrySix.Click
         Dim FileName As String = "崖泉女命赋"
         Dim FilePath As String = "YaquanNvming"
         '输入类型:数据文件来源    
         Call LunarCalendarCalculator.ShowTextbookContent(FileName, FilePath)
 
     End Sub
-    Public Sub OpenSiyandubu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenSiyandubu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryThree.Click
         Dim FileName As String = "四言独步"
         Dim FilePath As String = "Siyandubu"
         '输入类型:数据文件来源    
@@ -208,7 +208,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenWuyandubu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenWuyandubu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuEntryFour.Click
         Dim FileName As String = "五言独步"
         Dim FilePath As String = "Wuyandubu"
         '输入类型:数据文件来源    
@@ -216,7 +216,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenLvmzhTanming(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenLvmzhTanming(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_LvmzhTanming.Click
         Dim FileName As String = "吕蒙正谈命"
         Dim FilePath As String = "LvmzhTanming"
         '输入类型:数据文件来源    
@@ -224,7 +224,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenMinggLnLy(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenMinggLnLy(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_MinggLnLy.Click
         Dim FileName As String = "命宫推流年表"
         Dim FilePath As String = "MinggLnLy"
         '输入类型:数据文件来源    
@@ -232,7 +232,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenGaimingfa(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenGaimingfa(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_gaimingfa.Click
         Dim FileName As String = "后天人为改命十六法"
         Dim FilePath As String = "gaimingfa"
         '输入类型:数据文件来源    
@@ -240,7 +240,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenMinglizhengzong(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenMinglizhengzong(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_minglizhengzong.Click
         Dim FileName As String = "命理正宗金不换断"
         Dim FilePath As String = "minglizhengzong"
         '输入类型:数据文件来源    
@@ -248,7 +248,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenYucebahen(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenYucebahen(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_yucebahen.Click
         Dim FileName As String = "预测疤痕及部位参考看法"
         Dim FilePath As String = "yucebahen"
         '输入类型:数据文件来源    
@@ -256,7 +256,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenXghunyin(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenXghunyin(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot10.Click
         Dim FileName As String = "性格影响婚姻"
         Dim FilePath As String = "Xghunyin"
         '输入类型:数据文件来源    
@@ -264,7 +264,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenShengchenJX(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenShengchenJX(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot9.Click
         Dim FileName As String = "生辰吉凶感应表"
         Dim FilePath As String = "ShengchenJX"
         '输入类型:数据文件来源    
@@ -272,7 +272,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenHunyinHechong(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenHunyinHechong(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot8.Click
         ' The title contains the full-width enumeration comma. It is passed to ShowTextbookContent
         ' unchanged.
         Dim FileName As String = "婚姻六合、六冲歌"
@@ -282,7 +282,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenBuzhidshj(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenBuzhidshj(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot11.Click
         Dim FileName As String = "不知道时间怎么算命"
         Dim FilePath As String = "Buzhidshj"
         '输入类型:数据文件来源    
@@ -290,7 +290,7 @@ Friend Partial Class frmMain
 
     End Sub
 
-    Public Sub OpenSiwangzml(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenSiwangzml(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItemSlot13.Click
         Dim FileName As String = "死亡在命理中的显现规律初探"
         Dim FilePath As String = "Siwangzml"
         '输入类型:数据文件来源    
@@ -300,7 +300,7 @@ Friend Partial Class frmMain
     ''' <summary>
     ''' Private, like OpenShierzhuXX and OpenWuxingysh.
     ''' </summary>
-    Private Sub OpenXiaoerguansha(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenXiaoerguansha(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem01.Click
         Dim FileName As String = "小儿关煞解释"
         Dim FilePath As String = "Xiaoerguansha"
         '输入类型:数据文件来源    
@@ -310,7 +310,7 @@ Friend Partial Class frmMain
     ''' <summary>
     ''' Private, like the other two private openers.
     ''' </summary>
-    Private Sub OpenWuxingysh(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenWuxingysh(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem02.Click
         Dim FileName As String = "五行用事"
         Dim FilePath As String = "Wuxingysh"
         '输入类型:数据文件来源    
@@ -319,7 +319,7 @@ Friend Partial Class frmMain
     End Sub
 
     '编辑菜单
-    Private Sub UpdateEditCommands(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UpdateEditCommands(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.DropDownOpening
         ' Len returns 0 for both an empty string and Nothing, so the two selection-dependent items
         ' are disabled whenever nothing is selected.
         If Len(CType(Me.GetPrintControl(), RichTextBox).SelectedText) = 0 Then
@@ -336,7 +336,7 @@ Friend Partial Class frmMain
         Me.MenuItem15.Enabled = True
         Me.MenuItem16.Enabled = True
     End Sub
-    Private Sub OnSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OnSelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintControl.SelectionChanged
         ' The print control is passed as the sender, so UpdateEditCommands sees the same sender
         ' whether it runs from this event or is called directly.
         UpdateEditCommands(Me.GetPrintControl(), New System.EventArgs)
@@ -345,7 +345,7 @@ Friend Partial Class frmMain
     ''' Opens an RTF or plain-text file into the print control. The folder part of the chosen path
     ''' is stored in the registry, so the next open or save dialog starts there.
     ''' </summary>
-    Public Sub OpenFile(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenFile(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
         Dim filename As String
         Dim FilePath As String
         Dim i As Integer
@@ -403,7 +403,7 @@ Friend Partial Class frmMain
     ''' Saves the print control's content. As in OpenFile, the chosen folder goes to the same
     ''' SavePath value, so open and save share one remembered folder.
     ''' </summary>
-    Public Sub SaveDocument(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub SaveDocument(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem2.Click
         Dim filename As String = ""
         Dim openf As New System.Windows.Forms.SaveFileDialog
         With openf
@@ -452,36 +452,36 @@ Friend Partial Class frmMain
     ''' Forwards to OnPrintClick with the third button as the sender, so that handler runs as if the
     ''' button itself raised the event.
     ''' </summary>
-    Public Sub OpenRelatedForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub OpenRelatedForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem5.Click
         OnPrintClick(Me.GetThirdButton(), New System.EventArgs)
     End Sub
 
-    Public Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub UndoEdit(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem11.Click
         CType(Me.GetPrintControl(), TextBoxBase).Undo()
     End Sub
 
-    Public Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
         CType(Me.GetPrintControl(), TextBoxBase).Cut()
         ' MenuItem14 is enabled only after a cut or copy has put content on the clipboard. Nothing
         ' shown here disables it again.
         Me.MenuItem14.Enabled = True
     End Sub
 
-    Public Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
         CType(Me.GetPrintControl(), TextBoxBase).Copy()
         ' Same rule as CutSelection: a copy also enables MenuItem14.
         Me.MenuItem14.Enabled = True
     End Sub
 
-    Public Sub PasteText(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub PasteText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem14.Click
         CType(Me.GetPrintControl(), TextBoxBase).Paste()
     End Sub
 
-    Public Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub SelectAllText(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem15.Click
         CType(Me.GetPrintControl(), TextBoxBase).SelectAll()
     End Sub
 
-    Public Sub ChooseFont(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub ChooseFont(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem17.Click
         Dim myFontDialog As New FontDialog
         myFontDialog.ShowColor = True
         ' The dialog starts from the control's base Font, not from the font of the current
@@ -497,21 +497,38 @@ Friend Partial Class frmMain
         End If
     End Sub
     '帮助菜单
-    Public Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub ShowHelpContents(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem282.Click
         Dim csh As String = BaziChart.EmptyText & "\pibazihelp.chm"
         ' Help opens from the help provider's namespace, not from the path built above.
         Help.ShowHelp(Me, Me.GetHelpProvider().HelpNamespace)
     End Sub
-    Public Sub ShowOptionsDialog2(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        My.Forms.FrmAbout.ShowDialog()
+    Public Sub ShowOptionsDialog2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem283.Click
+        My.Forms.frmAboutBox.ShowDialog()
+    End Sub
+    ''' <summary>
+    ''' 注册: shows the machine code that frmAboutBox shows and takes a key. Only a key that
+    ''' VerifyRegistrationKey accepts registers the program; it is kept beside the machine code,
+    ''' where the next start checks it again (the menus open from that start on).
+    ''' </summary>
+    Public Sub ShowRegisterDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Menu_zhuce.Click
+        Dim machineCode As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "PCNB", "0"))
+        Dim keyText As String = Trim(InputBox("机器码：" & machineCode & vbCrLf & vbCrLf & "请输入注册码：", "注册"))
+        If keyText = "" Then Exit Sub
+        If BaziChart.VerifyRegistrationKey(machineCode, keyText) Then
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "RegKey", keyText)
+            CalendarOptions.IsRegistered = True
+            MsgBox("注册成功，请重新启动本软件。")
+        Else
+            MsgBox("注册码不对，请重新输入。")
+        End If
     End Sub
     Private Sub LoadUserName()
         ' If no Name value is stored in the registry, the Windows user name is used. A missing key
         ' returns Nothing instead.
         BaziChart.LeftPaddingText = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "Name", Environment.UserName)
     End Sub
-    Public Sub ShowInfoDialog(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        My.Forms.FrmFsJL.ShowDialog()
+    Public Sub ShowInfoDialog(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem262.Click
+        My.Forms.frmPersonalInfo.ShowDialog()
     End Sub
     ''' <summary>
     ''' Turns off every Show flag and the UseAltRule38 through UseAltRule72 flags. UseAltRule126,
@@ -612,7 +629,7 @@ Friend Partial Class frmMain
     ''' birth time are all assigned before BuildChart runs. Moving any of them after the call
     ''' changes the state BuildChart sees.
     ''' </summary>
-    Public Sub LoadPresetJiangKun(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetJiangKun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
         '..按性别传递内存数据 
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
@@ -641,7 +658,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetFanZhiyi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetFanZhiyi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -661,7 +678,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetNieEr(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetNieEr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -681,7 +698,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetMaoZedong(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetMaoZedong(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -707,7 +724,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetDengXiaoping(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetDengXiaoping(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -733,7 +750,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetShaoLizi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetShaoLizi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -752,7 +769,7 @@ Friend Partial Class frmMain
             Call RefreshPillarTextBoxes()
         End If
     End Sub
-    Public Sub LoadPresetPuyi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetPuyi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -772,7 +789,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetLinBiao(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetLinBiao(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -792,7 +809,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetZhuBoshi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetZhuBoshi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -812,7 +829,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetRuanLingyu(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetRuanLingyu(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem26.Click
 
         ' One of the four presets with Gender2 = "女". The others are LoadPresetDengLijun,
         ' LoadPresetHuDie and LoadPresetDaiAnna. All other fields follow the shared pattern.
@@ -835,7 +852,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetLiGuangyao(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetLiGuangyao(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -855,7 +872,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetDengLijun(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetDengLijun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem27.Click
         ' Female preset. Apart from Gender2, it uses the same assignments and order as the male
         ' presets.
         BaziChart.Gender2 = "女"
@@ -877,7 +894,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetYanXishan(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetYanXishan(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -897,7 +914,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetHuDie(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetHuDie(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
         ' Female preset with the same assignment order as the rest.
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
@@ -918,7 +935,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetZhangXueliang(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetZhangXueliang(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -939,7 +956,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetHuShi(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetHuShi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -959,7 +976,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetSunChuanfang(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetSunChuanfang(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -979,7 +996,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetBillGates(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetBillGates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -1001,7 +1018,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetWangJingwei(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetWangJingwei(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -1021,7 +1038,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetZhouEnlai(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetZhouEnlai(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -1041,7 +1058,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetCaiE(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetCaiE(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem40.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -1061,7 +1078,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetZhuZiqing(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetZhuZiqing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
@@ -1105,7 +1122,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetDaiAnna(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetDaiAnna(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem44.Click
         ' Female preset with the shared assignment order.
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
@@ -1126,7 +1143,7 @@ Friend Partial Class frmMain
         End If
     End Sub
 
-    Public Sub LoadPresetPanHannian(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Sub LoadPresetPanHannian(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
