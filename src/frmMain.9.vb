@@ -709,8 +709,9 @@ Friend Partial Class frmMain
         BirthData.BirthMinute = 30
         Me._isActive = True
         Me.GetInputTextBox().Text = "毛泽东"
-        ' IsPresetMode is set before BuildChart runs, so the build sees it as True for this
-        ' preset.
+        ' IsPresetMode is kept in _cachedHintText and set before BuildChart runs, so the build
+        ' sees it as True for this preset.
+        _cachedHintText = CalendarOptions.IsPresetMode
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
@@ -737,6 +738,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "邓小平"
         ' Same as LoadPresetMaoZedong: IsPresetMode is True during the build.
+        _cachedHintText = CalendarOptions.IsPresetMode
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
