@@ -1,0 +1,175 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Calvedor
+
+' frmMain as the program starts it (its Load builds the first chart, so it needs the calendar
+' database), driven through its menus and buttons. Modal dialogs are answered from a timer.
+<TestFixture>
+Public Class FrmMainTests
+    Private Const ProgramKey As String = "HKEY_CURRENT_USER\Software\renvario .net\CalveDor221"
+    Private main As frmMain
+
+    <OneTimeSetUp>
+    Public Sub StartMainWindow()
+        My.Computer.Registry.SetValue(ProgramKey, "StartPass", "")
+        main = Calvedor.My.MyProject.Forms.frmMain
+        main.Show()
+    End Sub
+
+    <OneTimeTearDown>
+    Public Sub CloseMainWindow()
+        main.Close()
+    End Sub
+
+    ' Runs act on the first shown form that match accepts, once, from the message loop of the
+    ' modal dialog the test is about to open.
+    Private Shared Sub WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form))
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Visible AndAlso match(f) Then
+                                       t.Stop()
+                                       act(f)
+                                       Exit For
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Private Shared Function FindButton(parent As Control, text As String) As Button
+        For Each c As Control In parent.Controls
+            If TypeOf c Is Button AndAlso c.Text = text Then Return CType(c, Button)
+            Dim inner = FindButton(c, text)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    ' MessageBox and InputBox are the runtime's own forms: answered by their OK button.
+    Private Shared Sub AnswerNextMessage(Optional typed As String = Nothing)
+        WhenShown(Function(f) f IsNot Calvedor.My.MyProject.Forms.frmMain AndAlso FindButton(f, "OK") IsNot Nothing,
+                  Sub(f)
+                      If typed IsNot Nothing Then f.Controls.OfType(Of TextBox).First().Text = typed
+                      FindButton(f, "OK").PerformClick()
+                  End Sub)
+    End Sub
+
+    ' The runtime's file dialog: the path goes into its file-name box, then its button is clicked.
+    Private Shared Sub AnswerFileDialog(path As String, button As String)
+        WhenShown(Function(f) FindButton(f, button) IsNot Nothing,
+                  Sub(f)
+                      f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = path
+                      FindButton(f, button).PerformClick()
+                  End Sub)
+    End Sub
+
+    <Test, Category("NeedsDatabase")>
+    Public Sub RegisteredPresetPrintsItsPillars()
+        CalendarOptions.IsRegistered = True
+        Try
+            main.MenuItem20.PerformClick()   ' 八字命例 › 毛泽东: 1893-12-26 08:30
+            Assert.AreEqual("癸 甲 丁 甲" & vbCrLf & "巳 子 酉 辰", main.GetTextBox1().Text)
+            StringAssert.Contains("八字：", main.GetPrintControl().Text)
+        Finally
+            CalendarOptions.IsRegistered = False
+        End Try
+    End Sub
+
+    <Test, Category("NeedsDatabase")>
+    Public Sub UnregisteredPresetShowsTheUnregisteredMessageAndLocksTheRest()
+        main.MenuItem21.PerformClick()   ' 邓小平, one of the two presets left open
+        StringAssert.StartsWith("您还没有注册本软件。", main.GetPrintControl().Text)
+        Assert.IsFalse(main.MenuItem22.Enabled)
+    End Sub
+
+    <Test, Category("NeedsDatabase")>
+    Public Sub KnowledgeMenuItemOpensAWindowWithItsRow()
+        main.Menu_tiangandizhi.PerformClick()
+        Dim shown = Application.OpenForms.OfType(Of frmNewWindow)().Single(Function(f) f.Text = "天干地支")
+        Assert.IsTrue(shown.Editor.Text.Trim().Length > 0)
+        shown.Close()
+    End Sub
+
+    <Test, Category("NeedsDatabase")>
+    Public Sub SettingsDialogSavesWhatTheNextBuildReads()
+        WhenShown(Function(f) TypeOf f Is frmSettings,
+                  Sub(f)
+                      CType(f, frmSettings).FujiaRiganLunm.Checked = False
+                      CType(f, frmSettings).OK_Button.PerformClick()
+                  End Sub)
+        main.MenuItem232.PerformClick()   ' 工具 › 批八字设置
+        Try
+            main.FourthButton.PerformClick()   ' 执行
+            Assert.IsFalse(BaziChart.UseAltRule107)
+        Finally
+            My.Computer.Registry.SetValue(ProgramKey, "FujiaRiganLunm", "1")
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub StartupPasswordIsSetThenCancelled()
+        WhenShown(Function(f) TypeOf f Is frmSetPass,
+                  Sub(f)
+                      CType(f, frmSetPass).txtPassword.Text = "abc"
+                      CType(f, frmSetPass).cmdOK.PerformClick()
+                  End Sub)
+        main.MenuItem242.PerformClick()
+        Assert.AreEqual("abc", My.Computer.Registry.GetValue(ProgramKey, "StartPass", ""))
+        Assert.AreEqual("取消或修改启动密码(&D)", main.MenuItem242.Text)
+
+        WhenShown(Function(f) TypeOf f Is frmCancelPass,
+                  Sub(f)
+                      CType(f, frmCancelPass).txtOldPass.Text = "abc"
+                      CType(f, frmCancelPass).txtNewPass.Text = ""
+                      CType(f, frmCancelPass).OK.PerformClick()
+                  End Sub)
+        main.MenuItem242.PerformClick()
+        Assert.AreEqual("", My.Computer.Registry.GetValue(ProgramKey, "StartPass", "x"))
+        Assert.AreEqual("设置启动密码(&D)", main.MenuItem242.Text)
+    End Sub
+
+    <Test>
+    Public Sub ReportIsSavedToAFileAndOpenedAgain()
+        Dim file As String = Path.Combine(Path.GetTempPath(), "calvedor-report-test.rtf")
+        System.IO.File.Delete(file)
+        main.GetPrintControl().Text = "Report 1"
+        AnswerFileDialog(file, "Save")
+        main.MenuItem2.PerformClick()   ' 文件 › 另存为
+        Assert.IsTrue(System.IO.File.Exists(file))
+        main.GetPrintControl().Text = ""
+        AnswerFileDialog(file, "Open")
+        main.MenuItem1.PerformClick()   ' 文件 › 打开
+        Assert.AreEqual("Report 1", main.GetPrintControl().Text.TrimEnd())
+        System.IO.File.Delete(file)
+    End Sub
+
+    <Test>
+    Public Sub RecordIsSavedIntoTheSelectedGroupAndDeleted()
+        Dim file As String = BaziChart.PrefixText & "亲人.测试客户.rtf"
+        main.GetTreeView().SelectedNode = main.GetTreeView().Nodes(0)
+        main.GetInputTextBox().Text = "测试客户"
+        main.GetPrintControl().Text = "报告"
+        main.MenuItem291.PerformClick()   ' 保存记录
+        Assert.IsTrue(System.IO.File.Exists(file))
+        CollectionAssert.Contains(System.IO.File.ReadAllLines(BaziChart.SuffixText), "亲人.测试客户")
+        Dim record = main.GetTreeView().Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "测试客户")
+
+        main.GetTreeView().SelectedNode = record
+        AnswerNextMessage()   ' 确定删除
+        main.MenuItem293.PerformClick()   ' 删除记录
+        Assert.IsFalse(System.IO.File.Exists(file))
+        Assert.AreEqual(-1, main.GetTreeView().Nodes(0).Nodes.IndexOf(record))
+        StringAssert.DoesNotContain("测试客户", System.IO.File.ReadAllText(BaziChart.SuffixText))
+    End Sub
+
+    <Test>
+    Public Sub RegistrationRefusesAKeyThatDoesNotVerify()
+        AnswerNextMessage("1234ABCD")   ' the key typed into 注册's box
+        WhenShown(Function(f) FindButton(f, "OK") IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Count = 0,
+                  Sub(f) FindButton(f, "OK").PerformClick())   ' 注册码不对
+        main.Menu_zhuce.PerformClick()
+        Assert.IsFalse(CalendarOptions.IsRegistered)
+        Assert.IsNull(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "RegKey", Nothing))
+    End Sub
+End Class
