@@ -8,9 +8,14 @@ Imports Calvedor
 Public Class FrmMainTests
     Private Const ProgramKey As String = "HKEY_CURRENT_USER\Software\renvario .net\CalveDor221"
     Private main As frmMain
+    Private folder As String
 
     <OneTimeSetUp>
     Public Sub StartMainWindow()
+        ' Load unpacks the calendar database into this working-copy folder.
+        folder = Path.Combine(Path.GetTempPath(), "calvedor-main-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        CalendarOptions.string_9 = folder
         My.Computer.Registry.SetValue(ProgramKey, "StartPass", "")
         main = Calvedor.My.MyProject.Forms.frmMain
         main.Show()
@@ -19,6 +24,7 @@ Public Class FrmMainTests
     <OneTimeTearDown>
     Public Sub CloseMainWindow()
         main.Close()
+        Directory.Delete(folder, True)
     End Sub
 
     ' Runs act on the first shown form that match accepts, once, from the message loop of the
