@@ -12,7 +12,9 @@ Public Class FrmMainTests
 
     <OneTimeSetUp>
     Public Sub StartMainWindow()
-        ' Load unpacks the calendar database into this working-copy folder.
+        ' Load unpacks the shipped calendar database into this working-copy folder; without the
+        ' file it would stop at a message box.
+        If Not File.Exists(Path.Combine(TestContext.CurrentContext.TestDirectory, "CalvedorCld.mdb")) Then Assert.Fail("CalvedorCld.mdb is not shipped beside the program.")
         folder = Path.Combine(Path.GetTempPath(), "calvedor-main-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         CalendarOptions.string_9 = folder
@@ -23,6 +25,7 @@ Public Class FrmMainTests
 
     <OneTimeTearDown>
     Public Sub CloseMainWindow()
+        If main Is Nothing Then Return
         main.Close()
         Directory.Delete(folder, True)
     End Sub
