@@ -709,9 +709,8 @@ Friend Partial Class frmMain
         BirthData.BirthMinute = 30
         Me._isActive = True
         Me.GetInputTextBox().Text = "毛泽东"
-        ' IsPresetMode is kept in _cachedHintText and set before BuildChart runs, so the build
-        ' sees it as True for this preset.
-        _cachedHintText = CalendarOptions.IsPresetMode
+        ' IsPresetMode is set before BuildChart runs, so the build sees it as True for this
+        ' preset.
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
@@ -738,7 +737,6 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "邓小平"
         ' Same as LoadPresetMaoZedong: IsPresetMode is True during the build.
-        _cachedHintText = CalendarOptions.IsPresetMode
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then

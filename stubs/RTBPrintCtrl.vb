@@ -1,12 +1,23 @@
 ' Stand-in for the third-party RTBPrintCtrl control (a RichTextBox that can print), which no
 ' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
 ' text from charFrom to charTo out on the page inside the margins and returns the first character
-' that did not fit, so the caller can print the rest on the next page.
+' that did not fit, so the caller can print the rest on the next page. SelectionFont of an empty box
+' gives the box's font, as the Windows control does (Mono's gives Nothing).
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
     Public Class RTBPrintCtrl
         Inherits RichTextBox
+
+        Public Shadows Property SelectionFont As Font
+            Get
+                If TextLength = 0 Then Return Font
+                Return MyBase.SelectionFont
+            End Get
+            Set(value As Font)
+                MyBase.SelectionFont = value
+            End Set
+        End Property
 
         Public Function Print(charFrom As Integer, charTo As Integer, e As PrintPageEventArgs) As Integer
             If charFrom >= charTo Then Return charTo
