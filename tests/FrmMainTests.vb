@@ -73,7 +73,7 @@ Public Class FrmMainTests
                   End Sub)
     End Sub
 
-    <Test, Category("NeedsDatabase")>
+    <Test>
     Public Sub RegisteredPresetPrintsItsPillars()
         CalendarOptions.IsRegistered = True
         Try
@@ -85,14 +85,14 @@ Public Class FrmMainTests
         End Try
     End Sub
 
-    <Test, Category("NeedsDatabase")>
+    <Test>
     Public Sub UnregisteredPresetShowsTheUnregisteredMessageAndLocksTheRest()
         main.MenuItem21.PerformClick()   ' 邓小平, one of the two presets left open
         StringAssert.StartsWith("您还没有注册本软件。", main.GetPrintControl().Text)
         Assert.IsFalse(main.MenuItem22.Enabled)
     End Sub
 
-    <Test, Category("NeedsDatabase")>
+    <Test>
     Public Sub KnowledgeMenuItemOpensAWindowWithItsRow()
         main.Menu_tiangandizhi.PerformClick()
         Dim shown = Application.OpenForms.OfType(Of frmNewWindow)().Single(Function(f) f.Text = "天干地支")
@@ -100,7 +100,7 @@ Public Class FrmMainTests
         shown.Close()
     End Sub
 
-    <Test, Category("NeedsDatabase")>
+    <Test>
     Public Sub SettingsDialogSavesWhatTheNextBuildReads()
         WhenShown(Function(f) TypeOf f Is frmSettings,
                   Sub(f)
