@@ -132,7 +132,7 @@ Public Class StarRulesTests
         Assert.IsTrue(StarRules.StarNotes.StartsWith("常用神煞："))
         Assert.IsTrue(StarRules.StarNotes.Contains("魁罡1") And StarRules.StarNotes.Contains("十恶大败日"))
         Assert.IsTrue(StarRules.StarDetails.StartsWith("大运神煞：" & vbCrLf & BaziChart.LuckPillars(0) & "："))
-        Assert.AreNotEqual("", StarRules.FetalStars)
+        Assert.AreEqual("文昌、天德、劫煞", StarRules.FetalStars)    ' 胎元丁巳: 文昌 of 甲, 天德 丁 of a 寅 month, 劫煞 of 子 and 辰
         Assert.IsTrue(StarRules.YearStarNotes(0).Contains("将星"))
         Assert.IsTrue(StarRules.ExtraStarText.Contains(vbCrLf & "流年神煞：" & vbCrLf & "1984(甲子): "))
         ' 驿马 寅 is clashed in the 申 years.
