@@ -505,14 +505,14 @@ Module StarRules
     End Sub
 
     ''' <summary>
-    ''' The stars marked on a pillar, joined with 、; "" for none.
+    ''' The stars marked on a pillar, joined with 、; "无" for none.
     ''' </summary>
     Private Function NamesOf(ByVal pillar As Short) As String
         Dim names As String = ""
         For index As Short = 1 To 31
             If PillarStars(pillar, index) Then names = names & If(names = "", "", "、") & StarNames(index)
         Next
-        Return names
+        Return If(names = "", "无", names)
     End Function
 
     ''' <summary>
@@ -526,7 +526,7 @@ Module StarRules
         MarkYearStars(0, stem, branch)
         MarkMonthStars(0, stem, branch)
         MarkDayStars(0, stem, branch)
-        Return If(NamesOf(0) = "", "无", NamesOf(0))
+        Return NamesOf(0)
     End Function
 
     Private Function CountOf(ByVal name As String) As Short
@@ -614,8 +614,7 @@ Module StarRules
         YinYangErrorDay = PillarIn(YinYangErrorPillars, BaziChart.PillarNames(5), BaziChart.PillarNames(6))
         If PillarIn(LonelyPhoenixPillars, BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Then LonelyPhoenixFlag = 1
 
-        StarSummary = "神煞" & vbCrLf & "年柱：" & If(NamesOf(1) = "", "无", NamesOf(1)) & vbCrLf & "月柱：" & If(NamesOf(2) = "", "无", NamesOf(2)) & vbCrLf &
-            "日柱：" & If(NamesOf(3) = "", "无", NamesOf(3)) & vbCrLf & "时柱：" & If(NamesOf(4) = "", "无", NamesOf(4))
+        StarSummary = "神煞" & vbCrLf & "年柱：" & NamesOf(1) & vbCrLf & "月柱：" & NamesOf(2) & vbCrLf & "日柱：" & NamesOf(3) & vbCrLf & "时柱：" & NamesOf(4)
         Dim common As String = ""
         For index As Short = 1 To 31
             If CountOf(StarNames(index)) > 0 Then common = common & If(common = "", "", "、") & StarNames(index) & CountOf(StarNames(index))
