@@ -87,6 +87,7 @@ Public Class FrmMainTests
 
     <Test>
     Public Sub UnregisteredPresetShowsTheUnregisteredMessageAndLocksTheRest()
+        main.GetPrintControl().Text = ""   ' Load's first chart left the same message there
         main.MenuItem21.PerformClick()   ' 邓小平, one of the two presets left open
         StringAssert.StartsWith("您还没有注册本软件。", main.GetPrintControl().Text)
         Assert.IsFalse(main.MenuItem22.Enabled)
@@ -174,10 +175,15 @@ Public Class FrmMainTests
 
     <Test>
     Public Sub RegistrationRefusesAKeyThatDoesNotVerify()
+        Dim refused As Boolean = False
         AnswerNextMessage("1234ABCD")   ' the key typed into 注册's box
         WhenShown(Function(f) FindButton(f, "OK") IsNot Nothing AndAlso f.Controls.OfType(Of TextBox).Count = 0,
-                  Sub(f) FindButton(f, "OK").PerformClick())   ' 注册码不对
+                  Sub(f)
+                      refused = True
+                      FindButton(f, "OK").PerformClick()
+                  End Sub)   ' 注册码不对
         main.Menu_zhuce.PerformClick()
+        Assert.IsTrue(refused)
         Assert.IsFalse(CalendarOptions.IsRegistered)
         Assert.IsNull(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\ExampleSoft\CalveDor221", "RegKey", Nothing))
     End Sub
