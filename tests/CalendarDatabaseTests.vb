@@ -52,15 +52,6 @@ Public Class CalendarDatabaseTests
     End Sub
 
     <Test>
-    Public Sub TextbookWindowShowsTheNamedRow()
-        LunarCalendarCalculator.ShowTextbookContent("穷通宝鉴", "Qiongtbj")
-        Dim window As frmNewWindow = Application.OpenForms.OfType(Of frmNewWindow).Last()
-        Assert.AreEqual("穷通宝鉴", window.Text)
-        StringAssert.Contains("穷通宝鉴", window.Editor.Text)
-        window.Close()
-    End Sub
-
-    <Test>
     Public Sub MissingWorkingCopyShowsTheQueryError()
         Dim shipped As String = DatabaseSetup.DatabasePath
         DatabaseSetup.DatabasePath = Path.Combine(folder, "missing.mdb")

@@ -97,7 +97,7 @@ Public Class FrmMainTests
     Public Sub KnowledgeMenuItemOpensAWindowWithItsRow()
         main.Menu_tiangandizhi.PerformClick()
         Dim shown = Application.OpenForms.OfType(Of frmNewWindow)().Single(Function(f) f.Text = "天干地支")
-        Assert.IsTrue(shown.Editor.Text.Trim().Length > 0)
+        StringAssert.Contains("天干地支", shown.Editor.Text)   ' the row named tiangandizhi
         shown.Close()
     End Sub
 
