@@ -26,7 +26,8 @@ Partial Module BaziChart
     ''' male, 0 female) and, for a lunar date, the leap-month flag (1 leap, 0 not), separated by
     ''' spaces, optionally after a name and a colon, as in "1 1997 12 2 13 40 1". The values go to
     ''' CellWidthD, CellHeightA, CellHeightB, CellHeightC, CellHeightD, OffsetX, OffsetY and
-    ''' MarginLeft, and UseAltRule125 is set only when the whole line is well formed.
+    ''' MarginLeft, and UseAltRule125 is set only when the whole line is well formed. Whether the
+    ''' date and time exist is left to the rebuild that follows, which says so.
     ''' </summary>
     Public Sub ParseBirthInput(ByRef text As String)
         UseAltRule125 = False
@@ -38,8 +39,6 @@ Partial Module BaziChart
         Next
         ' A lunar date must give the leap-month flag; a solar one may leave it out.
         If values(0) = 0 And fields.Length = 7 Then Exit Sub
-        If values(0) < 0 Or values(0) > 1 Or values(6) < 0 Or values(6) > 1 Or values(7) < 0 Or values(7) > 1 Then Exit Sub
-        If values(2) < 1 Or values(2) > 12 Or values(3) < 1 Or values(3) > 31 Or values(4) < 0 Or values(4) > 23 Or values(5) < 0 Or values(5) > 59 Then Exit Sub
         CellWidthD = values(0)
         CellHeightA = values(1)
         CellHeightB = values(2)

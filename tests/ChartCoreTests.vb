@@ -61,8 +61,8 @@ Public Class ChartCoreTests
         BaziChart.ParseBirthInput("张三:1  1997 12 2 13 40 0")
         Assert.IsTrue(BaziChart.UseAltRule125)
         Assert.AreEqual({1S, 1997S, 13S, 0S, 0S}, {BaziChart.CellWidthD, BaziChart.CellHeightA, BaziChart.CellHeightD, BaziChart.OffsetY, BaziChart.MarginLeft})
-        ' A lunar date without its leap flag, a word for a number and a month 13 are all refused.
-        For Each line As String In {"0 1978 4 5 4 20 1", "1 1997 十二 2 13 40 1", "1 1997 13 2 13 40 1"}
+        ' A lunar date without its leap flag and a word for a number are both refused.
+        For Each line As String In {"0 1978 4 5 4 20 1", "1 1997 十二 2 13 40 1"}
             BaziChart.ParseBirthInput(line)
             Assert.IsFalse(BaziChart.UseAltRule125, line)
         Next
