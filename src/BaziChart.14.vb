@@ -1,5 +1,3 @@
-Imports System.Data.OleDb
-
 Partial Module BaziChart
 
     ''' <summary>
@@ -63,25 +61,12 @@ Partial Module BaziChart
     End Sub
 
     ''' <summary>
-    ''' The Chenggu text of a weight in 钱 into ListTextA ("" when the table has none).
+    ''' The Chenggu text of the weight into ListTextA ("" when the table has none).
+    ''' CalculateBoneWeightFortune sums the same weight from the chart and leaves its text in TextB.
     ''' </summary>
     Public Sub ComputeScaleNumber(ByRef scaleNumber As Short)
-        ListTextA = ""
-        Dim connectionString As String = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & DatabaseSetup.DatabasePath & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        Using connection As OleDbConnection = New OleDbConnection(connectionString)
-            Dim command As OleDbCommand = New OleDbCommand("SELECT Text from Chenggu WHERE Amount = ? ", connection)
-            command.Parameters.AddWithValue("", scaleNumber)
-            Try
-                connection.Open()
-                Dim reader As OleDbDataReader = command.ExecuteReader()
-                While reader.Read()
-                    ListTextA = reader(0)
-                End While
-                reader.Close()
-            Catch scaleError As Exception
-                MsgBox(scaleError.Message)
-            End Try
-        End Using
+        LunarCalendarCalculator.CalculateBoneWeightFortune()
+        ListTextA = TextB
     End Sub
 
     ''' <summary>
