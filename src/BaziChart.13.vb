@@ -9,7 +9,7 @@ Partial Module BaziChart
         Dim luNames() As String = {"年支逢禄", "月令建禄", "日坐专禄", "时上归禄"}
         Dim bladeNames() As String = {"年支羊刃", "月令羊刃", "日坐羊刃", "时逢羊刃"}
         Dim slot As Integer = InStr("年月日时", pillar) - 1
-        If LifeStageCalculator.GetLifeStage2(dayStem, branch) = "临" Then
+        If StarRules.IsProsperityBranch(dayStem, branch) Then
             Return luNames(slot) & "：" & pillar & "支" & branch & "为日干" & dayStem & "之禄，身旺有根，衣禄有靠。"
         End If
         If StarRules.IsYangBlade(dayStem, branch) = 1 Then
@@ -78,10 +78,10 @@ Partial Module BaziChart
         Dim lucks As String = ""
         Dim years As String = ""
         For index As Short = 0 To 7
-            If Len(voidBranches) <> 0 And InStr(voidBranches, Mid(LuckPillars(index), 2, 1)) <> 0 Then lucks = lucks & LuckPillars(index) & "、"
+            If InStr(voidBranches, Mid(LuckPillars(index), 2, 1)) <> 0 Then lucks = lucks & LuckPillars(index) & "、"
         Next
         For year As Short = MarginTop To MarginTop + 79
-            If Len(voidBranches) <> 0 And InStr(voidBranches, Mid(LifeStageCalculator.GetGanzhiName(year), 2, 1)) <> 0 Then years = years & year & "、"
+            If InStr(voidBranches, Mid(LifeStageCalculator.GetGanzhiName(year), 2, 1)) <> 0 Then years = years & year & "、"
         Next
         If Len(lucks) = 0 Then lucks = "无、"
         If Len(years) = 0 Then years = "无、"
@@ -106,7 +106,6 @@ Partial Module BaziChart
     ''' The main stem (本气) hidden in a branch.
     ''' </summary>
     Private Function GetMainStem(ByVal branch As String) As String
-        InitHiddenStems()
         Return HiddenStems(GetBranchIndex(branch), 1)
     End Function
 

@@ -2,11 +2,13 @@ Imports Calvedor
 
 <TestFixture>
 Public Class ReportSectionTests
-    ' Eight characters, year stem first: "庚辰戊子丙申己丑".
+    ' Eight characters, year stem first: "庚辰戊子丙申己丑". The hidden-stem table is filled as
+    ' InitializeChart fills it at the start of every build.
     Private Sub SetChart(ByVal pillars As String)
         For index As Integer = 1 To 8
             BaziChart.PillarNames(index) = Mid(pillars, index, 1)
         Next
+        BaziChart.InitHiddenStems()
     End Sub
 
     Private Function LineStartingWith(ByVal text As String, ByVal start As String) As String
