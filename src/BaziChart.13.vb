@@ -113,7 +113,7 @@ Partial Module BaziChart
     ''' 六亲 of a ten god for the chart's sex, after 渊海子平; a full-width blank for an unknown god.
     ''' </summary>
     Private Function GetRelativeName(ByVal tenGod As String) As String
-        Dim maleNames() As String = {"兄弟", "姐妹", "孙女", "祖母", "妻子", "父亲", "女儿", "儿子", "母亲", "继母"}
+        Dim maleNames() As String = {"兄弟", "姐妹", "孙子", "祖母", "妻子", "父亲", "女儿", "儿子", "母亲", "继母"}
         Dim femaleNames() As String = {"姐妹", "兄弟", "女儿", "儿子", "婆婆", "父亲", "丈夫", "偏夫", "母亲", "继母"}
         Dim slot As Integer = InStr("比劫食伤才财官杀印枭", tenGod)
         If slot = 0 Then Return "　　"
