@@ -21,16 +21,14 @@ Module TalentReader
         ReadingText = "九、后天补救：（种十里名花何如种德，修万间大厦难比修身。改运要改心，行运要行动！）" & vbNewLine
         BaZiPatternDeterminer.BuildElementText()
         If Len(BaZiPatternDeterminer.ElementText) = 0 Then Exit Sub
-        slot = InStr("木金水火土", Mid(BaZiPatternDeterminer.ElementText, 1, 1)) - 1
-        colours = colourNames(slot) : directions = directionNames(slot) : numbers = luckyNumbers(slot) : crystals = crystalNames(slot)
-        For index As Integer = 2 To Len(BaZiPatternDeterminer.ElementText)
+        For index As Integer = 1 To Len(BaZiPatternDeterminer.ElementText)
             slot = InStr("木金水火土", Mid(BaZiPatternDeterminer.ElementText, index, 1)) - 1
             colours &= "、" & colourNames(slot) : directions &= "、" & directionNames(slot) : numbers &= "、" & luckyNumbers(slot) : crystals &= "、" & crystalNames(slot)
         Next
         ReadingText &= "　　1、八字喜用五行为" & BaZiPatternDeterminer.ElementText & "，宜多亲近喜用之物。" & vbNewLine
-        ReadingText &= "　　2、颜色：衣着居室宜用" & colours & "。" & vbNewLine
-        ReadingText &= "　　3、方位：宜向" & directions & "发展。" & vbNewLine
-        ReadingText &= "　　4、数字：吉数为" & numbers & "。" & vbNewLine
-        ReadingText &= "　　您适合配带的水晶：" & crystals & "。" & vbNewLine
+        ReadingText &= "　　2、颜色：衣着居室宜用" & Mid(colours, 2) & "。" & vbNewLine
+        ReadingText &= "　　3、方位：宜向" & Mid(directions, 2) & "发展。" & vbNewLine
+        ReadingText &= "　　4、数字：吉数为" & Mid(numbers, 2) & "。" & vbNewLine
+        ReadingText &= "　　您适合配带的水晶：" & Mid(crystals, 2) & "。" & vbNewLine
     End Sub
 End Module
