@@ -229,7 +229,8 @@ Partial Module BaziChart
     ''' <summary>
     ''' 五行用事 of the birth: the season's element, and 土 in the last eighteen days of 辰, 未, 戌 and
     ''' 丑. The days are counted from the month's 节, whose day in the solar month MarginRight is
-    ''' YearStemIndex; a month that began in the previous solar month counts from there.
+    ''' YearStemIndex; a month that began in the previous solar month counts from the same day
+    ''' there, which puts a birth before this month's 节 among the last eighteen days either way.
     ''' </summary>
     Public Function GetElementInCharge() As String
         Dim daysIn As Integer

@@ -26,14 +26,14 @@ Partial Module CareerReportBuilder
     ''' </summary>
     Public Sub AppendMoreRemarks()
         Dim directions As String = ""
-        If FourPillarsChart.SpareFlag23 Then directions = directions & "西方"
-        If FourPillarsChart.SpareFlag24 Then directions = directions & "东方"
-        If FourPillarsChart.SpareFlag25 Then directions = directions & "北方"
-        If FourPillarsChart.SpareFlag26 Then directions = directions & "南方"
-        If FourPillarsChart.SpareFlag27 Then directions = directions & "中部或本地"
+        If FourPillarsChart.SpareFlag23 Then directions = directions & "、西方"
+        If FourPillarsChart.SpareFlag24 Then directions = directions & "、东方"
+        If FourPillarsChart.SpareFlag25 Then directions = directions & "、北方"
+        If FourPillarsChart.SpareFlag26 Then directions = directions & "、南方"
+        If FourPillarsChart.SpareFlag27 Then directions = directions & "、中部或本地"
         If Len(directions) <> 0 Then
             _retryCount += 1S
-            PrimaryText = PrimaryText & "　　" & _retryCount & "、谋职创业宜往喜用神方位发展：" & directions & "。" & vbCrLf
+            PrimaryText = PrimaryText & "　　" & _retryCount & "、谋职创业宜往喜用神方位发展：" & Mid(directions, 2) & "。" & vbCrLf
         End If
     End Sub
 
