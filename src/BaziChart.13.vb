@@ -9,7 +9,7 @@ Partial Module BaziChart
         Dim luNames() As String = {"年支逢禄", "月令建禄", "日坐专禄", "时上归禄"}
         Dim bladeNames() As String = {"年支羊刃", "月令羊刃", "日坐羊刃", "时逢羊刃"}
         Dim slot As Integer = InStr("年月日时", pillar) - 1
-        If LifeStageCalculator.GetLifeStage2(dayStem, branch) = "临" Then
+        If StarRules.IsProsperityBranch(dayStem, branch) Then
             Return luNames(slot) & "：" & pillar & "支" & branch & "为日干" & dayStem & "之禄，身旺有根，衣禄有靠。"
         End If
         If StarRules.IsYangBlade(dayStem, branch) = 1 Then
@@ -78,10 +78,10 @@ Partial Module BaziChart
         Dim lucks As String = ""
         Dim years As String = ""
         For index As Short = 0 To 7
-            If Len(voidBranches) <> 0 And InStr(voidBranches, Mid(LuckPillars(index), 2, 1)) <> 0 Then lucks = lucks & LuckPillars(index) & "、"
+            If InStr(voidBranches, Mid(LuckPillars(index), 2, 1)) <> 0 Then lucks = lucks & LuckPillars(index) & "、"
         Next
         For year As Short = MarginTop To MarginTop + 79
-            If Len(voidBranches) <> 0 And InStr(voidBranches, Mid(LifeStageCalculator.GetGanzhiName(year), 2, 1)) <> 0 Then years = years & year & "、"
+            If InStr(voidBranches, Mid(LifeStageCalculator.GetGanzhiName(year), 2, 1)) <> 0 Then years = years & year & "、"
         Next
         If Len(lucks) = 0 Then lucks = "无、"
         If Len(years) = 0 Then years = "无、"
@@ -106,7 +106,6 @@ Partial Module BaziChart
     ''' The main stem (本气) hidden in a branch.
     ''' </summary>
     Private Function GetMainStem(ByVal branch As String) As String
-        InitHiddenStems()
         Return HiddenStems(GetBranchIndex(branch), 1)
     End Function
 
@@ -114,7 +113,7 @@ Partial Module BaziChart
     ''' 六亲 of a ten god for the chart's sex, after 渊海子平; a full-width blank for an unknown god.
     ''' </summary>
     Private Function GetRelativeName(ByVal tenGod As String) As String
-        Dim maleNames() As String = {"兄弟", "姐妹", "孙女", "祖母", "妻子", "父亲", "女儿", "儿子", "母亲", "继母"}
+        Dim maleNames() As String = {"兄弟", "姐妹", "孙子", "祖母", "妻子", "父亲", "女儿", "儿子", "母亲", "继母"}
         Dim femaleNames() As String = {"姐妹", "兄弟", "女儿", "儿子", "婆婆", "父亲", "丈夫", "偏夫", "母亲", "继母"}
         Dim slot As Integer = InStr("比劫食伤才财官杀印枭", tenGod)
         If slot = 0 Then Return "　　"
@@ -230,7 +229,8 @@ Partial Module BaziChart
     ''' <summary>
     ''' 五行用事 of the birth: the season's element, and 土 in the last eighteen days of 辰, 未, 戌 and
     ''' 丑. The days are counted from the month's 节, whose day in the solar month MarginRight is
-    ''' YearStemIndex; a month that began in the previous solar month counts from there.
+    ''' YearStemIndex; a month that began in the previous solar month counts from the same day
+    ''' there, which puts a birth before this month's 节 among the last eighteen days either way.
     ''' </summary>
     Public Function GetElementInCharge() As String
         Dim daysIn As Integer
