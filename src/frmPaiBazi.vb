@@ -12,6 +12,9 @@ Partial Friend Class frmPaiBazi
         ' Each run resets the error flag and every box colour, so red marks from an earlier failed
         ' run are cleared.
         inputError = 0
+        ' UseAltRule126 is this computation's abort flag too; a failed build in the main window
+        ' leaves it set.
+        BaziChart.UseAltRule126 = False
         Me.CalendarTypeBox.ForeColor = System.Drawing.Color.Black
         Me.YearBox.ForeColor = System.Drawing.Color.Black
         Me.MonthBox.ForeColor = System.Drawing.Color.Black
@@ -124,15 +127,18 @@ Partial Friend Class frmPaiBazi
                                                         Else
                                                             If (BaziChart.TopPaddingText = "阳") Then
                                                                 ' BuildSolarTermInfo always reads MarginTop,
-                                                                ' MarginRight and MarginBottom. Only this solar
-                                                                ' branch assigns them from the parsed year, month
-                                                                ' and day.
+                                                                ' MarginRight and MarginBottom. This solar branch
+                                                                ' assigns them from the parsed year, month and day;
+                                                                ' the lunar branch from the solar date it finds.
                                                                 BaziChart.MarginTop = BaziChart.CellHeightA
                                                                 BaziChart.MarginRight = BaziChart.CellHeightB
                                                                 BaziChart.MarginBottom = BaziChart.CellHeightC
                                                             End If
                                                             If (BaziChart.TopPaddingText = "阴") Then
                                                                 LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC)
+                                                                BaziChart.MarginTop = BirthData.SolarYear
+                                                                BaziChart.MarginRight = BirthData.SolarMonth
+                                                                BaziChart.MarginBottom = BirthData.SolarDay
                                                                 If BaziChart.IsPrinting Then
                                                                     Me.LeapMonthBox.Text = "否"
                                                                 End If
