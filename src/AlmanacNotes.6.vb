@@ -3,8 +3,8 @@ Partial Module AlmanacNotes
     Public Sub BuildImportantDays()
         Dim count As Short
         Dim days(50) As Short
-        ' Only years 2007 to 2020 set a header. Any other DayIndex leaves the previous text in
-        ' place and appends no dates.
+        ' Only years 2007 to 2020 set a header. Any other DayIndex, a year GetStemBranchName does
+        ' not know, leaves the previous text in place and returns before the search, appending no dates.
         If BaziChart.DayIndex = 2007 Then ImportantDaysText = "2007年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         If BaziChart.DayIndex = 2008 Then ImportantDaysText = "2008年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         If BaziChart.DayIndex = 2009 Then ImportantDaysText = "2009年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
@@ -20,6 +20,7 @@ Partial Module AlmanacNotes
         If BaziChart.DayIndex = 2019 Then ImportantDaysText = "2019年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         If BaziChart.DayIndex = 2020 Then ImportantDaysText = "2020年需注意的日子，尤其是小孩子(以下全部为阳历日期)：" & vbCrLf
         BaziChart.BuildPillarConflicts()
+        If BaziChart.DayIndex < 2007 Or BaziChart.DayIndex > 2020 Then Exit Sub
         For day As Short = 1 To 50
             days(day) = 0
         Next

@@ -86,6 +86,20 @@ Public Class FrmMainTests
     End Sub
 
     <Test>
+    Public Sub RegisteredChartOnAGuihaiDayPrintsItsPillars()
+        CalendarOptions.IsRegistered = True
+        main.MenuItem36.Enabled = True   ' as a registered copy's Load leaves it
+        Try
+            main.MenuItem36.PerformClick()   ' 八字命例 › 更多命例 › 比尔盖茨: 1955-10-29, a 癸亥 day
+            Assert.AreEqual("乙 丙 癸 癸" & vbCrLf & "未 戌 亥 亥", main.GetTextBox1().Text)
+            StringAssert.Contains("八字：", main.GetPrintControl().Text)
+        Finally
+            main.MenuItem36.Enabled = False
+            CalendarOptions.IsRegistered = False
+        End Try
+    End Sub
+
+    <Test>
     Public Sub UnregisteredPresetShowsTheUnregisteredMessageAndLocksTheRest()
         main.GetPrintControl().Text = ""   ' Load's first chart left the same message there
         main.MenuItem21.PerformClick()   ' 邓小平, one of the two presets left open
