@@ -14,7 +14,7 @@ Partial Friend Class frmMain
         Dim ls_era As String
         Dim i, j, k, m As Integer
         Dim intResult As DialogResult
-        Dim strResult(), str_split() As String
+        Dim strResult() As String
 
         ' Capture the old path before the node text changes, so the old file name can still be
         ' built.
@@ -76,9 +76,8 @@ Partial Friend Class frmMain
                     ' These arrays hold at most 2001 matching files.
                     Dim strOld(2000), strNew(2000) As String
                     For j = 0 To i - 1
-                        str_split = Split(My.Computer.FileSystem.GetFiles(BaziChart.PrefixText)(j), "\")
                         ' A file "A.x.rtf" splits into "A" (group) and "x" (record).
-                        strResult = Split(str_split(str_split.Length - 1), ".")
+                        strResult = Split(System.IO.Path.GetFileName(My.Computer.FileSystem.GetFiles(BaziChart.PrefixText)(j)), ".")
 
                         If ls_era = strResult(0) Then
                             strOld(m) = BaziChart.PrefixText & ls_era & "." & strResult(1) & ".rtf"
