@@ -438,9 +438,9 @@ Friend Partial Class frmMain
                 ' The format comes from FilterIndex alone. Saving under the text filter writes
                 ' plain text and drops all fonts and colours, even when the name ends in ".rtf".
                 If openf.FilterIndex = 1 Then
-                    CType(Me.GetPrintControl(), RichTextBox).SaveFile(filename, RichTextBoxStreamType.RichText)
+                    Me.GetPrintControl().SaveFile(filename, RichTextBoxStreamType.RichText)
                 Else
-                    CType(Me.GetPrintControl(), RichTextBox).SaveFile(filename, RichTextBoxStreamType.PlainText)
+                    Me.GetPrintControl().SaveFile(filename, RichTextBoxStreamType.PlainText)
                 End If
             Catch ex As System.Exception
                 MessageBox.Show(ex.Message)
@@ -461,14 +461,14 @@ Friend Partial Class frmMain
     End Sub
 
     Public Sub CutSelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
-        CType(Me.GetPrintControl(), TextBoxBase).Cut()
+        Me.GetPrintControl().Cut()
         ' MenuItem14 is enabled only after a cut or copy has put content on the clipboard. Nothing
         ' shown here disables it again.
         Me.MenuItem14.Enabled = True
     End Sub
 
     Public Sub CopySelection(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem13.Click
-        CType(Me.GetPrintControl(), TextBoxBase).Copy()
+        Me.GetPrintControl().Copy()
         ' Same rule as CutSelection: a copy also enables MenuItem14.
         Me.MenuItem14.Enabled = True
     End Sub

@@ -2,7 +2,8 @@
 ' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
 ' text from charFrom to charTo out on the page inside the margins and returns the first character
 ' that did not fit, so the caller can print the rest on the next page. SelectionFont of an empty box
-' gives the box's font, as the Windows control does (Mono's gives Nothing).
+' gives the box's font, as the Windows control does (Mono's gives Nothing). SelectedRtf, SaveFile,
+' Copy and Cut keep the characters past ASCII that Mono's own lose.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
@@ -18,6 +19,46 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
                 MyBase.SelectionFont = value
             End Set
         End Property
+
+        ' Mono writes a character past ASCII into RTF as \' and its code in hex (王 as \'738B), which
+        ' no reader takes back, with the backslash doubled in a stretch that also holds \, { or }.
+        ' Each such \' stands for the next character past ASCII of the text, whose code tells how
+        ' many hex digits follow; it becomes \uN? (N the signed UTF-16 code), as the Windows control
+        ' writes it.
+        Private Shared Function MendRtf(rtf As String, text As String) As String
+            Dim wide As New Queue(Of Char)(text.Where(Function(c) AscW(c) > 127))
+            Return System.Text.RegularExpressions.Regex.Replace(rtf, "\\\\(?!')|\\\\?'[0-9A-F]{2,4}",
+                Function(m)
+                    ' A \\ or a \' typed as text stays as Mono wrote it.
+                    If wide.Count = 0 OrElse Not m.Value.Contains("'" & Hex(AscW(wide.Peek()))) Then Return m.Value
+                    Dim code As Integer = AscW(wide.Dequeue())
+                    Return "\u" & ((code Xor &H8000) - &H8000) & "?" & m.Value.Substring(m.Value.IndexOf("'") + 1 + Hex(code).Length)
+                End Function)
+        End Function
+
+        Public Shadows ReadOnly Property SelectedRtf As String
+            Get
+                Return MendRtf(MyBase.SelectedRtf, SelectedText)
+            End Get
+        End Property
+
+        ' Mono's plain-text SaveFile writes ASCII and throws on Chinese; plain text here is UTF-8,
+        ' which LoadFile reads back (the Windows control writes the system code page).
+        Public Shadows Sub SaveFile(path As String, fileType As RichTextBoxStreamType)
+            IO.File.WriteAllText(path, If(fileType = RichTextBoxStreamType.RichText, MendRtf(Rtf, Text), Text))
+        End Sub
+
+        ' Mono's Copy and Cut put its own RTF on the clipboard, which Paste then reads.
+        Public Shadows Sub Copy()
+            Dim data As New DataObject(DataFormats.Rtf, SelectedRtf)
+            data.SetData(DataFormats.UnicodeText, SelectedText)
+            Clipboard.SetDataObject(data)
+        End Sub
+
+        Public Shadows Sub Cut()
+            Copy()
+            SelectedText = ""
+        End Sub
 
         Public Function Print(charFrom As Integer, charTo As Integer, e As PrintPageEventArgs) As Integer
             If charFrom >= charTo Then Return charTo

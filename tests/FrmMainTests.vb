@@ -64,10 +64,12 @@ Public Class FrmMainTests
                   End Sub)
     End Sub
 
-    ' The runtime's file dialog: the path goes into its file-name box, then its button is clicked.
-    Private Shared Sub AnswerFileDialog(path As String, button As String)
+    ' The runtime's file dialog: the filter is picked, the path goes into its file-name box, then
+    ' its button is clicked.
+    Private Shared Sub AnswerFileDialog(path As String, button As String, Optional filter As Integer = 1)
         WhenShown(Function(f) FindButton(f, button) IsNot Nothing,
                   Sub(f)
+                      f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text.Contains("(*.")).SelectedIndex = filter - 1
                       f.Controls.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso Not c.Text.Contains("(*.")).Text = path
                       FindButton(f, button).PerformClick()
                   End Sub)
@@ -141,17 +143,19 @@ Public Class FrmMainTests
 
     <Test>
     Public Sub ReportIsSavedToAFileAndOpenedAgain()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "calvedor-report-test.rtf")
-        System.IO.File.Delete(file)
-        main.GetPrintControl().Text = "Report 1"
-        AnswerFileDialog(file, "Save")
-        main.MenuItem2.PerformClick()   ' 文件 › 另存为
-        Assert.IsTrue(System.IO.File.Exists(file))
-        main.GetPrintControl().Text = ""
-        AnswerFileDialog(file, "Open")
-        main.MenuItem1.PerformClick()   ' 文件 › 打开
-        Assert.AreEqual("Report 1", main.GetPrintControl().Text.TrimEnd())
-        System.IO.File.Delete(file)
+        For Each filter As Integer In {1, 2}   ' the dialogs' RichText and Text filters
+            Dim file As String = Path.Combine(Path.GetTempPath(), "calvedor-report-test" & If(filter = 1, ".rtf", ".txt"))
+            System.IO.File.Delete(file)
+            main.GetPrintControl().Text = "孙七（男命）1893年12月26日 é"
+            AnswerFileDialog(file, "Save", filter)
+            main.MenuItem2.PerformClick()   ' 文件 › 另存为
+            Assert.IsTrue(System.IO.File.Exists(file))
+            main.GetPrintControl().Text = ""
+            AnswerFileDialog(file, "Open", filter)
+            main.MenuItem1.PerformClick()   ' 文件 › 打开
+            Assert.AreEqual("孙七（男命）1893年12月26日 é", main.GetPrintControl().Text.TrimEnd())
+            System.IO.File.Delete(file)
+        Next
     End Sub
 
     <Test>
@@ -165,7 +169,9 @@ Public Class FrmMainTests
         CollectionAssert.Contains(System.IO.File.ReadAllLines(BaziChart.SuffixText), "亲人.测试客户")
         Dim record = main.GetTreeView().Nodes(0).Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = "测试客户")
 
-        main.GetTreeView().SelectedNode = record
+        main.GetPrintControl().Text = ""
+        main.GetTreeView().SelectedNode = record   ' its preview
+        Assert.AreEqual("报告", main.GetPrintControl().Text.TrimEnd())
         AnswerNextMessage()   ' 确定删除
         main.MenuItem293.PerformClick()   ' 删除记录
         Assert.IsFalse(System.IO.File.Exists(file))
