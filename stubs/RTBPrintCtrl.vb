@@ -60,6 +60,16 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
             SelectedText = ""
         End Sub
 
+        ' Mono's own Ctrl+C, Ctrl+Insert, Ctrl+X and Shift+Delete would call its Copy and Cut.
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            Select Case keyData
+                Case Keys.Control Or Keys.C, Keys.Control Or Keys.Insert : Copy()
+                Case Keys.Control Or Keys.X, Keys.Shift Or Keys.Delete : Cut()
+                Case Else : Return MyBase.ProcessCmdKey(msg, keyData)
+            End Select
+            Return True
+        End Function
+
         Public Function Print(charFrom As Integer, charTo As Integer, e As PrintPageEventArgs) As Integer
             If charFrom >= charTo Then Return charTo
             Dim fitted, lines As Integer
