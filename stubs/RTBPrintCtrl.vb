@@ -2,7 +2,9 @@
 ' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
 ' text from charFrom to charTo out on the page inside the margins and returns the first character
 ' that did not fit, so the caller can print the rest on the next page. SelectionFont of an empty box
-' gives the box's font, as the Windows control does (Mono's gives Nothing).
+' gives the box's font, as the Windows control does (Mono's gives Nothing). Text keeps each line
+' break as one LF, as the Windows control does (Mono's keeps CRLF as two characters), so positions
+' found in Text are SelectionStart positions and no selection starts or ends inside a line break.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
@@ -31,5 +33,14 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
             End Using
             Return charFrom + fitted
         End Function
+
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = Replace(value, vbCrLf, vbLf)
+            End Set
+        End Property
     End Class
 End Namespace
