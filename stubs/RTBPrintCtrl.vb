@@ -5,6 +5,8 @@
 ' gives the box's font, as the Windows control does (Mono's gives Nothing). Text keeps each line
 ' break as one LF, as the Windows control does (Mono's keeps CRLF as two characters), so positions
 ' found in Text are SelectionStart positions and no selection starts or ends inside a line break.
+' Setting Text first empties the selection, as the Windows control leaves none: Mono's repaints the
+' emptied box with the old selection still marked, which fails while the box has the focus.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
@@ -39,6 +41,7 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
                 Return MyBase.Text
             End Get
             Set(value As String)
+                [Select](0, 0)
                 MyBase.Text = Replace(value, vbCrLf, vbLf)
             End Set
         End Property
