@@ -1,9 +1,13 @@
 ' Stand-in for the third-party RTBPrintCtrl control (a RichTextBox that can print), which no
 ' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
 ' text from charFrom to charTo out on the page inside the margins and returns the first character
-' that did not fit, so the caller can print the rest on the next page. SelectionFont of an empty box
-' gives the box's font, as the Windows control does (Mono's gives Nothing). SelectedRtf, SaveFile,
-' Copy and Cut keep the characters past ASCII that Mono's own lose.
+' that did not fit, so the caller can print the rest on the next page. The other members make Mono's
+' RichTextBox do what the Windows control does. SelectionFont of an empty box gives the box's font
+' (Mono's gives Nothing). SelectedRtf, SaveFile, Copy and Cut keep the characters past ASCII that
+' Mono's own lose. Text keeps each line break as one LF (Mono's keeps CRLF as two characters), so
+' positions found in Text are SelectionStart positions and no selection starts or ends inside a line
+' break. Setting Text first empties the selection, as the Windows control leaves none: Mono's repaints
+' the emptied box with the old selection still marked, which fails while the box has the focus.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
@@ -82,5 +86,15 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
             End Using
             Return charFrom + fitted
         End Function
+
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                [Select](0, 0)
+                MyBase.Text = Replace(value, vbCrLf, vbLf)
+            End Set
+        End Property
     End Class
 End Namespace
