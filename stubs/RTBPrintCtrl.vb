@@ -1,5 +1,5 @@
 ' Stand-in for the third-party RTBPrintCtrl control (a RichTextBox that can print), which no
-' package registry serves. It holds only the member the program adds to RichTextBox: Print lays the
+' package registry serves. Print, the member the program adds to RichTextBox, lays the
 ' text from charFrom to charTo out on the page inside the margins and returns the first character
 ' that did not fit, so the caller can print the rest on the next page. The other members make Mono's
 ' RichTextBox do what the Windows control does. SelectionFont of an empty box gives the box's font
