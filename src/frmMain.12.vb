@@ -68,6 +68,7 @@ Partial Friend Class frmMain
                         End If
                     Next
                     GetTreeView.SelectedNode.Text = BaziChart.HeaderText
+                    _pageTexts(j, 0) = BaziChart.HeaderText
 
                     ' Matches are collected first and renamed afterwards. GetFiles is re-queried
                     ' on every pass, and renaming inside this loop would shift that listing.

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Windows.Forms
 
 ' The records tree of the frmMain that FrmMainTests starts, through its context menu.
 Partial Public Class FrmMainTests
@@ -23,6 +25,57 @@ Partial Public Class FrmMainTests
             File.Delete(BaziChart.PrefixText & "其它.改名客户.rtf")
             group.Nodes.Clear()
             group.Text = "其它"   ' Close saves the tree as the list the next start reads
+            GroupNames()(5, 0) = "其它"
         End Try
     End Sub
+
+    <Test>
+    Public Sub GroupRenameTakesItsNewNameAndFreesItsOldOne()
+        Dim tree = main.GetTreeView()
+        Dim last = BaziChart.LineSpacing
+        ' A refusal's message box is answered from the dialog before it, once that one is gone.
+        Dim rename = Sub(group As TreeNode, name As String, refused As Boolean)
+                         tree.SelectedNode = group
+                         AnswerNextMessage()   ' 确定重命名
+                         WhenShown(Function(f) TypeOf f Is frmRenameJiedian,
+                                   Sub(f)
+                                       If refused Then AnswerNextMessage()   ' 有重名
+                                       CType(f, frmRenameJiedian).TextBox1.Text = name
+                                       CType(f, frmRenameJiedian).OK_Button.PerformClick()
+                                   End Sub)
+                         main.MenuItem294.PerformClick()   ' 重命名
+                     End Sub
+        Dim add = Sub(name As String, refused As Boolean)
+                      WhenShown(Function(f) TypeOf f Is frmaddNode,
+                                Sub(f)
+                                    If refused Then AnswerNextMessage()   ' 有重名
+                                    CType(f, frmaddNode).TextBox1.Text = name
+                                    CType(f, frmaddNode).OK_Button.PerformClick()
+                                End Sub)
+                      main.MenuItem295.PerformClick()   ' 添加目录
+                  End Sub
+        rename(tree.Nodes(2), "同仁", False)   ' 同事
+        Try
+            rename(tree.Nodes(3), "同仁", True)   ' 朋友
+            Assert.AreEqual("朋友", tree.Nodes(3).Text)
+            add("同仁", True)
+            Assert.AreEqual(last + 1, tree.Nodes.Count)
+            add("同事", False)
+            Assert.AreEqual("同事", tree.Nodes(last + 1).Text)
+        Finally
+            For row = last + 1 To BaziChart.LineSpacing
+                tree.Nodes.RemoveAt(last + 1)
+                GroupNames()(row, 0) = Nothing
+            Next
+            BaziChart.LineSpacing = last
+            tree.Nodes(2).Text = "同事"   ' Close saves the tree as the list the next start reads
+            tree.Nodes(3).Text = "朋友"
+            GroupNames()(2, 0) = "同事"
+        End Try
+    End Sub
+
+    ' frmMain's group names, as its duplicate-name checks read them.
+    Private Function GroupNames() As String(,)
+        Return CType(GetType(frmMain).GetField("_pageTexts", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), String(,))
+    End Function
 End Class
