@@ -8,6 +8,13 @@
 ' positions found in Text are SelectionStart positions and no selection starts or ends inside a line
 ' break. Setting Text first empties the selection, as the Windows control leaves none: Mono's repaints
 ' the emptied box with the old selection still marked, which fails while the box has the focus.
+' SelectionLength empties the selection before it sets the length: Mono's ends the selection with
+' Document.SetSelectionEnd, which empties it instead when the new end is on the line where the
+' selection already ends and at the column where it starts. SelectionStart, which keeps the last
+' length, has already ended it on that line when the new length reaches the same line, as with a
+' span from a line's start to just after a later line break, as long as the span before it. Then
+' SelectionColor or SelectionFont colours nothing, sets the caret's tag (left at the new end) to
+' the next tag of its line, Nothing if it is the last, and throws in Document.AlignCaret.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl
@@ -39,6 +46,16 @@ Namespace Global.RTBPrintCtrl.RTBPrintCtrl
                     Return "\u" & ((code Xor &H8000) - &H8000) & "?" & m.Value.Substring(m.Value.IndexOf("'") + 1 + Hex(code).Length)
                 End Function)
         End Function
+
+        Public Overrides Property SelectionLength As Integer
+            Get
+                Return MyBase.SelectionLength
+            End Get
+            Set(value As Integer)
+                MyBase.SelectionLength = 0
+                MyBase.SelectionLength = value
+            End Set
+        End Property
 
         Public Shadows ReadOnly Property SelectedRtf As String
             Get
