@@ -33,27 +33,23 @@ Partial Public Class FrmMainTests
     Public Sub GroupRenameTakesItsNewNameAndFreesItsOldOne()
         Dim tree = main.GetTreeView()
         Dim last = BaziChart.LineSpacing
-        ' A refusal's message box is answered from the dialog before it, once that one is gone.
+        ' Names the group in the dialog that the menu item opens. A refusal's message box is
+        ' answered from the dialog before it, once that one is gone.
+        Dim answer = Sub(item As ToolStripMenuItem, name As String, refused As Boolean)
+                         WhenShown(Function(f) TypeOf f Is frmRenameJiedian OrElse TypeOf f Is frmaddNode,
+                                   Sub(f)
+                                       If refused Then AnswerNextMessage()   ' 有重名
+                                       f.Controls.Find("TextBox1", True)(0).Text = name
+                                       CType(f.Controls.Find("OK_Button", True)(0), Button).PerformClick()
+                                   End Sub)
+                         item.PerformClick()
+                     End Sub
         Dim rename = Sub(group As TreeNode, name As String, refused As Boolean)
                          tree.SelectedNode = group
                          AnswerNextMessage()   ' 确定重命名
-                         WhenShown(Function(f) TypeOf f Is frmRenameJiedian,
-                                   Sub(f)
-                                       If refused Then AnswerNextMessage()   ' 有重名
-                                       CType(f, frmRenameJiedian).TextBox1.Text = name
-                                       CType(f, frmRenameJiedian).OK_Button.PerformClick()
-                                   End Sub)
-                         main.MenuItem294.PerformClick()   ' 重命名
+                         answer(main.MenuItem294, name, refused)   ' 重命名
                      End Sub
-        Dim add = Sub(name As String, refused As Boolean)
-                      WhenShown(Function(f) TypeOf f Is frmaddNode,
-                                Sub(f)
-                                    If refused Then AnswerNextMessage()   ' 有重名
-                                    CType(f, frmaddNode).TextBox1.Text = name
-                                    CType(f, frmaddNode).OK_Button.PerformClick()
-                                End Sub)
-                      main.MenuItem295.PerformClick()   ' 添加目录
-                  End Sub
+        Dim add = Sub(name As String, refused As Boolean) answer(main.MenuItem295, name, refused)   ' 添加目录
         rename(tree.Nodes(2), "同仁", False)   ' 同事
         Try
             rename(tree.Nodes(3), "同仁", True)   ' 朋友
