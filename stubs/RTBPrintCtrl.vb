@@ -8,13 +8,11 @@
 ' positions found in Text are SelectionStart positions and no selection starts or ends inside a line
 ' break. Setting Text first empties the selection, as the Windows control leaves none: Mono's repaints
 ' the emptied box with the old selection still marked, which fails while the box has the focus.
-' SelectionLength empties the selection before it sets the length: Mono's ends the selection with
-' Document.SetSelectionEnd, which empties it instead when the new end is on the line where the
-' selection already ends and at the column where it starts. SelectionStart, which keeps the last
-' length, has already ended it on that line when the new length reaches the same line, as with a
-' span from a line's start to just after a later line break, as long as the span before it. Then
-' SelectionColor or SelectionFont colours nothing, sets the caret's tag (left at the new end) to
-' the next tag of its line, Nothing if it is the last, and throws in Document.AlignCaret.
+' SelectionLength empties the selection before it sets the length. Mono's SelectionStart keeps the
+' last length, and its SelectionLength then empties the selection instead of ending it when the new
+' end is on the line where the selection already ends and at the start's column: a span from a
+' line's start to the start of a later line, as long as the span before it. SelectionColor or
+' SelectionFont then colours nothing and throws in Document.AlignCaret.
 Imports System.Drawing.Printing
 
 Namespace Global.RTBPrintCtrl.RTBPrintCtrl

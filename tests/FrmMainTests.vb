@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Windows.Forms
 Imports Calvedor
 
 ' frmMain as the program starts it (its Load builds the first chart, so it needs the calendar

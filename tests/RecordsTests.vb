@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Windows.Forms
 
 ' The records tree of the frmMain that FrmMainTests starts, through its context menu.
 Partial Public Class FrmMainTests

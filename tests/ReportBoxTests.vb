@@ -1,4 +1,3 @@
-Imports System.Drawing
 Imports Calvedor
 
 ' The report box (stubs/RTBPrintCtrl.vb) as frmMain fills and colours it, on FrmMainTests' window.
