@@ -234,12 +234,11 @@ Partial Module AlmanacNotes
         PendingText = PendingText & eventLines(1)
         For lineIndex = 2 To 19
             ' Mid(..., 1, 4) takes the first four characters, which is the year when it has four
-            ' digits. Each slot is compared only with the slot just before it, as it stands after
-            ' this loop has processed it. A blanked slot therefore compares as empty.
-            If Mid(eventLines(lineIndex - 1), 1, 4) = Mid(eventLines(lineIndex), 1, 4) Then
-                eventLines(lineIndex) = ""
+            ' digits. Each slot is compared only with the slot just before it, and is added only
+            ' when the two differ. Slots stay as filled, so a run of one year is added once.
+            If Mid(eventLines(lineIndex - 1), 1, 4) <> Mid(eventLines(lineIndex), 1, 4) Then
+                PendingText = PendingText & eventLines(lineIndex)
             End If
-            PendingText = PendingText & eventLines(lineIndex)
         Next lineIndex
 
         PendingText = PendingText & vbCrLf & "以上列出来的年份，命主或亲人一般有重大变化，也许是喜事，也许有凶灾。在这些年份最好做些走动、旅游、慈善事情等。" & vbCrLf
