@@ -26,8 +26,8 @@ Module AppearanceReport
         If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(2) = False And BaziChart.Gender2 = "女" Then ReportText += "    枭劫者矮小，娇肖美丽，使人痛爱。" & vbNewLine
         If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(7) Then ReportText += "    正官佩印，五官端正。" & vbNewLine
         If (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1)) And StemBranchRules.ElementTally45 > 8 And StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 + StemBranchRules.ElementTally33 + StemBranchRules.ElementTally32 = 0 And StemBranchRules.ElementTally27 + StemBranchRules.ElementTally29 >= 2 Then ReportText += "    身强，伤官伤尽，英俊潇洒，外缘极优。" & vbNewLine
-        If BaziChart.Gender2 = "女" And BaziChart.PillarNames(4) = "丙" And (FourPillarsChart.TenGodInStems(1) Or FourPillarsChart.TenGodInStems(2)) Then ReportText += "    丙火逢制貌女王。" & vbNewLine
-        If BaziChart.Gender2 = "女" And BaziChart.PillarNames(4) = "甲" And (FourPillarsChart.TenGodInStems(1) Or FourPillarsChart.TenGodInStems(2)) Then ReportText += "    甲逢金克貌如花。" & vbNewLine
+        If BaziChart.Gender2 = "女" And BaziChart.PillarNames(5) = "丙" And (FourPillarsChart.TenGodInStems(1) Or FourPillarsChart.TenGodInStems(2)) Then ReportText += "    丙火逢制貌女王。" & vbNewLine
+        If BaziChart.Gender2 = "女" And BaziChart.PillarNames(5) = "甲" And (FourPillarsChart.TenGodInStems(1) Or FourPillarsChart.TenGodInStems(2)) Then ReportText += "    甲逢金克貌如花。" & vbNewLine
         If BaziChart.Gender2 = "女" And (PillarRelations.Branch2And4Harmed Or PillarRelations.Branch4And6Harmed Or PillarRelations.Branch6And8Harmed) And (BaziChart.PillarNames(5) <> "戊" And BaziChart.PillarNames(5) <> "己") Then ReportText += "    六合者，生性贤德，姿貌珠丽。" & vbNewLine
         If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金" And (PillarRelations.CombinationMarks(1, 0) Or PillarRelations.CombinationMarks(1, 1)) Then ReportText += "    乙庚合，且在旺相，门出秀丽之女。" & vbNewLine
         ' And binds tighter than Or, so each BranchTenGodFlags(i, 7) gates only its own
