@@ -416,7 +416,7 @@ Friend Module BaZiAnalyzer
                 If FourPillarsChart.TenGodInStems(2) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干七杀透出，长生于月令，虽地支无强根，七杀有力。"
                 If FourPillarsChart.TenGodInStems(3) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then _
                     BaZiPatternDeterminer.YearLabel &= "天干伤官透出，得令但不得势，且地支无强根，伤官无力。"
-                If FourPillarsChart.TenGodInStems(4) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干食神透出，不得令，且地支无强根，伤官无力。"
+                If FourPillarsChart.TenGodInStems(4) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干食神透出，不得令，且地支无强根，食神无力。"
                 If FourPillarsChart.TenGodInStems(7) = True And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干正印透出生身，不得令，且地支无强根，正印无力。"
                 If FourPillarsChart.TenGodInStems(8) = True And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干偏印透出生身，不得令，且地支无强根，偏印无力。"
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，且地支无强根，比肩无力。"
@@ -461,7 +461,7 @@ Friend Module BaZiAnalyzer
                 If FourPillarsChart.TenGodInStems(2) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干七杀透出，得令，虽地支无强根，七杀有力。"
                 If FourPillarsChart.TenGodInStems(3) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then _
                     BaZiPatternDeterminer.YearLabel &= "天干伤官透出，得令但不得势，且地支无强根，伤官无力。"
-                If FourPillarsChart.TenGodInStems(4) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干食神透出，不得令，且地支无强根，伤官无力。"
+                If FourPillarsChart.TenGodInStems(4) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干食神透出，不得令，且地支无强根，食神无力。"
                 If FourPillarsChart.TenGodInStems(7) = True And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干正印透出生身，不得令，且地支无强根，正印无力。"
                 If FourPillarsChart.TenGodInStems(8) = True And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干偏印透出生身，不得令，且地支无强根，偏印无力。"
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，且地支无强根，比肩无力。"
@@ -511,7 +511,7 @@ Friend Module BaZiAnalyzer
 
                 ' The branch-only group is gated on both stems of each pair being False.
                 If FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And FourPillarsChart.TenGodInBranches(1) = True Then BaZiPatternDeterminer.YearLabel &= "地支子水正官，受戌土克制，正官无力。"
-                If FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And FourPillarsChart.TenGodInBranches(2) = True Then BaZiPatternDeterminer.YearLabel &= "地支亥水七杀，受戌土克制，正官无力。"
+                If FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And FourPillarsChart.TenGodInBranches(2) = True Then BaZiPatternDeterminer.YearLabel &= "地支亥水七杀，受戌土克制，七杀无力。"
                 If FourPillarsChart.TenGodInStems(3) = False And FourPillarsChart.TenGodInStems(4) = False And FourPillarsChart.TenGodInBranches(3) = True Then BaZiPatternDeterminer.YearLabel &= "地支有伤官，天干不透，戌月伤官有力。"
                 ' This is the same 5 plus 11 >= 2 test as the 辰 block, standing in for
                 ' TenGodInBranches(4). For example, counts 1 and 1 append the sentence, and 1 and
