@@ -580,7 +580,8 @@ Partial Module BaZiPatternDeterminer
             If FourPillarsChart.TenGodCounts(8) = 0 And FourPillarsChart.TenGodCounts(10) >= 1 Then
                 DetermineStructure = "食神格。"
             End If
-            If FourPillarsChart.TenGodCounts(8) >= 1 Then
+            If FourPillarsChart.TenGodCounts(8) >= 1 Or _
+                (FourPillarsChart.TenGodCounts(8) = 0 And FourPillarsChart.TenGodCounts(10) = 0) Then
                 DetermineStructure = "偏财格。"
             End If
         End If
