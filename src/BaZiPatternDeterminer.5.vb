@@ -413,7 +413,7 @@ Partial Module BaZiPatternDeterminer
             FourPillarsChart.SpareFlag23 = True
             FourPillarsChart.SpareFlag27 = True
         End If
-        If ((BaziChart.PillarNames(5) = "庚" Or BaziChart.PillarNames(5) = "辛") And (BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉") And (FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(10) > 0 And FourPillarsChart.TwelveStageCounts(11) > 0 Or FourPillarsChart.TwelveStageCounts(6) > 0 And FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(2) > 0) And (FourPillarsChart.TenGodCounts(3) + FourPillarsChart.TenGodCounts(4) + FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0)) Then
+        If ((BaziChart.PillarNames(5) = "庚" Or BaziChart.PillarNames(5) = "辛") And (BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉") And (FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(10) > 0 And FourPillarsChart.TwelveStageCounts(11) > 0 And FourPillarsChart.TwelveStageCounts(6) = 0 Or FourPillarsChart.TwelveStageCounts(6) > 0 And FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(2) > 0) And (FourPillarsChart.TenGodCounts(3) + FourPillarsChart.TenGodCounts(4) + FourPillarsChart.TwelveStageCounts(7) = 0)) Then
             ResetPatternFlags()
             BaziChart.IsCalendarLoaded = True
             ' 从革 sets IsPillarFlag6 and 润下 below sets IsPillarFlag5, so the flag numbers do not
