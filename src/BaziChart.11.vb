@@ -176,9 +176,9 @@ Partial Module BaziChart
         If FourPillarsChart.BranchTenGodFlags(2, 1) And FourPillarsChart.TenGodInStems(3) Then CaptionText = CaptionText & "正官若要逢伤官，运行伤官有灾星。(日坐正官)" & vbNewLine
         If FourPillarsChart.BranchTenGodFlags(2, 1) And FourPillarsChart.TenGodInStems(4) Then CaptionText = CaptionText & "正官若要逢食神，衣食丰足命里逢。(日坐正官)" & vbNewLine
         If FourPillarsChart.BranchTenGodFlags(2, 1) And StarRules.IsNoblemanBranch(PillarNames(5), PillarNames(6)) Then CaptionText = CaptionText & "正官若逢天乙贵，众有钦佩有高名。(日坐正官)" & vbNewLine
-        ' Any one of the three virtue tests is enough. Heavenly virtue is checked against the day
-        ' stem only, while monthly virtue is checked against both the day stem and the day branch.
-        If FourPillarsChart.BranchTenGodFlags(2, 1) And (StarRules.IsHeavenlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsMonthlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsMonthlyVirtue(PillarNames(4), PillarNames(6))) Then CaptionText = CaptionText & "天月二德同一柱，一生不会受官刑。(日坐正官)" & vbNewLine
+        ' Any one of the three virtue tests is enough. Heavenly virtue is checked against both the
+        ' day stem and the day branch, while monthly virtue is checked against the day stem only.
+        If FourPillarsChart.BranchTenGodFlags(2, 1) And (StarRules.IsHeavenlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsMonthlyVirtue(PillarNames(4), PillarNames(5)) Or StarRules.IsHeavenlyVirtue(PillarNames(4), PillarNames(6))) Then CaptionText = CaptionText & "天月二德同一柱，一生不会受官刑。(日坐正官)" & vbNewLine
 
         ' Slots 0–2 are the strong-day group here too. The weak group, 3–4, is handled on the next
         ' line.
@@ -257,7 +257,7 @@ Partial Module BaziChart
         If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(4) Then CaptionText = CaptionText & "偏印食神运不通，事业有始不能终，英雄没有用武地，进退失居破家凶。生来与子无缘份，交通事故好发生。" & vbNewLine
         If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(3) Then CaptionText = CaptionText & "偏印伤官没有财，经营买卖不称怀。家中不断生灾害，破家离散名分开，男人刑妻又克子，女人克夫有大灾。" & vbNewLine
         If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(2) Then CaptionText = CaptionText & "偏印偏官不再好，开支多来收入少，生来就把小人带，凡事无功往徒劳。多学少成好抗上，伤身事故有几遭。" & vbNewLine
-        If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(2) Then CaptionText = CaptionText & "偏印偏官发他乡，平生独立定家帮，买卖经营为大吉，有点浮夸在世上。男人难得妻妾利，恐怕夫妻不久长。" & vbNewLine
+        If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInStems(6) Then CaptionText = CaptionText & "偏印偏财发他乡，平生独立定家帮，买卖经营为大吉，有点浮夸在世上。男人难得妻妾利，恐怕夫妻不久长。" & vbNewLine
 
         '【按月位定位】
         If FourPillarsChart.StemTenGodFlags(1, 3) And FourPillarsChart.BranchTenGodFlags(2, 1) Then CaptionText = CaptionText & "月伤日官最为凶，夫妻分别各西东。为人生来嘴就冷，恶言恶语骂人能，万事运滞难随意，官星有始不到终。多因长辈遭失败，连累自己有灾星。" & vbNewLine
