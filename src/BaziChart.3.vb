@@ -23,7 +23,7 @@ Partial Module BaziChart
 
         ' Gender is 0 inside this branch, so every "Gender + k" here equals k and the cycle ranges
         ' read 0-10, 10-20 and so on up to 70-80.
-        If Gender = 0 Then
+        If Gender = 0 And startAge = 0 Then
             ' age has not been assigned yet, so this single-column row is year MarginTop with age
             ' label 01.
             yearLine = yearLine & (MarginTop + age) & "/" & CurrentMonth & " "
@@ -226,7 +226,7 @@ Partial Module BaziChart
         End If
 
         ' And binds tighter than Or, so this runs when startAge is nonzero, or when startAge is 0
-        ' and Gender is nonzero. When Gender is 0 and startAge is nonzero, both layouts are
+        ' and Gender is nonzero. When Gender is 0 and startAge is nonzero, only this layout is
         ' appended to TextH.
         If startAge <> 0 Or startAge = 0 And Gender <> 0 Then
             ' Pre-cycle row covering the years before the first cycle. If startAge is 0 or
