@@ -196,7 +196,7 @@ Partial Module BaziChart
     Public MarginRight As Short
     Public MarginBottom As Short
     ''' <summary>
-    ''' ComputeMonthStem reads this as a clock hour 0–22 to pick the hour branch.
+    ''' The birth clock hour 0–23, which callers pass to ComputeMonthStem as its hour.
     ''' </summary>
     Public DayStemIndex As Short
     Public GridColumnA As Short
@@ -467,9 +467,9 @@ Partial Module BaziChart
     ''' </summary>
     Public Sub ComputeMonthStem(ByRef hour As Short)
         If hour = 23 Then PillarNames(8) = "子"
-        ' The branch comes from DayStemIndex, read as a clock hour 0–22. Int((h + 1) / 2 + 1) maps
+        ' The branch comes from hour, read as a clock hour 0–22. Int((h + 1) / 2 + 1) maps
         ' 0 → 1 子, 1 and 2 → 2 丑, and 21 and 22 → 12 亥.
-        If hour < 23 Then PillarNames(8) = EarthlyBranches(Int((DayStemIndex + 1) / 2 + 1))
+        If hour < 23 Then PillarNames(8) = EarthlyBranches(Int((hour + 1) / 2 + 1))
         Dim i As Short = GetStemIndex(PillarNames(5))
         ' For hour 23 with IsLeapMonth True, ComputeGanzhi kept the day pillar, so the next day's
         ' stem is used here instead, with 癸 (10) wrapping to 甲 (1).
