@@ -646,10 +646,10 @@ Module BaziMonthAnalyzer
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支寅木比肩，虽是天干之禄，但巳月火旺木衰。"
                 End If
-                ' 卯 is not the month branch here, yet the 卯 line needs TwelveStageCounts(4) >= 2,
-                ' so a single 卯 adds nothing. The 寅 line above it fires on TenGodInBranches(9)
-                ' alone. Keep the asymmetry in mind before merging these two tests.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then
+                ' 卯 is not the month branch here, so the 卯 line tests TenGodInBranches(10),
+                ' and a single 卯 is enough. The 寅 line above it fires on TenGodInBranches(9)
+                ' alone. Both lines use their plain flags.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支卯木劫财，虽是天干之刃，但巳月火旺木衰。"
                 End If
             End If
@@ -743,9 +743,9 @@ Module BaziMonthAnalyzer
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支寅木比肩，虽是天干之禄，但与午化火泄身。"
                 End If
-                ' As in the 巳 block, 卯 needs a count of at least 2 even though the month is 午,
-                ' while one 寅 on the line above is enough.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then
+                ' As in the 巳 block, one 卯 is enough because the month is 午, just as
+                ' one 寅 on the line above is enough.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支卯木劫财，虽是天干之刃，但午月木处死地。"
                 End If
             End If
@@ -903,7 +903,7 @@ Module BaziMonthAnalyzer
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干正财透出，得令但不得力，且地支没有强根，正财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏财透出，不得令，且地支没有强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏财透出，不得令，且地支没有强根，偏财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干正印透出，在申月不得令但得势，正印不弱。"
@@ -941,8 +941,8 @@ Module BaziMonthAnalyzer
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支寅木比肩，虽是天干之禄，但受月令冲克而无力。"
                 End If
                 ' This is the same rule as in the 巳 and 午 blocks: in the 申 month a lone 卯 produces
-                ' no sentence, and two or more do. The 寅 line above uses the plain flag.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then
+                ' the sentence through flag 10. The 寅 line above uses the plain flag too.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支卯木劫财，虽是天干之刃，但申月木处绝地。"
                 End If
             End If
@@ -1001,7 +1001,7 @@ Module BaziMonthAnalyzer
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干正财透出，得令但不得力，且地支没有强根，正财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏财透出，不得令，且地支没有强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏财透出，不得令，且地支没有强根，偏财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干正印透出，在酉月不得令但得势，正印不弱。"
@@ -1038,9 +1038,9 @@ Module BaziMonthAnalyzer
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支寅木比肩，虽是天干之禄，但酉月木处绝地。"
                 End If
-                ' In the 酉 month, too, 卯 must be counted at least twice. The 寅 line above fires on
+                ' In the 酉 month, too, the 卯 line uses TenGodInBranches(10). The 寅 line above fires on
                 ' TenGodInBranches(9) alone.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支卯木劫财，虽是天干之刃，但受月令冲克而无力。"
                 End If
             End If
