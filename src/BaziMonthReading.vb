@@ -281,7 +281,7 @@ Module BaziMonthReading
                     BaZiPatternDeterminer.YearLabel += "天干正印透出，得令且地支有强根而旺。"
                 End If
                 If FourPillarsChart.TenGodInStems(8) = True And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) <> 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，不得令而得生，地支有强根，正印有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，不得令而得生，地支有强根，偏印有力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) <> 0 Then
                     BaZiPatternDeterminer.YearLabel += "天干比肩透出帮身，在寅月不得令，地支有强根，帮身有力。"
@@ -380,7 +380,7 @@ Module BaziMonthReading
                     BaZiPatternDeterminer.YearLabel += "天干正印透出，得令且地支有强根而旺。"
                 End If
                 If FourPillarsChart.TenGodInStems(8) = True And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) <> 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，不得令而得生，地支有强根，正印有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，不得令而得生，地支有强根，偏印有力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) <> 0 Then
                     BaZiPatternDeterminer.YearLabel += "天干比肩透出帮身，在卯月不得令，地支有强根，帮身有力。"
@@ -1032,7 +1032,7 @@ Module BaziMonthReading
                     BaZiPatternDeterminer.YearLabel += "地支亥水正财，天干不透，酉月正财有力。"
                 End If
                 If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInBranches(6) = True Then
-                    BaZiPatternDeterminer.YearLabel += "地支申水偏财，天干不透，酉月偏财有力。"
+                    BaZiPatternDeterminer.YearLabel += "地支子水偏财，天干不透，酉月偏财有力。"
                 End If
                 If Not FourPillarsChart.TenGodInStems(7) And Not FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TenGodInBranches(7) = True Then
                     BaZiPatternDeterminer.YearLabel += "地支巳火正印，天干不透，正印无力。"
@@ -1221,7 +1221,7 @@ Module BaziMonthReading
                 If Not FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TenGodInBranches(4) = True Then
                     BaZiPatternDeterminer.YearLabel += "地支酉金食神，天干不透，亥月食神无力。"
                 End If
-                If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(1) >= 2 Then
+                If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(12) >= 2 Then
                     BaZiPatternDeterminer.YearLabel += "地支亥水正财，得令而旺。"
                 End If
                 ' The 子水偏财 sentence in the 亥 block reads TenGodInBranches(6).
