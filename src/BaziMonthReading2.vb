@@ -206,10 +206,10 @@ Module BaziMonthReading2
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(9) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，比肩无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(10) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，得令，地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，得令，地支无强根，劫财无力。"
                 End If
                 ' In the branches, 正官 needs count slots 2 and 8 to sum to at least two, while 七杀
                 ' just below uses its flag. In the 子=1 order, slots 2 and 8 are 丑 and 未. Example:
@@ -503,10 +503,10 @@ Module BaziMonthReading2
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(9) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，比肩无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(10) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，地支无强根，劫财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(1) = 0 And FourPillarsChart.TenGodInStems(2) = 0 And FourPillarsChart.TenGodInBranches(1) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支有正官，天干不透，辰月有力。"
@@ -790,10 +790,10 @@ Module BaziMonthReading2
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏印透出，得令，地支无强根，偏印无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(9) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，不得令，且地支无强根，比肩无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(10) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，且地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，且地支无强根，劫财无力。"
                 End If
                 ' 正官 needs count slots 2 and 8 to sum to at least two. Example: the month 未 plus
                 ' one 丑 gives 2. 七杀 below stays on its flag.
@@ -1075,10 +1075,10 @@ Module BaziMonthReading2
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(9) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，得令但受克，地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，得令但受克，地支无强根，比肩无力。"
                 End If
                 If (Not FourPillarsChart.TenGodInStems(10) = 0) And CShort((FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12))) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，不得令，地支无强根，劫财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(1) = 0 And FourPillarsChart.TenGodInStems(2) = 0 And FourPillarsChart.TenGodInBranches(1) Then
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "地支有正官，天干不透，戌月有力。"
