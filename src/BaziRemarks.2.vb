@@ -87,7 +87,7 @@ Partial Module BaziRemarks
             PrimaryText += "　　" & FirstShortValue & "、火遭水克，眼目昏暗，应预防近视。" & vbCrLf
         End If
 
-        If (LifeStageCalculator.GetStemElement(BaziChart.PillarNames(4)) = "水" Or BaziChart.PillarNames(4) = "丑") And FourPillarsChart.ElementTotals(3) = 0 And FourPillarsChart.TenGodCounts(3) = 0 Then
+        If (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" Or BaziChart.PillarNames(4) = "丑") And FourPillarsChart.ElementTotals(3) = 0 And FourPillarsChart.TenGodCounts(3) = 0 Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、冬生无火，下肢寒冷。" & vbCrLf
         End If
@@ -198,7 +198,7 @@ Partial Module BaziRemarks
             PrimaryText += "　　" & FirstShortValue & "、日弱食伤重，头昏之疾。" & vbCrLf
         End If
 
-        If BaziChart.PillarNames(4) = "甲" And FourPillarsChart.ElementTotals(3) >= 3 Then
+        If BaziChart.PillarNames(5) = "甲" And FourPillarsChart.ElementTotals(3) >= 3 Then
             FirstShortValue += 1
             PrimaryText += "　　" & FirstShortValue & "、甲木遇火多，多犯神经之疾。" & vbCrLf
         End If
@@ -335,7 +335,7 @@ Partial Module BaziRemarks
 
         If StemBranchRules.ElementTally21 >= 4 Then
             FirstShortValue += 1
-            PrimaryText += "　　" & FirstShortValue & "八字中偏印多，肠胃不好。" & vbCrLf
+            PrimaryText += "　　" & FirstShortValue & "、八字中偏印多，肠胃不好。" & vbCrLf
         End If
 
         If (StemBranchRules.ElementTally22 = 1 And BaziChart.PillarNames(5) = "己" And (StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30) = 3 And (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) = 2) Then
