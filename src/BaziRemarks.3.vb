@@ -168,7 +168,7 @@ Partial Module BaziRemarks
             FirstShortValue += 1
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、火日干，地支成火局，易有心脏病。" & vbCrLf
         End If
-        If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木" And Not FourPillarsChart.TenGodInStems(3) And (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 >= 4) And (BaziChart.PillarNames(5) = "戊" Or BaziChart.PillarNames(5) = "己") Then
+        If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木" And (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 >= 4) And (BaziChart.PillarNames(5) = "戊" Or BaziChart.PillarNames(5) = "己") Then
             FirstShortValue += 1
             ' This appends no line break; the next statement adds it.
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、土日干，柱中木多且旺，主脾胃不和，泻泄黄肿，偏食，呕吐，右手沉重，湿毒流注。"
@@ -214,8 +214,8 @@ Partial Module BaziRemarks
             FirstShortValue += 1
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、水日干，壬癸重重，时干见火，主眼目之灾。" & vbCrLf
         End If
-        ' The combined tally must be exactly 1. Zero does not match, nor does two.
-        If FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(1) > 0 And FourPillarsChart.TwelveStageCounts(5) > 0 And StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 = 1 And (BaziChart.PillarNames(5) = "壬" Or BaziChart.PillarNames(5) = "癸") Then
+        ' The combined tally must be exactly 0. One does not match, nor does two.
+        If FourPillarsChart.TwelveStageCounts(9) > 0 And FourPillarsChart.TwelveStageCounts(1) > 0 And FourPillarsChart.TwelveStageCounts(5) > 0 And StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 = 0 And (BaziChart.PillarNames(5) = "壬" Or BaziChart.PillarNames(5) = "癸") Then
             FirstShortValue += 1
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、水日干，支成水局无土，肾虚耳闭。" & vbCrLf
         End If
