@@ -14,7 +14,7 @@ Partial Module BaziRemarks
             PrimaryText &= "　　" & FirstShortValue & "、伤官合杀，有伤灾或残疾在身。" & vbCrLf
         End If
 
-        If (FourPillarsChart.TenGodCounts(1) And FourPillarsChart.TenGodCounts(2) And FourPillarsChart.TenGodCounts(5) And FourPillarsChart.TenGodCounts(6)) <> 0 Then
+        If FourPillarsChart.TenGodCounts(1) <> 0 And FourPillarsChart.TenGodCounts(2) <> 0 And FourPillarsChart.TenGodCounts(5) <> 0 And FourPillarsChart.TenGodCounts(6) <> 0 Then
             FirstShortValue += 1
             PrimaryText &= "　　" & FirstShortValue & "、戊己甲乙，头面有伤，或中风。" & vbCrLf
         End If
@@ -71,8 +71,8 @@ Partial Module BaziRemarks
         End If
 
         ' & binds tighter than =, so the fetal stem and branch are joined before the comparison.
-        ' Any chart that passes this rule also passes the one at 64, so both lines appear.
-        If (BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1) = "戊寅" Or BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1) = "己卯") And (FourPillarsChart.PillarGanZhi(3) = "戊寅" Or FourPillarsChart.PillarGanZhi(3) = "己卯") Then
+        ' The month pillar is read at index 2, so this rule does not imply the day or hour rule below.
+        If (BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1) = "戊寅" Or BaziChart.FetalPillars(0) & BaziChart.FetalPillars(1) = "己卯") And (FourPillarsChart.PillarGanZhi(2) = "戊寅" Or FourPillarsChart.PillarGanZhi(2) = "己卯") Then
             FirstShortValue += 1
             PrimaryText &= "　　" & FirstShortValue & "、胎元和月柱逢戊寅或己卯，家中长辈有人有大疾。" & vbCrLf
         End If
