@@ -110,7 +110,7 @@ Partial Module BaziRemarks
             BaziRemarks.FirstShortValue = CShort(BaziRemarks.FirstShortValue + 1)
             BaziRemarks.PrimaryText = BaziRemarks.PrimaryText + "　　" & BaziRemarks.FirstShortValue & "、羊刃立四支，多凶灾。" & vbNewLine
         End If
-        If FourPillarsChart.TwelveStageCounts(6) <> 0 And FourPillarsChart.TwelveStageCounts(7) <> 0 And FourPillarsChart.TenGodCounts(7) <> 0 Then
+        If FourPillarsChart.TwelveStageCounts(3) <> 0 And FourPillarsChart.TwelveStageCounts(4) <> 0 And FourPillarsChart.TenGodCounts(7) <> 0 Then
             BaziRemarks.FirstShortValue = CShort(BaziRemarks.FirstShortValue + 1)
             BaziRemarks.PrimaryText = BaziRemarks.PrimaryText + "　　" & BaziRemarks.FirstShortValue & "、天干有庚，地支有寅卯二字，防兽咬，或下肢有病伤。" & vbNewLine
         End If
@@ -152,7 +152,7 @@ Partial Module BaziRemarks
             BaziRemarks.FirstShortValue = CShort(BaziRemarks.FirstShortValue + 1)
             BaziRemarks.PrimaryText = BaziRemarks.PrimaryText + "　　" & BaziRemarks.FirstShortValue & "、柱中羊刃，伤官，并七杀，三刑，防牢役伤残。" & vbNewLine
         End If
-        If FourPillarsChart.StemTenGodFlags(0, 3) And FourPillarsChart.BranchTenGodFlags(0, 3) Or FourPillarsChart.StemTenGodFlags(1, 3) And FourPillarsChart.BranchTenGodFlags(2, 3) Or FourPillarsChart.StemTenGodFlags(2, 3) And FourPillarsChart.BranchTenGodFlags(3, 3) Then
+        If FourPillarsChart.StemTenGodFlags(0, 3) And FourPillarsChart.BranchTenGodFlags(0, 3) Or FourPillarsChart.StemTenGodFlags(1, 3) And FourPillarsChart.BranchTenGodFlags(1, 3) Or FourPillarsChart.StemTenGodFlags(2, 3) And FourPillarsChart.BranchTenGodFlags(3, 3) Then
             BaziRemarks.FirstShortValue = CShort(BaziRemarks.FirstShortValue + 1)
             BaziRemarks.PrimaryText = BaziRemarks.PrimaryText + "　　" & BaziRemarks.FirstShortValue & "、干支皆伤官，一生多灾，颜面易伤。" & vbNewLine
         End If
