@@ -177,7 +177,7 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、火为正官，个性很强，因此，常会路见不平拔刀相助，有威严，适合担任竞争性少的文化，艺术，教育工作。" & vbCrLf
 
         End If
-        If FourPillarsChart.TenGodInStems(1) And LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5)) = "水" And BaZiPatternDeterminer.BranchTally(3) > 25 Then
+        If FourPillarsChart.TenGodInStems(1) And LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5)) = "水" And BaZiPatternDeterminer.BranchTally(5) > 25 Then
 
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、土为正官，个性温和，同时又是正直的人，在各方面表现都很方正和宽容，虽然适合多方面的工作，不过比较适合农林或土木制造方面的工作。" & vbCrLf
