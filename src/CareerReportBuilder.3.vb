@@ -15,9 +15,9 @@ Partial Module CareerReportBuilder
             ' every block below keeps this layout.
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中偏财七杀两旺，出外营谋之命。" & vbCrLf
         End If
-        ' And binds tighter than Or, so the parentheses hold the two stem orders, 甲 at 2 with 己 at
-        ' 6 or the reverse. The four stage counts must then each be exactly 1.
-        If (BaziChart.PillarNames(2) = "甲" And BaziChart.PillarNames(6) = "己" Or BaziChart.PillarNames(6) = "甲" And BaziChart.PillarNames(2) = "己") And FourPillarsChart.TwelveStageCounts(3) = 1 And FourPillarsChart.TwelveStageCounts(4) = 1 And FourPillarsChart.TwelveStageCounts(8) = 1 And FourPillarsChart.TwelveStageCounts(12) = 1 Then
+        ' And binds tighter than Or, so the parentheses hold the two stem orders, 甲 at 1 with 己 at
+        ' 5 or the reverse. The four stage counts must then each be exactly 1.
+        If (BaziChart.PillarNames(1) = "甲" And BaziChart.PillarNames(5) = "己" Or BaziChart.PillarNames(5) = "甲" And BaziChart.PillarNames(1) = "己") And FourPillarsChart.TwelveStageCounts(3) = 1 And FourPillarsChart.TwelveStageCounts(4) = 1 And FourPillarsChart.TwelveStageCounts(8) = 1 And FourPillarsChart.TwelveStageCounts(12) = 1 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、甲或己立年日干，地支有亥卯未寅，适宜经营丝棉之业。" & vbCrLf
         End If
@@ -129,8 +129,8 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱无官杀，宜自由职业。" & vbCrLf
         End If
         ' A value of exactly 8 fails both "> 8" and "< 8". Worked product test: 23=2, 42=5, 22=1,
-        ' 43=3 give 10 + 3 = 13. Against 27=1, 45=6, 29=1, 48=4, which give 6 + 4 = 10, it passes.
-        If FourPillarsChart.TenGodInStems(5) And StemBranchRules.ElementTally46 > 8 And StemBranchRules.ElementTally50 < 8 And StemBranchRules.ElementTally23 * StemBranchRules.ElementTally42 + StemBranchRules.ElementTally22 * StemBranchRules.ElementTally43 > StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 + StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 Then
+        ' 43=3 give 6 + 5 = 11. Against 27=1, 45=6, 29=1, 48=4, which give 6 + 4 = 10, it passes.
+        If FourPillarsChart.TenGodInStems(5) And StemBranchRules.ElementTally46 > 8 And StemBranchRules.ElementTally50 < 8 And StemBranchRules.ElementTally23 * StemBranchRules.ElementTally43 + StemBranchRules.ElementTally22 * StemBranchRules.ElementTally42 > StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 + StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、柱中偏财弱，正财明显，官杀强于食伤，宜公职。" & vbCrLf
         End If
@@ -176,7 +176,7 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺杀旺，宜从军职或公检法之职。" & vbCrLf
         End If
-        If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(7) And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(1)) Then
+        If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(7) And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺官逢印，宜从事文职，专家，教授等职。" & vbCrLf
         End If
