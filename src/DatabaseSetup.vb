@@ -42,10 +42,10 @@ Module DatabaseSetup
         Try
 
             reader = New System.IO.FileStream(string_1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
-            ReDim IngestBytes(CInt(reader.Length))
+            ReDim IngestBytes(CInt(reader.Length) - 1)
             reader.Read(IngestBytes, 0, IngestBytes.Length)
 
-            WriteStream = New System.IO.FileStream(string_2, System.IO.FileMode.OpenOrCreate, System.IO.FileAccess.Write)
+            WriteStream = New System.IO.FileStream(string_2, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             zipstream = New System.IO.Compression.GZipStream(WriteStream, System.IO.Compression.CompressionMode.Compress, True)
             zipstream.Write(IngestBytes, 0, IngestBytes.Length)
 
@@ -77,7 +77,7 @@ Module DatabaseSetup
         Dim bytesRead As Integer
         Dim Writer As System.IO.FileStream = Nothing
         Try
-            fsInput = New System.IO.FileStream(string_1, System.IO.FileMode.Open)
+            fsInput = New System.IO.FileStream(string_1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             gzipStream = New System.IO.Compression.GZipStream(fsInput, System.IO.Compression.CompressionMode.Decompress, True)
             ReDim tmpBuffer(4)
             ' The gzip format ends with the uncompressed length in its last four bytes,
