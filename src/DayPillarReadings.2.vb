@@ -16,8 +16,8 @@ Partial Module DayPillarReadings
         ' different rows.
         If FourPillarsChart.PillarGanZhi(3) = "甲子" And FourPillarsChart.PillarGanZhi(4) = "甲子" Then
             PendingText = "生于甲子日甲子时，入子遥巳格，如果年月柱没有庚申辛酉，而有丑相合，有午相冲，命主离乡别祖，自谋出路，方能兴旺。如果年月支都是寅，却又行申酉运，先是大富，后会破财。年月支有子卯亥未，且行西方运，显贵。生于甲辰月也显贵。生于酉月，当以正官格论，大贵生于巳月或午戌月，衣禄平常。生于午月，甲正处死地，且子午相冲，十分不吉。生于乙卯月或乙巳月，当是违法受刑。"
-            ' Only a 午 year with a 丑 month matches here. A 丑 year with a 午 month adds nothing.
-            If BaziChart.PillarNames(2) = "午" And BaziChart.PillarNames(4) = "丑" Then
+            ' A 午 year with a 丑 month matches, and so does a 丑 year with a 午 month.
+            If BaziChart.PillarNames(2) = "午" And BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(2) = "丑" And BaziChart.PillarNames(4) = "午" Then
                 BaziChart.TextD = BaziChart.TextD & "八字子与丑合，与午冲，命主在外乡创业，自谋出路，方能兴旺。"
             End If
             ' Both the year and month branches must be 寅, and a 申 must appear among the luck
@@ -47,7 +47,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(3) = "乙" And BaziChart.PillarNames(4) = "卯" Then
                 BaziChart.TextD = BaziChart.TextD & "甲子日甲子时，生于乙卯月，防止违法受刑。"
             End If
-            If BaziChart.PillarNames(3) = "乙" And BaziChart.PillarNames(4) = "卯" And BaziChart.PillarNames(2) <> "子" And BaziChart.PillarNames(2) <> "亥" And BaziChart.PillarNames(2) <> "未" Then
+            If BaziChart.PillarNames(3) = "乙" And BaziChart.PillarNames(4) = "巳" And BaziChart.PillarNames(2) <> "子" And BaziChart.PillarNames(2) <> "亥" And BaziChart.PillarNames(2) <> "未" Then
                 BaziChart.TextD = BaziChart.TextD & "甲子日甲子时，生于乙巳月，防止违法受刑。"
             End If
         End If
@@ -152,7 +152,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲子" And FourPillarsChart.PillarGanZhi(4) = "庚午" Then
             PendingText = "甲子日庚午时生，时日相冲，忧伤妻子，为平常之命。若是子午年月及寅戌月生，且行西北方运，大吉。"
-            If BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "子" And BaziChart.PillarNames(2) = "午" And (FourPillarsChart.SplitCharacters(2, 2) = "亥" Or FourPillarsChart.SplitCharacters(3, 2) = "亥" Or FourPillarsChart.SplitCharacters(4, 2) = "亥" Or FourPillarsChart.SplitCharacters(5, 2) = "亥") And (FourPillarsChart.SplitCharacters(2, 2) = "酉" Or FourPillarsChart.SplitCharacters(3, 2) = "酉" Or FourPillarsChart.SplitCharacters(4, 2) = "酉" Or FourPillarsChart.SplitCharacters(5, 2) = "酉") Then
+            If (BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "子" And BaziChart.PillarNames(2) = "午") And (FourPillarsChart.SplitCharacters(2, 2) = "亥" Or FourPillarsChart.SplitCharacters(3, 2) = "亥" Or FourPillarsChart.SplitCharacters(4, 2) = "亥" Or FourPillarsChart.SplitCharacters(5, 2) = "亥") And (FourPillarsChart.SplitCharacters(2, 2) = "酉" Or FourPillarsChart.SplitCharacters(3, 2) = "酉" Or FourPillarsChart.SplitCharacters(4, 2) = "酉" Or FourPillarsChart.SplitCharacters(5, 2) = "酉") Then
                 BaziChart.TextD = BaziChart.TextD & "子午年月生，且行西北方运，大吉。"
             End If
             ' Needs a 寅 or 戌 month with both 亥 and 酉 among the luck branches, standing in for a
@@ -247,7 +247,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲寅" And FourPillarsChart.PillarGanZhi(4) = "甲子" Then
             PendingText = "生于甲寅日甲子时，以拱贵格论，命主显贵。年月柱没有庚申辛酉丑未，大贵。如果生于甲寅月，孤苦伶仃，只有出家方好。年月支是亥或子，官至四品。生于午月，且行东北运，也显贵。如月支为酉或丑巳，有官有煞，柱中只有印绶，都市贵命。生于卯月或未月，自身太旺，免不了受刑损伤。生于乙巳月，受刑罚。生于丁亥月在行旺运时死于非命。"
-            If (FourPillarsChart.PillarGanZhi(1) = "庚申" And FourPillarsChart.PillarGanZhi(2) = "辛酉" Or FourPillarsChart.PillarGanZhi(1) = "辛酉" And FourPillarsChart.PillarGanZhi(2) = "庚申") And BaziChart.PillarNames(2) <> "丑" And BaziChart.PillarNames(2) <> "未" And BaziChart.PillarNames(4) <> "丑" And BaziChart.PillarNames(4) <> "未" Then
+            If FourPillarsChart.PillarGanZhi(1) <> "庚申" And FourPillarsChart.PillarGanZhi(1) <> "辛酉" And FourPillarsChart.PillarGanZhi(2) <> "庚申" And FourPillarsChart.PillarGanZhi(2) <> "辛酉" And BaziChart.PillarNames(2) <> "丑" And BaziChart.PillarNames(2) <> "未" And BaziChart.PillarNames(4) <> "丑" And BaziChart.PillarNames(4) <> "未" Then
                 BaziChart.TextD = BaziChart.TextD & "年月柱没有庚申辛酉丑未，大贵。"
             End If
             ' These month tests compare the whole month pillar, so the stem must match as well as
@@ -271,7 +271,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "午" And (FourPillarsChart.SplitCharacters(2, 2) = "子" Or FourPillarsChart.SplitCharacters(3, 2) = "子" Or FourPillarsChart.SplitCharacters(4, 2) = "子" Or FourPillarsChart.SplitCharacters(5, 2) = "子") And (FourPillarsChart.SplitCharacters(2, 2) = "寅" Or FourPillarsChart.SplitCharacters(3, 2) = "寅" Or FourPillarsChart.SplitCharacters(4, 2) = "寅" Or FourPillarsChart.SplitCharacters(5, 2) = "寅") Then
                 BaziChart.TextD = BaziChart.TextD & "生于午月，且行东北运，显贵。"
             End If
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑" And StemBranchRules.ElementTally22 >= 1 Then
+            If (BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑") And StemBranchRules.ElementTally22 >= 1 Then
                 BaziChart.TextD = BaziChart.TextD & "生于巳酉丑月，有官有煞，柱中只有印绶，也是贵命。"
             End If
             ' A 卯 or 未 month adds this note whatever the year.
@@ -298,7 +298,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲寅" And FourPillarsChart.PillarGanZhi(4) = "丙寅" Then
             PendingText = "甲寅日丙寅时生，年月柱没有己酉辛丑等字，属于归禄格，官位至一二品。如果只有木，或有火带土，既富且贵，官至六卿。生于丙子月或亥卯未月，贵至四五品，而行西南方运，最为吉利。当然也有生于酉月或丑月而显贵的例子，这就要看他的地支透出的年干如何而定。"
-            If BaziChart.PillarNames(2) <> "巳" And BaziChart.PillarNames(2) <> "酉" And BaziChart.PillarNames(2) <> "辛" And BaziChart.PillarNames(2) <> "丑" And BaziChart.PillarNames(4) <> "巳" And BaziChart.PillarNames(4) <> "酉" And BaziChart.PillarNames(4) <> "辛" And BaziChart.PillarNames(4) <> "丑" Then
+            If BaziChart.PillarNames(2) <> "巳" And BaziChart.PillarNames(2) <> "酉" And BaziChart.PillarNames(1) <> "辛" And BaziChart.PillarNames(2) <> "丑" And BaziChart.PillarNames(4) <> "巳" And BaziChart.PillarNames(4) <> "酉" And BaziChart.PillarNames(3) <> "辛" And BaziChart.PillarNames(4) <> "丑" Then
                 BaziChart.TextD = BaziChart.TextD & "甲寅日丙寅时，年月柱没有巳酉辛丑等字，属于归禄格，是大贵的八字。"
             End If
             ' Both sums must be nonzero: ElementTally27 plus 29, and ElementTally30 plus 26. A
@@ -375,7 +375,7 @@ Partial Module DayPillarReadings
             If (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "丑") And BaziChart.PillarNames(2) <> "未" Then
                 BaziChart.TextD = BaziChart.TextD & "生于冬季，不利配偶和子女。"
             End If
-            If BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(2) = "子" Or BaziChart.PillarNames(4) = "子" And BaziChart.PillarNames(2) <> "未" Then
+            If BaziChart.PillarNames(4) = "未" And BaziChart.PillarNames(2) = "子" Or BaziChart.PillarNames(4) = "子" And BaziChart.PillarNames(2) = "未" Then
                 BaziChart.TextD = BaziChart.TextD & "年月支为子未，则有七煞扶助，有印绶护身，官运亨通。"
             End If
         End If
@@ -404,7 +404,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "午" Then
                 BaziChart.TextD = BaziChart.TextD & "生于寅月或午月，偏官得到制服，是个贵命。"
             End If
-            If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "卯" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "卯") Then
+            If (BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉") And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "卯" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "卯") Then
                 BaziChart.TextD = BaziChart.TextD & "生于秋季，且行东南方运，是个贵命。"
             End If
         End If
@@ -522,7 +522,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "酉" Then
                 BaziChart.TextD = BaziChart.TextD & "生于丑月或酉月，显贵。"
             End If
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "辰" And (StemBranchRules.ElementTally22 + StemBranchRules.ElementTally23) <= 1 Then
+            If (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "辰") And (StemBranchRules.ElementTally22 + StemBranchRules.ElementTally23) <= 1 Then
                 BaziChart.TextD = BaziChart.TextD & "生于春季，自身太旺盛，而又没有适当的克制，此命不吉。"
             End If
         End If
@@ -640,19 +640,19 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲午" And FourPillarsChart.PillarGanZhi(4) = "丙寅" Then
             PendingText = "甲午日丙寅时生，自身坐午，正处死地，因此一生平常。如果生月通水气，木得到滋养，吉利。如果生月通火气，此人命短，除非有天干比肩扶助。"
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(2) = "丑" Then
+            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "丑" Then
                 BaziChart.TextD = BaziChart.TextD & "生月通水气，木得到滋养，吉利。"
             End If
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(2) = "未" Then
+            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "未" Then
                 BaziChart.TextD = BaziChart.TextD & "生月通火气，此命不吉。"
             End If
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲午" And FourPillarsChart.PillarGanZhi(4) = "丁卯" Then
             PendingText = "甲午日丁卯时生，自身处于衰竭之地，行凶受刑。如果生在秋季或冬季，早逝；生于春季或夏季，富贵双全。生于甲午月，大贵，但以行东北方运更妙。"
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(2) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(2) = "戌" Then
+            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "戌" Then
                 BaziChart.TextD = BaziChart.TextD & "生在秋季或冬季，身体状况不好。"
             End If
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(2) = "辰" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(2) = "未" Then
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "未" Then
                 BaziChart.TextD = BaziChart.TextD & "生于春季或夏季，富贵双全。"
             End If
             ' PillarNames(3) and (4) together make the 甲午 month pillar. The luck branches must
@@ -754,7 +754,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "甲申" And FourPillarsChart.PillarGanZhi(4) = "甲子" Then
             PendingText = "生于甲申日甲子时，甲胎逢印，如果印绶能化解七煞，是贵人命。妻星重重，对子孙后代不利。如果行东南方运，文武双全。生于亥月或卯未辰丑申等月，皆主显贵。生于乙卯月，命主夭亡。生于丁巳月，防灾祸。"
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "卯" And BaziChart.PillarNames(2) <> "乙" Then
+            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(4) = "卯" And BaziChart.PillarNames(3) <> "乙" Then
                 BaziChart.TextD = BaziChart.TextD & "生于亥月或卯未辰丑申等月，主显贵。"
             End If
             ' Matches the whole month pillar, so only 乙卯 counts and not every 卯 month.
