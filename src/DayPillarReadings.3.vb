@@ -104,7 +104,7 @@ Partial Module DayPillarReadings
             PendingText = "乙丑日丙戌时生，生于春季，自身健旺，以吉命论。生于夏季，伤官太重，对自身不利。生于秋季，一生劳碌艰辛。冬季的亥子月，印绶带伤官，是大贵之命。生于戌月，行木火运，有七品官，戌戌年月生，天干透出庚丙的，命主大贵。年月支是寅午，形成火局，命主夭折。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then BaziChart.TextD += "乙丑日丙戌时生，生于秋季，一生劳碌艰辛。"
             If BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "巳" Then BaziChart.TextD += "乙丑日丙戌时生，生于夏季，伤官太重，对自身不利。"
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "乙丑日丙戌时生，生于春季，自身健旺，以吉命论。"
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "乙丑日丙戌时生，生于春季，自身健旺，以吉命论。"
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then BaziChart.TextD += "乙丑日丙戌时生，生于亥子月，印绶带伤官，是大贵之命。"
             ' This needs the exact pillars: a 庚戌 year and a 丙戌 month.
             If FourPillarsChart.PillarGanZhi(1) = "庚戌" And FourPillarsChart.PillarGanZhi(2) = "丙戌" Then BaziChart.TextD += "乙丑日丙戌时生，庚戌年丙戌月生，命主大贵。"
@@ -112,7 +112,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "乙丑" And FourPillarsChart.PillarGanZhi(4) = "丁亥" Then
             PendingText = "乙丑日丁亥时生，生于壬月或子申未卯月，如能透出财神和印绶，可才德兼备，官至御史。年月柱中布满金气，那就自身衰微，七煞旺盛，主遭凶暴而死。"
-            If BaziChart.PillarNames(3) = "壬" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "卯" And (FourPillarsChart.TenGodInStems(5) Or FourPillarsChart.TenGodInStems(6)) And (FourPillarsChart.TenGodInStems(7) Or FourPillarsChart.TenGodInStems(8)) Then BaziChart.TextD += "乙丑日丁亥时生，生于壬月或子申未卯月，天干透出财神和印绶，可才德兼备，官运亨通。"
+            If (BaziChart.PillarNames(3) = "壬" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "卯") And (FourPillarsChart.TenGodInStems(5) Or FourPillarsChart.TenGodInStems(6)) And (FourPillarsChart.TenGodInStems(7) Or FourPillarsChart.TenGodInStems(8)) Then BaziChart.TextD += "乙丑日丁亥时生，生于壬月或子申未卯月，天干透出财神和印绶，可才德兼备，官运亨通。"
             ' All four year and month characters must map to 金. The stems are checked through
             ' GetStemElement and the branches through GetBranchElement.
             If LifeStageCalculator.GetStemElement(BaziChart.PillarNames(3)) = "金" And LifeStageCalculator.GetStemElement(BaziChart.PillarNames(1)) = "金" And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "金" And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金" Then BaziChart.TextD += "年月柱中布满金气，自身衰微，七煞旺盛，此命不利。"
@@ -154,7 +154,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "乙卯日辛巳时生，生于春季，身强煞浅，命主大贵。"
             If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then BaziChart.TextD += "乙卯日辛巳时生，生于夏季，衣禄平常。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then BaziChart.TextD += "乙卯日辛巳时生，生于秋季，官煞健旺，吉命。"
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then BaziChart.TextD += "乙卯日辛巳时生，生于冬季，官煞健旺，吉命。"
+            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then BaziChart.TextD += "乙卯日辛巳时生，生于冬季，印绶健旺，吉命。"
         End If
         If FourPillarsChart.PillarGanZhi(3) = "乙卯" And FourPillarsChart.PillarGanZhi(4) = "壬午" Then
             PendingText = "乙卯日壬午时生，以高命论。生于丑月，以杂气财官格论；生于申月或酉月，以身煞两停论，都属贵命，年月支只有午或酉，官至三四品。只有辰或戌，衣禄平常。"
@@ -172,7 +172,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "乙卯" And FourPillarsChart.PillarGanZhi(4) = "甲申" Then
             PendingText = "乙卯日甲申时生，如果柱中有合化，尊贵。月通水气又没有刑冲破害的，尊贵，至少也算是比较富足的命。"
-            If FourPillarsChart.PillarGanZhi(3) = "庚申" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD += "乙卯日甲申时生，柱中有合化，尊贵。"
+            If FourPillarsChart.PillarGanZhi(1) = "庚申" Or FourPillarsChart.PillarGanZhi(2) = "庚申" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD += "乙卯日甲申时生，柱中有合化，尊贵。"
             ' This needs a 亥 month with a year branch other than 子, 寅, 酉 and 巳; any other year
             ' branch passes.
             If BaziChart.PillarNames(4) = "亥" And BaziChart.PillarNames(2) <> "子" And BaziChart.PillarNames(2) <> "寅" And BaziChart.PillarNames(2) <> "酉" And BaziChart.PillarNames(2) <> "巳" Then BaziChart.TextD += "乙卯日甲申时生，月通水气又没有刑冲破害，尊贵富足。"
@@ -203,7 +203,7 @@ Partial Module DayPillarReadings
             ' This needs an earth month branch, the two earth tallies summing to at least 3, and a
             ' 酉 in luck rows 2 to 5. Tallies of 2 and 1 pass; tallies of 1 and 1 do not.
             If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "土" And StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30 >= 3 And (FourPillarsChart.SplitCharacters(2, 2) = "酉" Or FourPillarsChart.SplitCharacters(3, 2) = "酉" Or FourPillarsChart.SplitCharacters(4, 2) = "酉" Or FourPillarsChart.SplitCharacters(5, 2) = "酉") Then BaziChart.TextD += "乙巳日丙子时生，财星旺盛，财能生官，且行西方运，官运亨通。"
-            If BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(2) = "辰" And BaziChart.PillarNames(4) = "子" And (FourPillarsChart.SplitCharacters(2, 2) = "子" Or FourPillarsChart.SplitCharacters(3, 2) = "子" Or FourPillarsChart.SplitCharacters(4, 2) = "子" Or FourPillarsChart.SplitCharacters(5, 2) = "子" Or FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then BaziChart.TextD += "乙巳日丙子时生，年月支是子辰，行火运或水运，官运亨通。"
+            If (BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(2) = "辰" And BaziChart.PillarNames(4) = "子") And (FourPillarsChart.SplitCharacters(2, 2) = "子" Or FourPillarsChart.SplitCharacters(3, 2) = "子" Or FourPillarsChart.SplitCharacters(4, 2) = "子" Or FourPillarsChart.SplitCharacters(5, 2) = "子" Or FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then BaziChart.TextD += "乙巳日丙子时生，年月支是子辰，行火运或水运，官运亨通。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" And BaziChart.PillarNames(3) <> "乙" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "乙巳日丙子时生，生于申月或酉卯月，吉命。"
             ' This matches the whole month pillar, so only 甲寅 or 乙酉 exactly triggers it.
             If FourPillarsChart.PillarGanZhi(2) = "甲寅" Or FourPillarsChart.PillarGanZhi(2) = "乙酉" Then BaziChart.TextD += "乙巳日丙子时生，生于甲寅月或乙酉月，此命不吉。"
@@ -384,7 +384,6 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "乙酉" And FourPillarsChart.PillarGanZhi(4) = "丙子" Then
             PendingText = " 乙酉日丙子时生，这是贵人命。平生孤伶，要经多次磨难，如得月令，柱中没有辛午，也可显贵。可怕的是生于戊寅月，必招大祸；生于丁巳月，败散祖业而贫困。生于己酉月，遭兵械而死。"
-            If BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "亥" And BaziChart.PillarNames(2) = "子" Then BaziChart.TextD += "年月支是子亥， 尊贵。"
             If FourPillarsChart.PillarGanZhi(2) = "戊寅" Then BaziChart.TextD += "生于戊寅月，会招致灾祸。"
             If FourPillarsChart.PillarGanZhi(2) = "丁巳" Then BaziChart.TextD += "生于丁巳月，败散祖业而贫困。"
             If FourPillarsChart.PillarGanZhi(2) = "己酉" Then BaziChart.TextD += "生于己酉月，一生多灾。"
@@ -485,7 +484,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "亥" Then BaziChart.TextD += "乙亥日丙子时生，年月支只有亥，难有成就。"
             ' This needs a 丑 month with a 巳 in luck rows 2 to 5.
             If BaziChart.PillarNames(4) = "丑" And (FourPillarsChart.SplitCharacters(2, 2) = "巳" Or FourPillarsChart.SplitCharacters(3, 2) = "巳" Or FourPillarsChart.SplitCharacters(4, 2) = "巳" Or FourPillarsChart.SplitCharacters(5, 2) = "巳") Then BaziChart.TextD += "乙亥日丙子时生，生于丑月，且行南方运，官运亨通。"
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" And (FourPillarsChart.SplitCharacters(2, 2) = "酉" Or FourPillarsChart.SplitCharacters(3, 2) = "酉" Or FourPillarsChart.SplitCharacters(4, 2) = "酉" Or FourPillarsChart.SplitCharacters(5, 2) = "酉") Then BaziChart.TextD += "乙亥日丙子时生，生于巳月或午月，且行西方运，贫困潦倒。"
+            If (BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午") And (FourPillarsChart.SplitCharacters(2, 2) = "酉" Or FourPillarsChart.SplitCharacters(3, 2) = "酉" Or FourPillarsChart.SplitCharacters(4, 2) = "酉" Or FourPillarsChart.SplitCharacters(5, 2) = "酉") Then BaziChart.TextD += "乙亥日丙子时生，生于巳月或午月，且行西方运，贫困潦倒。"
             If FourPillarsChart.PillarGanZhi(2) = "壬辰" Then BaziChart.TextD += "乙亥日丙子时生，生于壬辰月，注意遵纪守法，以免犯刑。"
             If FourPillarsChart.PillarGanZhi(2) = "乙酉" Then BaziChart.TextD += "乙亥日丙子时生，生于乙酉月，早年不利祖业，后虽富贵，但终为不利。"
         End If
@@ -536,7 +535,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "乙亥" And FourPillarsChart.PillarGanZhi(4) = "癸未" Then
             PendingText = "乙亥日癸未时生，生于春天，自身健旺，但对妻子、儿女不利。生于申月，正官旺盛，显贵。生于酉月，七煞旺盛，如果年月柱有火来制伏，就能吉利。年月支是午未戌，官至一二品。生于冬季，生活安定。"
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then BaziChart.TextD += "乙亥日癸未时生，生于夏季，命主福厚。"
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "乙亥日癸未时生，生于春天，自身健旺，但对妻子、儿女不利。"
             ' This needs a 酉 month with at least one unit across the two fire tallies.
             If BaziChart.PillarNames(4) = "酉" And StemBranchRules.ElementTally29 + StemBranchRules.ElementTally27 >= 1 Then BaziChart.TextD += "乙亥日癸未时生，生于酉月，七煞旺盛，柱中有火来制伏，吉利。"
             If BaziChart.PillarNames(4) = "申" Then BaziChart.TextD += "乙亥日癸未时生，生于申月，正官旺盛，显贵。"
