@@ -229,9 +229,8 @@ Partial Module DayPillarReadings
             DayPillarReadings.PendingText = "戊辰日癸丑时生，生于寅月或巳午未戌月，戊癸化火，命主得地；生申子辰月，形成财局，也以吉命论。年月柱中布满土，四库具全，是贵人命。"
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD = BaziChart.TextD & "戊辰日癸丑时生，生于寅月或巳午未戌月，戊癸化火，命主得地，吉命。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰" Then BaziChart.TextD = BaziChart.TextD & "戊辰日癸丑时生，生申子辰月，形成财局，也以吉命论。"
-            ' Order matters here. Only a 戌 year with a 未 month qualifies; a 未 year with a 戌 month
-            ' falls through.
-            If BaziChart.PillarNames(2) = "戌" And BaziChart.PillarNames(4) = "未" Then BaziChart.TextD = BaziChart.TextD & "戊辰日癸丑时生，年月柱中布满土，四库具全，是贵人命。"
+            ' Either order qualifies: a 戌 year with a 未 month, or a 未 year with a 戌 month.
+            If (BaziChart.PillarNames(2) = "戌" And BaziChart.PillarNames(4) = "未") Or (BaziChart.PillarNames(2) = "未" And BaziChart.PillarNames(4) = "戌") Then BaziChart.TextD = BaziChart.TextD & "戊辰日癸丑时生，年月柱中布满土，四库具全，是贵人命。"
         End If
 
         If FourPillarsChart.PillarGanZhi(3) = "戊辰" And FourPillarsChart.PillarGanZhi(4) = "甲寅" Then
@@ -245,9 +244,9 @@ Partial Module DayPillarReadings
             DayPillarReadings.PendingText = "戊辰日乙卯时生，自身孤伶，但属贵命。年月支是巳卯，自身强健，且官星旺盛，命主光宗耀祖，其妻贤子孝。"
             ' Appended for every 戊辰 day with a 乙卯 hour, with no further condition.
             BaziChart.TextD = BaziChart.TextD & "戊辰日乙卯时生，自身孤伶，但属贵命。"
-            ' Four conditions are joined by And: one of the two year-first branch pairs as
-            ' written, PillarIndex strictly above 5, and TenGodInStems(1) or (2) True.
-            If ((BaziChart.PillarNames(2) = "戌" And BaziChart.PillarNames(4) = "丑") Or (BaziChart.PillarNames(2) = "未" And BaziChart.PillarNames(4) = "辰")) And BaZiPatternDeterminer.PillarIndex > 5 And (FourPillarsChart.TenGodInStems(1) = True Or FourPillarsChart.TenGodInStems(2) = True) Then BaziChart.TextD = BaziChart.TextD & "年月支是巳卯，自身强健，且官星旺盛，命主光宗耀祖，其妻贤子孝。"
+            ' Four conditions are joined by And: the 巳/卯 year and month pair in either
+            ' order, PillarIndex strictly above 5, and TenGodInStems(1) or (2) True.
+            If ((BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "卯") Or (BaziChart.PillarNames(2) = "卯" And BaziChart.PillarNames(4) = "巳")) And BaZiPatternDeterminer.PillarIndex > 5 And (FourPillarsChart.TenGodInStems(1) = True Or FourPillarsChart.TenGodInStems(2) = True) Then BaziChart.TextD = BaziChart.TextD & "年月支是巳卯，自身强健，且官星旺盛，命主光宗耀祖，其妻贤子孝。"
         End If
 
         If FourPillarsChart.PillarGanZhi(3) = "戊辰" And FourPillarsChart.PillarGanZhi(4) = "丙辰" Then
@@ -272,7 +271,7 @@ Partial Module DayPillarReadings
             DayPillarReadings.PendingText = "戊辰日戊午时生，以拱禄格论，年月支中没有寅巳甲乙字，显贵。年月支是卯申，事从武职；有酉丑亥，且行南方运，显贵。"
             ' The listed counts must add to exactly zero; any non-zero entry suppresses the
             ' remark.
-            If FourPillarsChart.TenGodCounts(1) + FourPillarsChart.TenGodCounts(1) + FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(6) = 0 Then BaziChart.TextD = BaziChart.TextD & "年月柱中没有寅巳甲乙字，显贵。"
+            If FourPillarsChart.TenGodCounts(1) + FourPillarsChart.TenGodCounts(2) + FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(6) = 0 Then BaziChart.TextD = BaziChart.TextD & "年月柱中没有寅巳甲乙字，显贵。"
             If (BaziChart.PillarNames(2) = "卯" And BaziChart.PillarNames(4) = "申") Or (BaziChart.PillarNames(2) = "申" And BaziChart.PillarNames(4) = "卯") Then BaziChart.TextD = BaziChart.TextD & "年月支是卯申，事从武职，显贵。"
             If (BaziChart.PillarNames(2) = "酉" Or BaziChart.PillarNames(2) = "丑" Or BaziChart.PillarNames(2) = "亥") And (BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "亥") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then BaziChart.TextD = BaziChart.TextD & "年月支是酉丑亥，且行南方运，显贵。"
         End If
@@ -460,8 +459,8 @@ Partial Module DayPillarReadings
             If (BaziChart.PillarNames(2) = "寅" Or BaziChart.PillarNames(4) = "寅") And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then BaziChart.TextD = BaziChart.TextD & "年月支有寅，且行南方运，官至御史。"
             If BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(4) = "午" Then BaziChart.TextD = BaziChart.TextD & "年月支有午，显贵长寿。"
             If BaziChart.PillarNames(2) = "戌" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD = BaziChart.TextD & "年月支有戌，命主显贵。"
-            ' Year and month must both be 未, or both be 巳.
-            If (BaziChart.PillarNames(2) = "未" And BaziChart.PillarNames(4) = "未") Or (BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "巳") Then BaziChart.TextD = BaziChart.TextD & "年月支都是未，或年支是巳，大贵。"
+            ' Year and month must both be 未, or the year must be 巳.
+            If (BaziChart.PillarNames(2) = "未" And BaziChart.PillarNames(4) = "未") Or BaziChart.PillarNames(2) = "巳" Then BaziChart.TextD = BaziChart.TextD & "年月支都是未，或年支是巳，大贵。"
         End If
 
         If FourPillarsChart.PillarGanZhi(3) = "戊申" And FourPillarsChart.PillarGanZhi(4) = "己未" Then
