@@ -429,9 +429,9 @@ Partial Module DayPillarReadings
                 If ((StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) <> 0 Or (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) >= 2) Then
                     BaziChart.TextD &= "命局有制服或化解，显贵。"
                 End If
-                ' A first sum of zero is enough here, whatever the second sum is. Otherwise a
-                ' second sum of exactly 1 is needed; 2 or more does not pass this part.
-                If ((StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) = 0 Or (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) = 1) Then
+                ' The first sum must be zero and the second sum below 2, so exactly one of these
+                ' two remarks is appended.
+                If ((StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) = 0 And (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) < 2) Then
                     BaziChart.TextD &= "命局无制服化解，此命不吉。"
                 End If
             End If
@@ -559,9 +559,8 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "己未" And FourPillarsChart.PillarGanZhi(4) = "乙丑" Then
             PendingText = "己未日乙丑时生，时与日并冲，妻子生财。逢年月是卯午的，金神入火乡，又行西南运，显贵。辰戌丑未全的，也是大贵的命。天干上透出丁辛，纯阴，也贵。"
-            ' The order matters here: year 卯 with month 午 only, plus 未 in a luck row. Year 午 with
-            ' month 卯 gets no remark.
-            If (BaziChart.PillarNames(2) = "卯" And BaziChart.PillarNames(4) = "午" And (FourPillarsChart.SplitCharacters(2, 2) = "未" Or FourPillarsChart.SplitCharacters(3, 2) = "未" Or FourPillarsChart.SplitCharacters(4, 2) = "未" Or FourPillarsChart.SplitCharacters(5, 2) = "未")) Then
+            ' Either order of 卯 and 午 counts, plus 未 in a luck row.
+            If (((BaziChart.PillarNames(2) = "卯" And BaziChart.PillarNames(4) = "午") Or (BaziChart.PillarNames(2) = "午" And BaziChart.PillarNames(4) = "卯")) And (FourPillarsChart.SplitCharacters(2, 2) = "未" Or FourPillarsChart.SplitCharacters(3, 2) = "未" Or FourPillarsChart.SplitCharacters(4, 2) = "未" Or FourPillarsChart.SplitCharacters(5, 2) = "未")) Then
                 BaziChart.TextD &= "逢年月是卯午的，金神入火乡，又行西南运，显贵。"
             End If
             ' Only the year/month pair 辰 and 戌, in either order, is tested here. 丑 and 未 are not
@@ -802,8 +801,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "己酉" And FourPillarsChart.PillarGanZhi(4) = "乙亥" Then
             PendingText = "己酉日乙亥时生，春夏生，显贵通达；秋天生，七煞被制伏太过，是贫儒的命；冬天生，财旺。逢年月是巳午戌的，命主将官至六七品，显贵。寅月生，行金火运，官至四五品，显贵。"
-            ' Only 寅 and 卯 months match here; 巳 and 午 get no remark from this test.
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then
                 BaziChart.TextD &= "己酉日乙亥时生，春夏生，显贵通达。"
             End If
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then
@@ -826,12 +824,6 @@ Partial Module DayPillarReadings
             If (BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "未") Then
                 BaziChart.TextD &= "己亥日甲子时生，逢秋冬和四季末一个月，背离爵禄，赶走驿马，不吉。"
             End If
-            If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then
-                BaziChart.TextD &= "己酉日乙亥时生，冬天生，财旺。"
-            End If
-            If ((BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(2) = "戌") And (BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌")) And (BaziChart.PillarNames(2) <> BaziChart.PillarNames(4)) Then
-                BaziChart.TextD &= "己酉日乙亥时生，年月是巳午戌，命主官运不错，显贵。"
-            End If
             If FourPillarsChart.PillarGanZhi(2) = "壬寅" Or FourPillarsChart.PillarGanZhi(2) = "壬申" Or FourPillarsChart.PillarGanZhi(2) = "癸酉" Then
                 BaziChart.TextD &= "己亥日甲子时生，壬寅月、壬申月、癸酉月生，此命不吉。"
             End If
@@ -850,7 +842,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then
                 BaziChart.TextD &= "己亥日丙寅时生，春天生，官旺，是个贵命。"
             End If
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then
+            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then
                 BaziChart.TextD &= "己亥日丙寅时生，生于夏秋，平平。"
             End If
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then
@@ -935,7 +927,7 @@ Partial Module DayPillarReadings
                 BaziChart.TextD &= "己亥日壬申时生，逢卯未，是三合会官，天干透出印绶，大贵。"
             End If
             If (FourPillarsChart.PillarGanZhi(2) = "戊子") Then
-                BaziChart.TextD &= "己亥日辛未时生，逢戊子月，是财旺生官，吉利。"
+                BaziChart.TextD &= "己亥日壬申时生，逢戊子月，是财旺生官，吉利。"
             End If
         End If
         If FourPillarsChart.PillarGanZhi(3) = "己亥" And FourPillarsChart.PillarGanZhi(4) = "癸酉" Then
@@ -947,10 +939,10 @@ Partial Module DayPillarReadings
         If FourPillarsChart.PillarGanZhi(3) = "己亥" And FourPillarsChart.PillarGanZhi(4) = "甲戌" Then
             PendingText = "己亥日甲戌时生，通土气月，要行木运；通水木月，要行身旺运，这都显贵。"
             If (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "土" And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "卯" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "卯")) Then
-                BaziChart.TextD &= "己亥日癸酉时生，月通土气，行木运，显贵。"
+                BaziChart.TextD &= "己亥日甲戌时生，月通土气，行木运，显贵。"
             End If
             If ((LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木") And (FourPillarsChart.SplitCharacters(2, 2) = "巳" Or FourPillarsChart.SplitCharacters(3, 2) = "巳" Or FourPillarsChart.SplitCharacters(4, 2) = "巳" Or FourPillarsChart.SplitCharacters(5, 2) = "巳")) Then
-                BaziChart.TextD &= "己亥日癸酉时生，月通水木，行身旺运，显贵。"
+                BaziChart.TextD &= "己亥日甲戌时生，月通水木，行身旺运，显贵。"
             End If
         End If
         If FourPillarsChart.PillarGanZhi(3) = "己亥" And FourPillarsChart.PillarGanZhi(4) = "乙亥" Then
@@ -959,7 +951,7 @@ Partial Module DayPillarReadings
             If FourPillarsChart.TenGodCounts(8) <> 0 Then
                 BaziChart.TextD &= "己亥日乙亥时生，年月透出辛金制伏乙木，那就贵显。"
             End If
-            If (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木") And (FourPillarsChart.SplitCharacters(2, 2) = "巳" Or FourPillarsChart.SplitCharacters(3, 2) = "巳" Or FourPillarsChart.SplitCharacters(4, 2) = "巳" Or FourPillarsChart.SplitCharacters(5, 2) = "巳") Then
+            If BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "丑" Then
                 BaziChart.TextD &= "己亥日乙亥时生，生于戌、丑月，命主显贵。"
             End If
         End If
