@@ -27,10 +27,9 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "庚子" And FourPillarsChart.PillarGanZhi(4) = "丁丑" Then
             PendingText = "庚子日丁丑时生，春夏生，显贵；秋天生，是平常的命；冬天生，孤独伤克。"
-            ' Elsewhere seasons come from the month branch two at a time: 寅卯 spring, 巳午 summer, 申酉
-            ' autumn, 亥子 winter. Here only 寅 or 卯 gives the spring-and-summer sentence. 巳, 午 and
-            ' the earth months 辰, 未, 戌 and 丑 add nothing.
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then
+            ' Seasons come from the month branch two at a time: 寅卯 spring, 巳午 summer, 申酉 autumn,
+            ' 亥子 winter. The earth months 辰, 未, 戌 and 丑 add nothing.
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then
                 BaziChart.TextD = BaziChart.TextD & "庚子日丁丑时生，春夏生，显贵。"
             End If
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then
@@ -98,7 +97,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then
                 BaziChart.TextD = BaziChart.TextD & "庚子日辛巳时生，春天生，富裕。"
             End If
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then
+            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then
                 BaziChart.TextD = BaziChart.TextD & "庚子日辛巳时生，夏秋生，贵显。"
             End If
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then
@@ -445,8 +444,8 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "庚辰" And FourPillarsChart.PillarGanZhi(4) = "己卯" Then
             PendingText = "庚辰日己卯时生，命主孤独。如果年月通木气以及自身有依托的，贵显。"
-            If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "金" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木" Or _
-                (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "木" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金") Then
+            If (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "金" And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "木") Or _
+                (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2)) = "木" And LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金") Then
                 BaziChart.TextD = BaziChart.TextD & "年月通木气以及自身有依托，贵显。"
             End If
         End If
@@ -463,7 +462,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(2) = "戌" Or BaziChart.PillarNames(4) = "戌" Then
                 BaziChart.TextD = BaziChart.TextD & "庚辰日庚辰时生，有冲、破，富裕。"
             End If
-            If (BaziChart.PillarNames(2) = "申" And BaziChart.PillarNames(4) = "子") Or (BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "申") And _
+            If ((BaziChart.PillarNames(2) = "申" And BaziChart.PillarNames(4) = "子") Or (BaziChart.PillarNames(2) = "子" And BaziChart.PillarNames(4) = "申")) And _
                 (FourPillarsChart.SplitCharacters(2, 2) = "未" Or FourPillarsChart.SplitCharacters(3, 2) = "未" Or FourPillarsChart.SplitCharacters(4, 2) = "未" Or _
                 FourPillarsChart.SplitCharacters(5, 2) = "未") Then
                 BaziChart.TextD = BaziChart.TextD & "庚辰日庚辰时生，年月是申子的，作井栏斜叉格论，行西方南方运，吉利。"
@@ -539,7 +538,7 @@ Partial Module DayPillarReadings
         If FourPillarsChart.PillarGanZhi(3) = "庚辰" And FourPillarsChart.PillarGanZhi(4) = "丙戌" Then
             PendingText = "庚辰日丙戌时生，辰日戌时相冲，忧伤妻子。月通金水气，贵显。木火气重的，命主艰难辛" &
                  "苦，贫困夭折或者残疾。"
-            If LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水" _
+            If (LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "金" Or LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(4)) = "水") _
                 And (BaziChart.PillarNames(2) <> BaziChart.PillarNames(4)) Then
                 BaziChart.TextD = BaziChart.TextD & "月通金水气，贵显。"
             End If
@@ -562,8 +561,8 @@ Partial Module DayPillarReadings
                 FourPillarsChart.SplitCharacters(3, 2) = "戌" Or FourPillarsChart.SplitCharacters(4, 2) = "戌" Or FourPillarsChart.SplitCharacters(5, 2) = "戌") Then
                 BaziChart.TextD = BaziChart.TextD & "庚辰日丁亥时生，月支是巳午，行西方、北方运，官运亨通。"
             End If
-            ' Only a 亥 year with a 卯 month matches. A 卯 year with a 亥 month does not.
-            If BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "卯" Then
+            ' 亥 and 卯 may be in either order.
+            If (BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "卯") Or (BaziChart.PillarNames(2) = "卯" And BaziChart.PillarNames(4) = "亥") Then
                 BaziChart.TextD = BaziChart.TextD & "庚辰日丁亥时生，亥、卯月，有职有权。"
             End If
             If BaziChart.PillarNames(4) = "申" Then
