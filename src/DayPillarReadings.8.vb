@@ -78,9 +78,9 @@ Partial Module DayPillarReadings
             PendingText = "辛丑日壬辰时生，生于春天，命主显达。生于夏天，是平常之命，命主有名利，但残暴酷虐。" + _
                 "逢酉月，行东方运，命主贵显。碰上戌未，是辰戌丑未四库都全，是最贵的命。地支纯粹是未的，" + _
                 "是杂气财印，丑未冲开，命主有权贵。"
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "巳" Then BaziChart.TextD += "辛丑日壬辰时生，生于春天，命主显达。"
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then BaziChart.TextD += "辛丑日壬辰时生，生于春天，命主显达。"
             If BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "巳" Then BaziChart.TextD += "辛丑日壬辰时生，生于夏天，是平常之命，命主有名利。"
-            If BaziChart.PillarNames(4) = "酉" And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "辰" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "辰") Then BaziChart.TextD += "辛丑日壬辰时生，逢酉月，行东方运，命主贵显。"
+            If BaziChart.PillarNames(4) = "酉" And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "卯" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "卯") Then BaziChart.TextD += "辛丑日壬辰时生，逢酉月，行东方运，命主贵显。"
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then BaziChart.TextD += "辛丑日壬辰时生，冬天生，命运艰难辛苦。"
             ' Either order counts: year 戌 with month 未, or year 未 with month 戌. Worked example:
             ' day 丑, hour 辰, year 戌, month 未 puts all four of 辰戌丑未 in the chart. A repeated branch
@@ -93,7 +93,7 @@ Partial Module DayPillarReadings
         If FourPillarsChart.PillarGanZhi(3) = "辛丑" And FourPillarsChart.PillarGanZhi(4) = "癸巳" Then
             PendingText = "辛丑日癸巳时生，凶险，离开父母能发福。生于春夏，吉利。生于秋冬，凶暴。另一说认为是化贵，戒酒。"
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "巳" Then BaziChart.TextD += "生于春夏，吉利。"
-            If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then BaziChart.TextD += "生于秋冬，命主个性过强。"
+            If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Then BaziChart.TextD += "生于秋冬，命主个性过强。"
         End If
         '7.辛丑日甲午时生
         If FourPillarsChart.PillarGanZhi(3) = "辛丑" And FourPillarsChart.PillarGanZhi(4) = "甲午" Then
@@ -125,7 +125,7 @@ Partial Module DayPillarReadings
         If FourPillarsChart.PillarGanZhi(3) = "辛丑" And FourPillarsChart.PillarGanZhi(4) = "丁酉" Then
             PendingText = "辛丑日丁酉时生，高命平稳。逢酉月，行土木运，命主为巡抚、总督，主持一方军政。" + _
                 "碰上年月地支是戌亥子巳未的，是大贵的命。"
-            If BaziChart.PillarNames(4) = "酉" And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "辰" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "辰") Then BaziChart.TextD += "逢酉月，行土木运，命主官运亨通。"
+            If BaziChart.PillarNames(4) = "酉" And (FourPillarsChart.SplitCharacters(2, 2) = "卯" Or FourPillarsChart.SplitCharacters(3, 2) = "卯" Or FourPillarsChart.SplitCharacters(4, 2) = "卯" Or FourPillarsChart.SplitCharacters(5, 2) = "卯") Then BaziChart.TextD += "逢酉月，行土木运，命主官运亨通。"
             ' Year and month branches must both come from 戌亥子巳未 and must differ. Year 戌 with month
             ' 亥 passes; 戌 with 戌 does not.
             If (BaziChart.PillarNames(2) = "戌" Or BaziChart.PillarNames(2) = "亥" Or BaziChart.PillarNames(2) = "子" Or BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "未") And (BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "未") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then BaziChart.TextD += "年月地支是戌亥子巳未的，是大贵的命。"
@@ -241,7 +241,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛巳" And FourPillarsChart.PillarGanZhi(4) = "己丑" Then
             PendingText = "辛巳日己丑时生，逢丑巳辛酉月生，金多克木，命主损伤妻子；做和尚、道士为好。碰上寅卯辰月，行南方运，命主贵显。"
-            If BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "辛" Or BaziChart.PillarNames(4) = "酉" Then BaziChart.TextD += "辛巳日己丑时生，逢丑巳辛酉月生，金多克木，命主不利配偶和子女。"
+            If BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(3) = "辛" Or BaziChart.PillarNames(4) = "酉" Then BaziChart.TextD += "辛巳日己丑时生，逢丑巳辛酉月生，金多克木，命主不利配偶和子女。"
             If (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "辰") And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then BaziChart.TextD += "辛巳日己丑时生，逢寅卯辰月，行南方运，命主贵显。"
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛巳" And FourPillarsChart.PillarGanZhi(4) = "庚寅" Then
@@ -296,7 +296,7 @@ Partial Module DayPillarReadings
             ' neither sentence.
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD += "逢寅午戌，官旺，吉利。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰" Then BaziChart.TextD += "逢申子辰，是平常的命。"
-            If BaziChart.PillarNames(2) = "卯" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD += "年柱地支是卯戌，官印双金，命主富贵双全。"
+            If BaziChart.PillarNames(2) = "卯" Or BaziChart.PillarNames(2) = "戌" Then BaziChart.TextD += "年柱地支是卯戌，官印双金，命主富贵双全。"
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛巳" And FourPillarsChart.PillarGanZhi(4) = "乙未" Then
             PendingText = "辛巳日乙未时生，月通金火，显贵。通运，也显贵。"
@@ -352,7 +352,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛未" And FourPillarsChart.PillarGanZhi(4) = "辛卯" Then
             PendingText = "辛未日辛卯时生，碰上年月纯粹是未丁的，即使是大权贵，也不能善终。逢寅巳亥，纯粹是吉利。"
-            If BaziChart.PillarNames(2) = "丁" And BaziChart.PillarNames(4) = "未" And (BaziChart.PillarNames(2) = "未" And BaziChart.PillarNames(4) = "丁") Then BaziChart.TextD += "辛未日辛卯时生，年月是未丁，位高权重。"
+            If FourPillarsChart.PillarGanZhi(1) = "丁未" And FourPillarsChart.PillarGanZhi(2) = "丁未" Then BaziChart.TextD += "辛未日辛卯时生，年月是未丁，位高权重。"
             If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "亥" Then BaziChart.TextD += "辛未日辛卯时生，逢寅巳亥月，吉利。"
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛未" And FourPillarsChart.PillarGanZhi(4) = "壬辰" Then
@@ -374,7 +374,7 @@ Partial Module DayPillarReadings
         If FourPillarsChart.PillarGanZhi(3) = "辛未" And FourPillarsChart.PillarGanZhi(4) = "甲午" Then
             PendingText = "辛未日甲午时生，碰上申子辰，是偏官有制，吉利。逢丑戌，命主为巡抚，总督，主持一方军政。碰上未月生，显贵。"
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰" Then BaziChart.TextD += "辛未日甲午时生，申子辰月，偏官有制，吉利。"
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑" Then BaziChart.TextD += "辛未日甲午时生，逢丑戌月，从事武职吉利。"
+            If BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "戌" Then BaziChart.TextD += "辛未日甲午时生，逢丑戌月，从事武职吉利。"
             If BaziChart.PillarNames(4) = "未" Then BaziChart.TextD += "辛未日甲午时生，逢未月生，显贵。"
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛未" And FourPillarsChart.PillarGanZhi(4) = "乙未" Then
@@ -503,7 +503,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "辛酉" And FourPillarsChart.PillarGanZhi(4) = "己亥" Then
             PendingText = "辛酉日己亥时生，碰上辰戌丑未，是杂气财官，吉利。地支纯粹是亥字的，冲出巳中丙火为官，命主显贵。"
-            If BaziChart.PillarNames(2) = "戌" Or BaziChart.PillarNames(2) = "未" Or BaziChart.PillarNames(2) = "丑" Or BaziChart.PillarNames(2) = "辰" Then BaziChart.TextD += "辛酉日己亥时生，辰戌丑未月生，是杂气财官，吉利。"
+            If BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "辰" Then BaziChart.TextD += "辛酉日己亥时生，辰戌丑未月生，是杂气财官，吉利。"
             ' Both year and month must be 亥, and TenGodCounts(3) must be nonzero. The sentence
             ' reads that as 丙 fire present.
             If BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "亥" And FourPillarsChart.TenGodCounts(3) <> 0 Then BaziChart.TextD += "辛酉日己亥时生，年月地支是亥，冲出巳中丙火为官，命主显贵。"
