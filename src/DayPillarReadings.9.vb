@@ -96,7 +96,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "壬子" And FourPillarsChart.PillarGanZhi(4) = "乙巳" Then
             PendingText = "壬子日乙巳时生，命贵，但却性格刚强，不允许别人触犯，因此很难成为温柔的妻子和孝顺的子女。生于戌年戌月，柱中煞星纯粹，有木制伏，行木运或金运，是可做三品高官的贵命。"
-            If BaziChart.PillarNames(2) = "戌" Or BaziChart.PillarNames(4) = "戌" Then
+            If BaziChart.PillarNames(2) = "戌" And BaziChart.PillarNames(4) = "戌" Then
                 BaziChart.TextD &= "生于戌年戌月，柱中煞星纯粹，有木制伏，行木运或金运，官运不错。"
             End If
         End If
@@ -153,7 +153,7 @@ Partial Module DayPillarReadings
                 BaziChart.TextD &= "生于辰丑年月，丑戌刑而辰戌冲，吉命。"
             End If
             If BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(2) = "午" And BaziChart.PillarNames(4) = "巳" Then
-                BaziChart.TextD &= "生于辰丑年月，生于巳午年月，财官具旺，吉命。"
+                BaziChart.TextD &= "生于巳午年月，财官具旺，吉命。"
             End If
             If BaziChart.PillarNames(4) = "酉" Then
                 BaziChart.TextD &= "生于酉月，酉戌破害，财库可以为用，吉命。"
@@ -211,9 +211,6 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "壬寅" And FourPillarsChart.PillarGanZhi(4) = "癸卯" Then
             PendingText = "壬寅日癸卯时生，属于背财败禄，命主一生有成有败。生在子年子月，命贵。生在巳月，财官寅巳虽然相刑，但仍是贵命。生在辰戌丑未，官星煞神制伏羊刃，造命皆吉。"
-            If BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(2) = "亥" And BaziChart.PillarNames(4) = "巳" Then
-                BaziChart.TextD &= "年月支为巳亥，主人官运亨通，生活富足，性格诚实。"
-            End If
             If BaziChart.PillarNames(4) = "巳" Then
                 BaziChart.TextD &= "生在巳月，财官寅巳虽然相刑，但仍是贵命。"
             End If
@@ -326,7 +323,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "辰" Or BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "未" Then
                 BaziChart.TextD &= "壬辰日辛丑时生，生于辰戌丑未月，属杂气财官印绶，皆吉。"
             End If
-            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" And FourPillarsChart.TenGodCounts(7) = 1 And FourPillarsChart.TenGodCounts(9) = 1 Then
+            If BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Then
                 BaziChart.TextD &= "壬辰日辛丑时生，生于夏天，可享财禄。"
             End If
             If BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "酉" Then
@@ -422,7 +419,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "戌" Then
                 BaziChart.TextD &= "壬辰日戊申时生，生于戌月，学业优异，仕途顺利。"
             End If
-            If (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "午") And (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "午") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then
+            If (BaziChart.PillarNames(2) = "寅" Or BaziChart.PillarNames(2) = "卯" Or BaziChart.PillarNames(2) = "丑" Or BaziChart.PillarNames(2) = "申" Or BaziChart.PillarNames(2) = "子" Or BaziChart.PillarNames(2) = "午") And (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "午") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then
                 BaziChart.TextD &= "壬辰日戊申时生，生于寅卯丑申子午等年月，造命极贵，从事武职显贵。"
             End If
         End If
@@ -464,7 +461,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "壬午" And FourPillarsChart.PillarGanZhi(4) = "庚子" Then
             PendingText = "壬午日庚子时生，时日子午相冲，主人少有男孩而多生女孩。生在丑未月者，行南方火运则是富贵命。若生在其他年月，可从其他贵命中推看。忌甲午月、癸酉月、辛亥月，甲午月刑凶多是非，癸酉月大受迫害而流离不得善终，辛亥月主人恶死。"
-            If (BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "未") And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then
+            If (BaziChart.PillarNames(4) = "丑" Or BaziChart.PillarNames(4) = "未") And (FourPillarsChart.SplitCharacters(2, 2) = "午" Or FourPillarsChart.SplitCharacters(3, 2) = "午" Or FourPillarsChart.SplitCharacters(4, 2) = "午" Or FourPillarsChart.SplitCharacters(5, 2) = "午") Then
                 BaziChart.TextD &= "生在丑未月者，行南方火运是富贵命。"
             End If
             ' The month pillar must equal 甲午, 癸酉 or 辛亥 in full. A 午 month with another stem gets
@@ -570,10 +567,7 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "寅" Then
                 BaziChart.TextD &= "生于亥卯未寅月，是有权威的贵命。"
             End If
-            If BaziChart.PillarNames(4) = "丑" Then
-                BaziChart.TextD &= "壬午日丙午时生，生于丑月，命贵。"
-            End If
-            If (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "午") And (FourPillarsChart.SplitCharacters(2, 2) = "辰" Or FourPillarsChart.SplitCharacters(3, 2) = "辰" Or FourPillarsChart.SplitCharacters(4, 2) = "辰" Or FourPillarsChart.SplitCharacters(5, 2) = "辰") Then
+            If (BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "丑") And (FourPillarsChart.SplitCharacters(2, 2) = "辰" Or FourPillarsChart.SplitCharacters(3, 2) = "辰" Or FourPillarsChart.SplitCharacters(4, 2) = "辰" Or FourPillarsChart.SplitCharacters(5, 2) = "辰") Then
                 BaziChart.TextD &= "生于子月或丑月，行木运或火运，是文职官员的清贵之命。"
             End If
             If BaziChart.PillarNames(4) = "戌" And (FourPillarsChart.SplitCharacters(2, 2) = "辰" Or FourPillarsChart.SplitCharacters(3, 2) = "辰" Or FourPillarsChart.SplitCharacters(4, 2) = "辰" Or FourPillarsChart.SplitCharacters(5, 2) = "辰") Then
@@ -682,14 +676,11 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "寅" Then
                 BaziChart.TextD &= "壬申日癸卯时生，生于亥卯未寅月，伤官伤尽，命主夫妻和睦，子女孝顺。"
             End If
-            If BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "戌" Then
-                BaziChart.TextD &= "壬申日壬寅时生，生于卯月或戌月，贵命。"
-            End If
-            If BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "寅" Then
-                BaziChart.TextD &= "壬申日壬寅时生，生于子月或寅月，命主大贵。"
+            If BaziChart.PillarNames(4) = "子" Then
+                BaziChart.TextD &= "壬申日癸卯时生，生于子月，子水卯木，命贵。"
             End If
             If BaziChart.PillarNames(2) = "辰" And BaziChart.PillarNames(4) = "辰" Then
-                BaziChart.TextD &= "壬申日壬寅时生，年月支都是辰，适合从事医卜。"
+                BaziChart.TextD &= "壬申日癸卯时生，年月支都是辰，适合从事医卜。"
             End If
         End If
         If FourPillarsChart.PillarGanZhi(3) = "壬申" And FourPillarsChart.PillarGanZhi(4) = "甲辰" Then
@@ -886,9 +877,6 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(2) = "酉" And BaziChart.PillarNames(4) = "酉" Then
                 BaziChart.TextD &= "年月都是酉，主人巨富。"
             End If
-            If BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "巳" Then
-                BaziChart.TextD &= "生于巳午月，不贵也富。"
-            End If
             ' The two tallies must add up to 4 or more. 3 gives no remark.
             If StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22 >= 4 Then
                 BaziChart.TextD &= "柱中戊己土盛，主人患眼疾，是普通的命。"
@@ -912,8 +900,8 @@ Partial Module DayPillarReadings
             If BaziChart.PillarNames(2) = "戌" And BaziChart.PillarNames(4) = "戌" Then
                 BaziChart.TextD &= "柱中地支纯戌，命贵。"
             End If
-            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "卯" Then
-                BaziChart.TextD &= "生于寅卯月，从事武职有利。"
+            If BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "丑" Then
+                BaziChart.TextD &= "生于寅丑月，从事武职有利。"
             End If
             If BaziChart.PillarNames(4) = "戌" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "丑" Then
                 BaziChart.TextD &= "生于戌丑未月，杂气财官，丑戌相刑，命吉。"
@@ -932,7 +920,7 @@ Partial Module DayPillarReadings
         End If
         If FourPillarsChart.PillarGanZhi(3) = "壬戌" And FourPillarsChart.PillarGanZhi(4) = "辛亥" Then
             PendingText = "壬戌日辛亥时生，年轻时即可富贵。生于亥申巳午戌年月，贵至一二品高官。柱中戌子纯一，行水火运，是做高官的贵命。"
-            If BaziChart.PillarNames(2) = "亥" Or BaziChart.PillarNames(2) = "申" Or BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(2) = "戌" Or (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌") Or BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then
+            If (BaziChart.PillarNames(2) = "亥" Or BaziChart.PillarNames(2) = "申" Or BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(2) = "戌") And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then
                 BaziChart.TextD &= "生于亥申巳午戌年月，官运亨通。"
             End If
             ' Both the year and the month branch must be 戌. The day 壬戌 then gives three 戌 branches
