@@ -539,9 +539,9 @@ Friend Module DestinyReport
         End If
 
         '伤官为忌神
-        If FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.SpareFlag20 And FourPillarsChart.SpareFlag13 And StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 + StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 > StemBranchRules.ElementTally23 * StemBranchRules.ElementTally44 + StemBranchRules.ElementTally22 * StemBranchRules.ElementTally41 Then
+        If FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.SpareFlag20 And FourPillarsChart.SpareFlag13 And StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 + StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 > StemBranchRules.ElementTally23 * StemBranchRules.ElementTally43 + StemBranchRules.ElementTally22 * StemBranchRules.ElementTally42 Then
             ' A worked example: with Tally29 = 2, Tally48 = 8, Tally27 = 1 and Tally45 = 7, the
-            ' left side is 16 + 7 = 23. With Tally23 = 1, Tally44 = 7, Tally22 = 1 and Tally41 =
+            ' left side is 16 + 7 = 23. With Tally23 = 1, Tally43 = 7, Tally22 = 1 and Tally42 =
             ' 6, the right side is 7 + 6 = 13. Since 23 > 13, the entry prints. Equal sides print
             ' nothing.
             entryNumber += 1
@@ -558,9 +558,9 @@ Friend Module DestinyReport
 
         '驿马临长生帝旺
         If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "帝") Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "帝") Or
-            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "帝") Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "帝") Then
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) = "帝") Or
+            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) = "帝") Or
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) = "长" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) = "帝") Then
             ' GetLifeStage2 returns single-character stage codes, and "长" and "帝" are matched
             ' literally. A one-character change to those codes would silently stop these entries.
             entryNumber += 1
@@ -569,18 +569,18 @@ Friend Module DestinyReport
 
         '驿马临死绝
         If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "绝") Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "绝") Or
-            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "绝") Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "绝") Then
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) = "绝") Or
+            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) = "绝") Or
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And (LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) = "死" Or LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) = "绝") Then
             entryNumber += 1
             StarText += "　　" & entryNumber & "、驿马所临地支是日主死绝之地，命主见异思迁，没有恒心，一生较难有大成就。" & vbCrLf
         End If
 
         '驿马临官
         If StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "临" Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "临" Or
-            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "临" Or
-            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) = "临" Then
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) = "临" Or
+            StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) = "临" Or
+            (StarRules.IsTravelHorse(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsTravelHorse(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) = "临" Then
             entryNumber += 1
             StarText += "　　" & entryNumber & "、驿马所临地支是日主临官之地，命主名利顺遂，但一生奔波。" & vbCrLf
         End If
@@ -633,7 +633,7 @@ Friend Module DestinyReport
         ' suppressed by any of the combinations Branch2And4Combined, Branch4And6Combined or
         ' Branch4And8Combined.
         If ((BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌") And (FourPillarsChart.TenGodCounts(3) <> 0 Or FourPillarsChart.TenGodCounts(4) <> 0) And (FourPillarsChart.TenGodCounts(5) <> 0 Or FourPillarsChart.TenGodCounts(10) <> 0) Or
-            ((BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰") And (FourPillarsChart.TenGodCounts(9) <> 0 Or FourPillarsChart.TenGodCounts(10) <> 0 Or FourPillarsChart.TenGodCounts(5) <> 0 Or FourPillarsChart.TenGodCounts(6) <> 0) And (FourPillarsChart.TenGodCounts(3) <> 0 Or FourPillarsChart.TenGodCounts(8) <> 0) Or FourPillarsChart.TenGodCounts(1) <> 0 Or FourPillarsChart.TenGodCounts(5) <> 0) Or
+            ((BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "辰") And (FourPillarsChart.TenGodCounts(9) <> 0 Or FourPillarsChart.TenGodCounts(10) <> 0 Or FourPillarsChart.TenGodCounts(5) <> 0 Or FourPillarsChart.TenGodCounts(6) <> 0) And (FourPillarsChart.TenGodCounts(3) <> 0 Or FourPillarsChart.TenGodCounts(8) <> 0 Or FourPillarsChart.TenGodCounts(1) <> 0 Or FourPillarsChart.TenGodCounts(5) <> 0)) Or
             (BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑") And (FourPillarsChart.TenGodCounts(7) <> 0 Or FourPillarsChart.TenGodCounts(8) <> 0) And (FourPillarsChart.TenGodCounts(2) <> 0 Or FourPillarsChart.TenGodCounts(7) <> 0) Or
             (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "未") And (FourPillarsChart.TenGodCounts(1) <> 0 Or FourPillarsChart.TenGodCounts(2) <> 0) And (FourPillarsChart.TenGodCounts(4) <> 0 Or FourPillarsChart.TenGodCounts(9) <> 0)) And
             Not PillarRelations.Branch2And4Combined And Not PillarRelations.Branch4And6Combined And Not PillarRelations.Branch4And8Combined Then
@@ -884,9 +884,9 @@ Friend Module DestinyReport
         ' 正官 and 偏官 must both appear in the stems with SpareFlag13 clear. The flagged stem, row 0,
         ' 1 or 2, must also not combine with any of the other stem positions listed.
         If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TenGodInStems(2) And Not FourPillarsChart.SpareFlag13 And
-            ((FourPillarsChart.StemTenGodFlags(0, 1) Or FourPillarsChart.StemTenGodFlags(0, 1)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(3)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(5)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(7)) Or
-            (FourPillarsChart.StemTenGodFlags(1, 1) Or FourPillarsChart.StemTenGodFlags(1, 1)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(5)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(3)) Or
-            (FourPillarsChart.StemTenGodFlags(2, 1) Or FourPillarsChart.StemTenGodFlags(2, 1)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(5), BaziChart.PillarNames(7))) Then
+            ((FourPillarsChart.StemTenGodFlags(0, 1) Or FourPillarsChart.StemTenGodFlags(0, 2)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(3)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(5)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(7)) Or
+            (FourPillarsChart.StemTenGodFlags(1, 1) Or FourPillarsChart.StemTenGodFlags(1, 2)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(5)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(3)) Or
+            (FourPillarsChart.StemTenGodFlags(2, 1) Or FourPillarsChart.StemTenGodFlags(2, 2)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(1), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(7)) And Not LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(5), BaziChart.PillarNames(7))) Then
             entryNumber += 1
             StarText += "　　" & entryNumber & "、官杀混杂，性情不定，作事没主见，易受人左右，宗教信仰不坚定。" & vbCrLf
         End If
@@ -955,8 +955,8 @@ Friend Module DestinyReport
             entryNumber += 1
             StarText += "　　" & entryNumber & "、天干有壬癸甲，家中有人或本人多心计。" & vbCrLf
         End If
-        ' Each of the four branches, 辰, 午, 酉 and 亥, must appear at least twice.
-        If FourPillarsChart.TwelveStageCounts(5) >= 2 And FourPillarsChart.TwelveStageCounts(7) >= 2 And FourPillarsChart.TwelveStageCounts(10) >= 2 And FourPillarsChart.TwelveStageCounts(12) >= 2 Then
+        ' Any one of the four branches, 辰, 午, 酉 or 亥, appearing at least twice is enough.
+        If FourPillarsChart.TwelveStageCounts(5) >= 2 Or FourPillarsChart.TwelveStageCounts(7) >= 2 Or FourPillarsChart.TwelveStageCounts(10) >= 2 Or FourPillarsChart.TwelveStageCounts(12) >= 2 Then
             entryNumber += 1
             StarText += "　　" & entryNumber & "、八字有自刑，平生多有刑克之事发生，易被一时不良的人所利用，而自己未必有自知自明。" & vbCrLf
         End If
