@@ -200,7 +200,7 @@ Partial Module FlagRegistry
                 ' This tests the single tallies ElementTally21 and ElementTally22, not the pair
                 ' sums used on the next lines.
                 If Not StemBranchRules.ElementTally21 = 0 And Not StemBranchRules.ElementTally22 = 0 And Not (StemBranchRules.ElementTally29 + StemBranchRules.ElementTally27) = 0 Then BaZiPatternDeterminer.DayLabel = BaZiPatternDeterminer.DayLabel & "乙木得水滋润，杀印相生，富贵双全之命。"
-                If (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) = 0 And (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) = 0 Then BaZiPatternDeterminer.DayLabel = BaZiPatternDeterminer.DayLabel & "命中有金无水，普通之命。"
+                If (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) = 0 And Not (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) = 0 Then BaZiPatternDeterminer.DayLabel = BaZiPatternDeterminer.DayLabel & "命中有金无水，普通之命。"
                 If (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21) >= 2 And (StemBranchRules.ElementTally22 + StemBranchRules.ElementTally23) >= 2 And (StemBranchRules.ElementTally29 + StemBranchRules.ElementTally27) = 0 Then BaZiPatternDeterminer.DayLabel = BaZiPatternDeterminer.DayLabel + "命中金水过多而无火，命局太寒，很难富贵，行火运吉利。"
                 ' Not (x < 4) means the pair sum is at least 4.
                 If Not (StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30) < 4 Then BaZiPatternDeterminer.DayLabel = BaZiPatternDeterminer.DayLabel + "命中财多身弱，为富屋贫人。"
