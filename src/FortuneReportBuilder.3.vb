@@ -731,7 +731,7 @@ Partial Module FortuneReportBuilder
                 If StarRules.GetRomanceKind(BaziChart.PillarNames(2), 岁运模糊综(临时计数), BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) Mod 2) = 0 Then
                     QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇红鸾，此年多有异性缘，应当妥善处理和异性的交往方式，防患于未然。" & vbCrLf
                 Else
-                    QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇红鸾，此年多有异性缘，应当妥善处理和异性的交往方式，防患于未然。" & vbCrLf
+                    QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　流年遇红鸾，此年多有异性缘，未婚者易交到朋友，已婚者也易遇到异性朋友，要自己把握噢。" & vbCrLf
                 End If
             End If
 
