@@ -282,9 +282,9 @@ Partial Module FortuneReportBuilder
                 End If
             End If
 
-            ' For women aged 26 to 39 only, either the year stem combining with PillarNames(8) or
+            ' For women aged 26 to 39 only, either the year branch combining with PillarNames(8) or
             ' the year branch clashing with it is enough.
-            If (LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(8), yearStems(age)) Or LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(8), yearBranches(age))) And BaziChart.Gender2 = "女" And age > 25 And age < 40 Then
+            If (LifeStageCalculator.IsBranchSixCombination(BaziChart.PillarNames(8), yearBranches(age)) Or LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(8), yearBranches(age))) And BaziChart.Gender2 = "女" And age > 25 And age < 40 Then
                 SenaryValues(age) = SenaryValues(age) & "　　流年合或冲时支，此年容易怀孕或生子，如果丈夫的时柱是喜用神，更验。" & vbNewLine
             End If
 
