@@ -80,6 +80,8 @@ Module LunarCalendarCalculator
 
             Catch error1 As Exception
                 MsgBox(error1.Message)
+                BaziChart.UseAltRule126 = True
+                Exit Sub
             End Try
         End Using
         Dim connection2 As OleDbConnection = New OleDbConnection(connectionString)
@@ -116,6 +118,8 @@ Module LunarCalendarCalculator
 
             Catch error2 As Exception
                 MsgBox(error2.Message)
+                BaziChart.UseAltRule126 = True
+                Exit Sub
             End Try
 
         Finally
@@ -278,6 +282,8 @@ Module LunarCalendarCalculator
 
             Catch error3
                 MsgBox(error3.Message)
+                BaziChart.UseAltRule126 = True
+                Exit Sub
             End Try
 
         Finally
@@ -586,6 +592,8 @@ Module LunarCalendarCalculator
                     reader.Close()
                 Catch queryError
                     MsgBox(queryError.Message)
+                    BaziChart.UseAltRule126 = True
+                    Exit Sub
 
                 End Try
             Finally
