@@ -33,8 +33,8 @@ Partial Module MarriageFortune
             NoteCount += 1S
             Report &= "　　" & NoteCount & "、日干克日支，较有大男子主义。" & vbCrLf
         End If
-        If BaziChart.Gender2 = "男" And LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetStemElement(BaziChart.PillarNames(6)), _
-            LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(5))) Then
+        If BaziChart.Gender2 = "男" And LifeStageCalculator.ElementOvercomes(LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(6)), _
+            LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5))) Then
             NoteCount += 1S
             Report &= "　　" & NoteCount & "、日支克日干，妻为女性主义者。" & vbCrLf
         End If
@@ -43,8 +43,8 @@ Partial Module MarriageFortune
             NoteCount += 1S
             Report &= "　　" & NoteCount & "、日干生日支，自己对家庭比较负责，较疼爱妻子。" & vbCrLf
         End If
-        If BaziChart.Gender2 = "男" And LifeStageCalculator.ElementGenerates(LifeStageCalculator.GetStemElement(BaziChart.PillarNames(6)), _
-            LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(5))) Then
+        If BaziChart.Gender2 = "男" And LifeStageCalculator.ElementGenerates(LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(6)), _
+            LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5))) Then
             NoteCount += 1S
             Report &= "　　" & NoteCount & "、日支生日干，妻子较疼爱丈夫，帮助丈夫。" & vbCrLf
         End If
