@@ -47,7 +47,7 @@ Partial Friend Module MarriageFortune
         ' Only the stem 庚 at index 5 is tested here, together with a non-zero stage count 6.
         If BaziChart.Gender2 = "女" And BaziChart.PillarNames(5) = "庚" And FourPillarsChart.TwelveStageCounts(6) <> 0 Then
             NoteCount += 1
-            Report &= "　　" & NoteCount & "、地支七杀是日主之长生，可配贵夫。"
+            Report &= "　　" & NoteCount & "、地支七杀是日主之长生，可配贵夫。" & vbCrLf
         End If
 
         If BaziChart.Gender2 = "女" And LifeStageCalculator.BranchGodPresent(2) = True And PillarRelations.Branch2And6Combined = False And PillarRelations.Branch4And6Combined = False And PillarRelations.Branch6And8Combined = False Then
@@ -150,7 +150,7 @@ Partial Friend Module MarriageFortune
             Report &= "　　" & NoteCount & "、官杀混杂财星太多，意志不坚，易有私情，更防婚变。" & vbCrLf
         End If
 
-        If (BaziChart.Gender2 = "女") And ((FourPillarsChart.StemTenGodFlags(0, 2) And StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 2) And (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4)))) Or (FourPillarsChart.StemTenGodFlags(2, 2) And StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8)))) Then
+        If (BaziChart.Gender2 = "女") And ((FourPillarsChart.StemTenGodFlags(0, 2) And StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) Or (FourPillarsChart.StemTenGodFlags(1, 2) And (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4)))) Or (FourPillarsChart.StemTenGodFlags(2, 2) And (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8))))) Then
             NoteCount += 1
             Report &= "　　" & NoteCount & "、杀坐桃花，异性缘佳，但易因桃花惹出事端。婚姻难得稳定。" & vbCrLf
         End If
