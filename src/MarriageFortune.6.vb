@@ -382,18 +382,18 @@ Partial Module MarriageFortune
             ' These three rules have no gender test. They append to Report rather than
             ' SectionFour, yet still advance the shared NoteCount. And binds tighter than Or, so
             ' each element name counts only with its own SpareFlag. Nothing short-circuits, so
-            ' GetPairElement is called five times per rule. The three rules differ only in which
-            ' harmed, combined and clashed flags must be clear.
+            ' GetPairElement is called five times per rule. The three rules differ in which branch
+            ' is paired with the day branch and in which harmed, combined and clashed flags must be clear.
             NoteCount += 1
             Report += "　　" + CStr(NoteCount) + "、日支为喜用神，与时支再合成喜用神，配偶对自己事业很有帮助，两人很默契，再事业方面配合的天衣无缝。" & vbCrLf & ""
         End If
         ' ////////////////////////////////////  对家人帮助好，十分配偶对自己的家人和睦
-        If (LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "金" And SpareFlag23 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "木" And SpareFlag24 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "水" And SpareFlag25 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "火" And SpareFlag26 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "土" And SpareFlag27) And BranchGodPresent(2) And Not Branch6And8Harmed And Not Branch2And6Harmed And Not Branch2And6Combined And Not Branch6And8Combined And Not Branch2And6Clashed And Not Branch6And8Clashed Then
+        If (LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(4)) = "金" And SpareFlag23 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(4)) = "木" And SpareFlag24 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(4)) = "水" And SpareFlag25 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(4)) = "火" And SpareFlag26 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(4)) = "土" And SpareFlag27) And BranchGodPresent(2) And Not Branch6And8Harmed And Not Branch2And6Harmed And Not Branch2And6Combined And Not Branch6And8Combined And Not Branch2And6Clashed And Not Branch6And8Clashed Then
             NoteCount += 1
             Report += "　　" + CStr(NoteCount) + "、日支为喜用神，与月支再合成喜用神，会和他人配合默契，敦亲睦邻，夫妻恩爱，和家人关系也很好。" & vbCrLf & ""
         End If
         ' ///////////////////////  对父母恩义厚，就算配偶的父母很喜欢自己，十分恩爱的意思
-        If (LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "金" And SpareFlag23 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "木" And SpareFlag24 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "水" And SpareFlag25 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "火" And SpareFlag26 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(8)) = "土" And SpareFlag27) And BranchGodPresent(2) And Not Branch6And8Harmed And Not Branch4And6Harmed And Not Branch4And6Combined And Not Branch6And8Combined And Not Branch4And6Clashed And Not Branch6And8Clashed Then
+        If (LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(2)) = "金" And SpareFlag23 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(2)) = "木" And SpareFlag24 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(2)) = "水" And SpareFlag25 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(2)) = "火" And SpareFlag26 Or LifeStageCalculator.GetPairElement(PillarNames(6), PillarNames(2)) = "土" And SpareFlag27) And BranchGodPresent(2) And Not Branch6And8Harmed And Not Branch4And6Harmed And Not Branch4And6Combined And Not Branch6And8Combined And Not Branch4And6Clashed And Not Branch6And8Clashed Then
             NoteCount += 1
             Report += "　　" + CStr(NoteCount) + "、日支为喜用神，与年支再合成喜用神，表示配偶深得己方长辈之喜爱，相处融洽。" & vbCrLf & ""
         End If
@@ -401,10 +401,10 @@ Partial Module MarriageFortune
         If (Gender2 = "女") And ((IsPeachBlossom(PillarNames(6), PillarNames(2)) And IsRobberyStar(PillarNames(6), PillarNames(2)) And (Branch2And4Clashed Or Branch2And4Combined)) Or _
                           ((IsPeachBlossom(PillarNames(6), PillarNames(4)) Or IsPeachBlossom(PillarNames(2), PillarNames(4))) And (IsRobberyStar(PillarNames(6), PillarNames(4)) Or IsRobberyStar(PillarNames(2), PillarNames(4))) And (Branch2And4Clashed Or Branch2And4Combined Or Branch4And6Clashed Or Branch4And6Combined)) Or _
                           (IsPeachBlossom(PillarNames(2), PillarNames(6)) And IsRobberyStar(PillarNames(2), PillarNames(6)) And (Branch4And6Clashed Or Branch4And6Combined Or Branch6And8Clashed Or Branch6And8Combined)) Or _
-                          ((IsPeachBlossom(PillarNames(6), PillarNames(8)) Or IsPeachBlossom(PillarNames(2), PillarNames(8))) And (IsRobberyStar(PillarNames(2), PillarNames(8)) Or IsRobberyStar(PillarNames(6), PillarNames(8))) And (Branch4And8Clashed Or Branch4And8Combined))) Then
+                          ((IsPeachBlossom(PillarNames(6), PillarNames(8)) Or IsPeachBlossom(PillarNames(2), PillarNames(8))) And (IsRobberyStar(PillarNames(2), PillarNames(8)) Or IsRobberyStar(PillarNames(6), PillarNames(8))) And (Branch6And8Clashed Or Branch6And8Combined))) Then
             ' Each peach-blossom position counts only with the clash or combination flags listed
             ' beside it. The year goes with year–month, the month with year–month or month–day,
-            ' the day with month–day or day–hour, and the hour with the 4–8 pair.
+            ' the day with month–day or day–hour, and the hour with day–hour.
             NoteCount += 1
             SectionFour += "　　" + CStr(NoteCount) + "、桃花临劫，遇刑冲， 因色破财或引起争斗官司。" & vbCrLf & ""
         End If
