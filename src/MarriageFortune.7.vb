@@ -13,7 +13,7 @@ Partial Module MarriageFortune
         ' joined by Or. Each alternative needs its peach-blossom check, the BranchTenGodFlags
         ' entry for one pillar (first index 0 to 3) and one of its listed clash or combine flags.
         ' The outer parentheses put all four alternatives under the single Gender2 test.
-        If BaziChart.Gender2 = "女" And (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.BranchTenGodFlags(0, 2) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And FourPillarsChart.BranchTenGodFlags(1, 2) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And FourPillarsChart.BranchTenGodFlags(2, 2) And (PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And FourPillarsChart.BranchTenGodFlags(3, 2) And (PillarRelations.Branch4And8Clashed Or PillarRelations.Branch4And8Combined)) Then
+        If BaziChart.Gender2 = "女" And (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(2)) And FourPillarsChart.BranchTenGodFlags(0, 2) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(4)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(4))) And FourPillarsChart.BranchTenGodFlags(1, 2) And (PillarRelations.Branch2And4Clashed Or PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) And FourPillarsChart.BranchTenGodFlags(2, 2) And (PillarRelations.Branch4And6Clashed Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined) Or (StarRules.IsPeachBlossom(BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or StarRules.IsPeachBlossom(BaziChart.PillarNames(2), BaziChart.PillarNames(8))) And FourPillarsChart.BranchTenGodFlags(3, 2) And (PillarRelations.Branch6And8Clashed Or PillarRelations.Branch6And8Combined)) Then
             ' NoteCount is raised before the text is built, so the note shows the new count.
             ' Starting from 0, the first note is numbered 1.
             NoteCount += 1
@@ -52,14 +52,17 @@ Partial Module MarriageFortune
             NoteCount += 1
             ' The base text ends without CR LF. A line break comes only from one of the two
             ' follow-up sentences below, and those run only when SpareFlag13 and SpareFlag14 are
-            ' both set or both clear. When the two flags differ, this note ends with no break, and
-            ' the next note starts on the same line.
+            ' both set or both clear. When the two flags differ, a bare line break ends this note
+            ' instead.
             SectionFour = SectionFour & ChrW(12288) & ChrW(12288) & NoteCount & "、月柱为夫星，与日柱合，丈夫为童年之伴或有亲戚关系。"
             If FourPillarsChart.SpareFlag13 And FourPillarsChart.SpareFlag14 Then
                 SectionFour = SectionFour & "夫星为喜用神，深得丈夫疼爱。" & Chr(13) & Chr(10)
             End If
             If Not FourPillarsChart.SpareFlag13 And Not FourPillarsChart.SpareFlag14 Then
                 SectionFour = SectionFour & "夫星为忌神，不得丈夫疼爱。" & Chr(13) & Chr(10)
+            End If
+            If FourPillarsChart.SpareFlag13 Xor FourPillarsChart.SpareFlag14 Then
+                SectionFour = SectionFour & Chr(13) & Chr(10)
             End If
         End If
         If BaziChart.Gender2 = "男" And (LifeStageCalculator.IsStemCombination(BaziChart.PillarNames(3), BaziChart.PillarNames(5)) And (FourPillarsChart.StemTenGodFlags(1, 5) Or FourPillarsChart.StemTenGodFlags(1, 6)) Or PillarRelations.Branch4And6Harmed And (FourPillarsChart.BranchTenGodFlags(1, 5) Or FourPillarsChart.BranchTenGodFlags(1, 6))) Then
@@ -293,7 +296,7 @@ Partial Module MarriageFortune
         ' is looser and the PillarWeights(3) < 15 bound is the same. Both notes are then written.
         If BaziChart.Gender2 = "女" And BaZiPatternDeterminer.PillarWeights(1) > 30 And BaZiPatternDeterminer.PillarWeights(3) < 15 Then
             NoteCount += 1
-            SectionFour = SectionFour & ChrW(12288) & ChrW(12288) & NoteCount & "、女命身弱官杀强，适宜晚婚。" & Chr(13) & Chr(10)
+            SectionFour = SectionFour & ChrW(12288) & ChrW(12288) & NoteCount & "、女命身旺官杀弱，适宜晚婚。" & Chr(13) & Chr(10)
         End If
         If BaziChart.Gender2 = "男" And BaZiPatternDeterminer.PillarWeights(1) < 12 And BaZiPatternDeterminer.PillarWeights(2) < 15 And BaZiPatternDeterminer.PillarWeights(4) > 35 Then
             NoteCount += 1
