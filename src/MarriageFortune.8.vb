@@ -64,7 +64,7 @@ Partial Module MarriageFortune
             SectionFour &= "　　" & NoteCount & "、女命日坐伤官，不利婚姻，难得夫助，适宜晚婚，否则于事业家庭有阻碍。" & vbCrLf
         End If
 
-        If BaziChart.Gender2 = "女" And (FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(8)) Or FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
+        If BaziChart.Gender2 = "女" And (FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(4), BaziChart.PillarNames(6)) Or FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) Or FourPillarsChart.IsDrainingPair(BaziChart.PillarNames(5), BaziChart.PillarNames(4), BaziChart.PillarNames(6), BaziChart.PillarNames(8))) Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、女命日支合化成伤官局，适宜晚婚，否则于事业家庭有阻碍。" & vbCrLf
         End If
@@ -140,7 +140,7 @@ Partial Module MarriageFortune
             SectionFour &= "　　" & NoteCount & "、日为七杀或偏印，妻多小产。" & vbCrLf
         End If
 
-        If BaziChart.Gender2 = "男" And FourPillarsChart.TenGodCounts(1) And FourPillarsChart.TenGodCounts(2) And FourPillarsChart.TenGodCounts(3) And FourPillarsChart.TenGodCounts(4) Then
+        If BaziChart.Gender2 = "男" And FourPillarsChart.TenGodCounts(1) <> 0 And FourPillarsChart.TenGodCounts(2) <> 0 And FourPillarsChart.TenGodCounts(3) <> 0 And FourPillarsChart.TenGodCounts(4) <> 0 Then
             NoteCount += 1
             SectionFour &= "　　" & NoteCount & "、柱中甲乙丙丁无间断，不利妻。" & vbCrLf
         End If
