@@ -208,7 +208,7 @@ Module PillarRelations
             UpperStemScore -= 1
             MiddleStemScore += 1
         End If
-        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And RowTwoLinks(2) = True And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(3), BaziChart.PillarNames(1)) = True Then
+        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And ActiveCombinationFlags(2) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(7), BaziChart.PillarNames(5)) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(5), BaziChart.PillarNames(3)) = True And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(3), BaziChart.PillarNames(1)) = True Then
             RowOneLinks(2) = True
             UpperStemScore -= 1
             MiddleStemScore -= 1
@@ -232,14 +232,14 @@ Module PillarRelations
             MiddleStemScore -= 1
             BaseStemScore += 1
         End If
-        ' RowThreeLinks(2) is only assigned in the row-three blocks further down. At this point it
-        ' still holds what ResetState or an earlier call left, not the result for this chart.
-        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And ActiveCombinationFlags(2) = False And RowThreeLinks(2) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(5), BaziChart.PillarNames(3)) = True Then
+        ' RowThreeLinks(2) is only assigned in the row-three blocks further down, so stem 7
+        ' controlling stem 5 is tested directly here instead of reading that flag.
+        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And ActiveCombinationFlags(2) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(7), BaziChart.PillarNames(5)) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(5), BaziChart.PillarNames(3)) = True Then
             RowTwoLinks(2) = True
             MiddleStemScore -= 1
             BaseStemScore -= 1
         End If
-        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And ActiveCombinationFlags(2) = False And RowThreeLinks(2) = False And LifeStageCalculator.IsStemGenerating(BaziChart.PillarNames(5), BaziChart.PillarNames(3)) = True Then
+        If ActiveCombinationFlags(0) = False And ActiveCombinationFlags(1) = False And ActiveCombinationFlags(2) = False And LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(7), BaziChart.PillarNames(5)) = False And LifeStageCalculator.IsStemGenerating(BaziChart.PillarNames(5), BaziChart.PillarNames(3)) = True Then
             RowTwoLinks(3) = True
             MiddleStemScore += 1
             BaseStemScore -= 1
@@ -283,7 +283,7 @@ Module PillarRelations
         ' later = compares, so it holds the And of all the listed tests.
         Dim 五行相冲 As Boolean
         Dim 五行1, 五行2 As String
-        五行相冲 = ActiveCombinationFlags(1) = False And RowOneLinks(2) = False
+        五行相冲 = ActiveCombinationFlags(0) = False And RowOneLinks(2) = False
         五行1 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(1))
         五行2 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2))
         ' Stem 1 acting on branch 2. VB's And does not short-circuit, so GetElementRelation runs
@@ -293,7 +293,7 @@ Module PillarRelations
             UpperStemScore -= 1
             UpperBranchScore -= 1
         End If
-        五行相冲 = ActiveCombinationFlags(1) = False And RowOneLinks(2) = False
+        五行相冲 = ActiveCombinationFlags(0) = False And RowOneLinks(2) = False
         五行1 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(1))
         五行2 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2))
         ' This block uses the same gate and the same two elements as the block above, so change
@@ -303,7 +303,7 @@ Module PillarRelations
             UpperStemScore -= 1
             UpperBranchScore += 1
         End If
-        五行相冲 = ActiveCombinationFlags(1) = False And Branch2And4Combined = False And Branch2And6Combined = False And BranchRelationFlags(0) = False
+        五行相冲 = ActiveCombinationFlags(0) = False And Branch2And4Combined = False And Branch2And6Combined = False And BranchRelationFlags(0) = False
         五行1 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2))
         五行2 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(1))
         ' Branch 2 acting on stem 1. It is skipped when Branch2And4Combined or Branch2And6Combined
@@ -312,7 +312,7 @@ Module PillarRelations
             UpperStemScore -= 1
             UpperBranchScore -= 1
         End If
-        五行相冲 = ActiveCombinationFlags(1) = False And Branch2And4Combined = False And Branch2And6Combined = False And BranchRelationFlags(0) = False
+        五行相冲 = ActiveCombinationFlags(0) = False And Branch2And4Combined = False And Branch2And6Combined = False And BranchRelationFlags(0) = False
         五行1 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(2))
         五行2 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(1))
         ' 相生 from the branch raises the stem by 1 and lowers the branch by 1.
@@ -400,7 +400,7 @@ Module PillarRelations
             LowerStemScore -= 1
             LowerBranchScore += 1
         End If
-        五行相冲 = ActiveCombinationFlags(2) = False And Branch4And8Combined = False And Branch6And8Combined = False And BranchRelationFlags(0) = False
+        五行相冲 = ActiveCombinationFlags(2) = False And Branch4And8Combined = False And Branch6And8Combined = False And BranchRelationFlags(2) = False
         五行1 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(8))
         五行2 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(7))
         ' Branch 8 acting on stem 7.
@@ -408,7 +408,7 @@ Module PillarRelations
             LowerStemScore -= 1
             LowerBranchScore -= 1
         End If
-        五行相冲 = ActiveCombinationFlags(2) = False And Branch4And8Combined = False And Branch6And8Combined = False And BranchRelationFlags(0) = False
+        五行相冲 = ActiveCombinationFlags(2) = False And Branch4And8Combined = False And Branch6And8Combined = False And BranchRelationFlags(2) = False
         五行1 = LifeStageCalculator.GetBranchElement(BaziChart.PillarNames(8))
         五行2 = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(7))
         If 五行相冲 And LifeStageCalculator.GetElementRelation(五行1, 五行2) = "相生" Then
@@ -530,22 +530,22 @@ Module PillarRelations
         End If
         ' 水 follows the same structure as 金, with its own branch 4 characters and 水 as the target
         ' element.
-        If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(3) = "辛" And BaziChart.PillarNames(1) <> "丙" And BaziChart.PillarNames(7) <> "辛" And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "亥" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
+        If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(3) = "辛" And BaziChart.PillarNames(1) <> "丙" And BaziChart.PillarNames(7) <> "辛" And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "辰" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
             ActiveCombinationFlags(1) = True
             CombinationMarks(2, 0) = True
             CombinationNames(2, 0) = "水"
         End If
-        If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(7) = "辛" And (BaziChart.PillarNames(3) <> "辛" Or BaziChart.PillarNames(3) = "辛" And BaziChart.PillarNames(1) = "丙") And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "亥" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
+        If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(7) = "辛" And (BaziChart.PillarNames(3) <> "辛" Or BaziChart.PillarNames(3) = "辛" And BaziChart.PillarNames(1) = "丙") And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "辰" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
             ActiveCombinationFlags(2) = True
             CombinationMarks(2, 0) = True
             CombinationNames(2, 0) = "水"
         End If
-        If BaziChart.PillarNames(5) = "辛" And BaziChart.PillarNames(3) = "丙" And BaziChart.PillarNames(7) <> "丙" And BaziChart.PillarNames(1) <> "辛" And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "亥" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
+        If BaziChart.PillarNames(5) = "辛" And BaziChart.PillarNames(3) = "丙" And BaziChart.PillarNames(7) <> "丙" And BaziChart.PillarNames(1) <> "辛" And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "辰" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
             ActiveCombinationFlags(1) = True
             CombinationMarks(2, 0) = True
             CombinationNames(2, 0) = "水"
         End If
-        If BaziChart.PillarNames(5) = "辛" And BaziChart.PillarNames(7) = "丙" And (BaziChart.PillarNames(3) <> "丙" Or BaziChart.PillarNames(3) = "丙" And BaziChart.PillarNames(1) = "辛") And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "亥" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
+        If BaziChart.PillarNames(5) = "辛" And BaziChart.PillarNames(7) = "丙" And (BaziChart.PillarNames(3) <> "丙" Or BaziChart.PillarNames(3) = "丙" And BaziChart.PillarNames(1) = "辛") And (BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "子" Or BaziChart.PillarNames(4) = "申" Or BaziChart.PillarNames(4) = "辰" Or LifeStageCalculator.GetTriadElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水" Or LifeStageCalculator.GetTripleBranchElement(BaziChart.PillarNames(2), BaziChart.PillarNames(6), BaziChart.PillarNames(8)) = "水") Then
             ActiveCombinationFlags(2) = True
             CombinationMarks(2, 0) = True
             CombinationNames(2, 0) = "水"
@@ -723,7 +723,7 @@ Module PillarRelations
             BranchResultNames(1, 2) = "金"
         End If
         ' 巳 with 申 gives 水 in row 2 and needs a 水 stem (五行1).
-        If (BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "申" And ThirdElementFlags(0) = False And ThirdElementFlags(1) = False And 五行1 = True And Branch4And6Combined = False Or BaziChart.PillarNames(2) = "申" And BaziChart.PillarNames(4) = "巳" And ThirdElementFlags(0) = False And ThirdElementFlags(1) = False And 五行1 = True And Branch4And6Combined = False) And SecondElementFlags(0) = False And SecondElementFlags(3) = False And FirstElementFlags(0) = False And FirstElementFlags(1) = False Then
+        If (BaziChart.PillarNames(2) = "巳" And BaziChart.PillarNames(4) = "申" And ThirdElementFlags(0) = False And ThirdElementFlags(1) = False And 五行1 = True And Branch4And6Combined = False Or BaziChart.PillarNames(2) = "申" And BaziChart.PillarNames(4) = "巳" And ThirdElementFlags(0) = False And ThirdElementFlags(1) = False And 五行1 = True And Branch4And6Combined = False) And SecondElementFlags(0) = False And SecondElementFlags(2) = False And FirstElementFlags(0) = False And FirstElementFlags(1) = False Then
             BranchRelationFlags(0) = True
             BranchResultFlags(2) = True
             BranchResultNames(2, 0) = "水"
@@ -1014,7 +1014,7 @@ Module PillarRelations
             BaseBranchScore -= 1
             MiddleBranchScore -= 1
         End If
-        If (BaziChart.PillarNames(6) = "巳" And BaziChart.PillarNames(8) = "申" And BaziChart.PillarNames(4) <> "酉" Or BaziChart.PillarNames(6) = "申" And BaziChart.PillarNames(8) = "巳" And BaziChart.PillarNames(4) <> "子") And SecondElementFlags(2) = False And SecondElementFlags(3) = False And FirstElementFlags(0) = False And FirstElementFlags(3) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
+        If (BaziChart.PillarNames(6) = "巳" And BaziChart.PillarNames(8) = "申" And BaziChart.PillarNames(4) <> "酉" Or BaziChart.PillarNames(6) = "申" And BaziChart.PillarNames(8) = "巳" And BaziChart.PillarNames(4) <> "子") And SecondElementFlags(1) = False And SecondElementFlags(3) = False And FirstElementFlags(0) = False And FirstElementFlags(1) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
             BaseBranchScore -= 1
             LowerBranchScore -= 1
         End If
@@ -1026,7 +1026,7 @@ Module PillarRelations
             BaseBranchScore -= 1
             MiddleBranchScore -= 1
         End If
-        If (BaziChart.PillarNames(6) = "申" And BaziChart.PillarNames(8) = "寅" And BaziChart.PillarNames(4) <> "子" Or BaziChart.PillarNames(6) = "寅" And BaziChart.PillarNames(8) = "申" And BaziChart.PillarNames(4) <> "午") And SecondElementFlags(2) = False And SecondElementFlags(3) = False And FirstElementFlags(0) = False And FirstElementFlags(3) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
+        If (BaziChart.PillarNames(6) = "申" And BaziChart.PillarNames(8) = "寅" And BaziChart.PillarNames(4) <> "子" Or BaziChart.PillarNames(6) = "寅" And BaziChart.PillarNames(8) = "申" And BaziChart.PillarNames(4) <> "午") And SecondElementFlags(0) = False And SecondElementFlags(2) = False And FirstElementFlags(1) = False And FirstElementFlags(3) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
             BaseBranchScore -= 1
             LowerBranchScore -= 1
         End If
@@ -1062,7 +1062,7 @@ Module PillarRelations
             BaseBranchScore -= 1
             MiddleBranchScore -= 1
         End If
-        If (BaziChart.PillarNames(6) = "戌" And BaziChart.PillarNames(8) = "未" And BaziChart.PillarNames(4) <> "午" Or BaziChart.PillarNames(6) = "未" And BaziChart.PillarNames(8) = "戌" And BaziChart.PillarNames(4) <> "卯") And SecondElementFlags(1) = False And SecondElementFlags(0) = False And FirstElementFlags(3) = False And FirstElementFlags(0) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
+        If (BaziChart.PillarNames(6) = "戌" And BaziChart.PillarNames(8) = "未" And BaziChart.PillarNames(4) <> "午" Or BaziChart.PillarNames(6) = "未" And BaziChart.PillarNames(8) = "戌" And BaziChart.PillarNames(4) <> "卯") And SecondElementFlags(3) = False And SecondElementFlags(0) = False And FirstElementFlags(2) = False And FirstElementFlags(3) = False And Branch4And6Combined = False And Branch2And6Combined = False And Branch4And8Combined = False And BranchRelationFlags(1) = False Then
             BaseBranchScore -= 1
             LowerBranchScore -= 1
         End If
