@@ -108,6 +108,7 @@ Module StemBranchRules
                 InteractionScore = 7
                 Return True
             ElseIf (branch = "未" Or branch = "辰" Or branch = "丑") Then
+                InteractionScore = 7
                 Return True
             ElseIf (branch = "亥" Or branch = "子" Or branch = "寅" Or branch = "卯" Or branch = "巳" Or branch = "午") Then
                 InteractionScore = 3
