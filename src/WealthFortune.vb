@@ -42,7 +42,7 @@ Module WealthFortune
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、财官印俱全，功名显达，事业成功，无论从正从商，皆可获大成就。" & vbNewLine
         End If
-        If (BaZiPatternDeterminer.PillarWeights(1) >= 20 Or FourPillarsChart.TenGodInBranches(9) Or FourPillarsChart.TenGodInBranches(10)) And BaZiPatternDeterminer.PillarWeights(4) >= 20 And BaZiPatternDeterminer.PillarWeights(3) >= 20 And FourPillarsChart.SpareFlag15 And FourPillarsChart.SpareFlag15 And (LifeStageCalculator.CycleFlags(3) And LifeStageCalculator.BranchElementFlags(3) Or LifeStageCalculator.CycleFlags(4) And LifeStageCalculator.BranchElementFlags(4) Or LifeStageCalculator.CycleFlags(5) And LifeStageCalculator.BranchElementFlags(5)) Then
+        If (BaZiPatternDeterminer.PillarWeights(1) >= 20 Or FourPillarsChart.TenGodInBranches(9) Or FourPillarsChart.TenGodInBranches(10)) And BaZiPatternDeterminer.PillarWeights(4) >= 20 And BaZiPatternDeterminer.PillarWeights(3) >= 20 And FourPillarsChart.SpareFlag15 And FourPillarsChart.SpareFlag17 And (LifeStageCalculator.CycleFlags(3) And LifeStageCalculator.BranchElementFlags(3) Or LifeStageCalculator.CycleFlags(4) And LifeStageCalculator.BranchElementFlags(4) Or LifeStageCalculator.CycleFlags(5) And LifeStageCalculator.BranchElementFlags(5)) Then
             ItemNumber = ItemNumber + 1
             WealthText = WealthText & "　　" & ItemNumber & "、身旺、财旺、官杀旺，命喜生助，中晚年有好大运，大富之命。" & vbNewLine
         End If
