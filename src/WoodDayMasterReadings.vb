@@ -151,10 +151,10 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(5) = False And FourPillarsChart.TenGodInStems(6) = False And FourPillarsChart.TenGodInBranches(6) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支有偏财，天干不透，寅月偏财无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，在寅月无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，在寅月无力。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(9), so one
-                ' occurrence adds nothing.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，得令而旺，帮身有力。"
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，得令而旺，帮身有力。"
+                ' The second line below reads count 3 at a threshold of 2 in place of
+                ' TenGodInBranches(10), so one occurrence adds nothing.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，得令而旺，帮身有力。"
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(3) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，得令而旺，帮身有力。"
             End If
             ' Same layout as the previous month. Slots 9 and 10 are appended on the stem flag
             ' alone, and slots 1 to 8 are root-tested in both directions.
@@ -190,10 +190,10 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(5) = False And FourPillarsChart.TenGodInStems(6) = False And FourPillarsChart.TenGodInBranches(6) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支有偏财，天干不透，卯月偏财无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，在卯月无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，在卯月无力。"
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，得令而旺，帮身有力。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(10). A count
-                ' of 1 adds nothing, while slot 9 on the line above still uses the plain flag.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，得令而旺，帮身有力。"
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，得令而旺，帮身有力。"
+                ' The line above reads count 4 at a threshold of 2 in place of TenGodInBranches(9).
+                ' A count of 1 adds nothing, while slot 10 below still uses the plain flag.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，得令而旺，帮身有力。"
             End If
             ' Slots 5 and 6 are the unconditional pair in this month. Every other slot is
             ' root-tested in both directions.
@@ -272,9 +272,8 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，在巳月无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，在巳月无力。"
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，虽是天干之禄，但巳月火旺木衰。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(10), so a
-                ' count of 1 adds nothing. Slot 9 on the line above still uses the plain flag.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但巳月火旺木衰。"
+                ' Slot 10 uses the plain flag here, as slot 9 on the line above does.
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但巳月火旺木衰。"
             End If
             ' Same layout as the previous month. Slots 3 and 4 are unconditional, and the rootless
             ' group lists slots 1 and 2 before 9 and 10.
@@ -313,9 +312,7 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，在午月无力。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，在午月无力。"
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，虽是天干之禄，但午月木处死地。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(10). A count
-                ' of 1 adds nothing.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但与午化火泄身。"
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但与午化火泄身。"
             End If
             ' Slots 5 and 6 are the unconditional pair in this month. Every other slot is
             ' root-tested in both directions.
@@ -377,7 +374,7 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干比肩透出，不得令，且地支无强根，比肩帮身无力。"
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干劫财透出，在申月处绝地，且地支无强根，劫财帮身无力。"
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干正财透出，不得令，且地支没有强根，正财无力。"
-                If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏财透出，得令但不得力，且地支没有强根，正财无力。"
+                If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏财透出，得令但不得力，且地支没有强根，偏财无力。"
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干正印透出，在申月得长生，正印有力。"
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏印透出，在申月不得令但得势，偏印不弱。"
                 ' This reads count 9 at a threshold of 2 in place of TenGodInBranches(1), so one
@@ -391,9 +388,7 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，得令而旺。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，申月得生。"
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，虽是天干之禄，但申月木处绝地。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(10). A count
-                ' of 1 adds nothing.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但受月令冲克而无力。"
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但受月令冲克而无力。"
             End If
             ' Same layout as the previous month. Slots 1 and 2 are unconditional, and the rootless
             ' group starts with slots 3 and 4.
@@ -417,7 +412,7 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干比肩透出，在酉月处绝地，且地支无强根，比肩帮身无力。"
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干劫财透出，在酉月处胎地，且地支无强根，劫财帮身无力。"
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干正财透出，不得令，且地支没有强根，正财无力。"
-                If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏财透出，得令但不得力，且地支没有强根，正财无力。"
+                If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏财透出，得令但不得力，且地支没有强根，偏财无力。"
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干正印透出，在酉月处沐浴之地，正印不弱。"
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "天干偏印透出，在酉月不得令但得势，偏印有力。"
                 If FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And FourPillarsChart.TenGodInBranches(1) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支申金正官，得令而旺。"
@@ -431,9 +426,7 @@ Module WoodDayMasterReadings
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(7) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支亥水正印，得令而旺。"
                 If FourPillarsChart.TenGodInStems(7) = False And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInBranches(8) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支子水偏印，酉月得生。"
                 If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(9) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支卯木比肩，虽是天干之禄，但受月令冲克而无力。"
-                ' This reads count 4 at a threshold of 2 in place of TenGodInBranches(10). A count
-                ' of 1 adds nothing.
-                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TwelveStageCounts(4) >= 2 Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但酉月木处绝地。"
+                If FourPillarsChart.TenGodInStems(9) = False And FourPillarsChart.TenGodInStems(10) = False And FourPillarsChart.TenGodInBranches(10) Then BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel + "地支寅木劫财，虽是天干之刃，但酉月木处绝地。"
             End If
             ' Slots 5 and 6 are the unconditional pair in this month. Every other slot is
             ' root-tested in both directions.
