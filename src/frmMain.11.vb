@@ -136,12 +136,13 @@ Partial Friend Class frmMain
     ''' </summary>
     Private Sub OnPrintPreviewClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
         Try
-            Dim fmpv As New PrintPreviewDialog
-            fmpv.Document = GetPrintDocument
-            fmpv.Size = New Size(400, 600)
-            fmpv.Text = "打印预览窗口"
-            fmpv.MaximizeBox = False
-            fmpv.ShowDialog()
+            Using fmpv As New PrintPreviewDialog
+                fmpv.Document = GetPrintDocument
+                fmpv.Size = New Size(400, 600)
+                fmpv.Text = "打印预览窗口"
+                fmpv.MaximizeBox = False
+                fmpv.ShowDialog()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
