@@ -18,18 +18,22 @@ Partial Class frmMain
     ''' </summary>
     Private Sub OpenLinkInBrowser(sender As Object, e As LinkClickedEventArgs) Handles PrintControl.LinkClicked
         Me.Cursor = Cursors.WaitCursor
+        ' The link goes as one quoted argument: a quote in it becomes %22 and trailing backslashes
+        ' are doubled, so no text in the link can close the quotes early and add a switch.
+        Dim linkArg As String = e.LinkText.Replace("""", "%22")
+        linkArg = """" & linkArg & New String("\"c, linkArg.Length - linkArg.TrimEnd("\"c).Length) & """"
         Try
             ' A failed start leaves BrowserProcess holding whatever it held before.
-            Me.BrowserProcess = Process.Start("iexplore.exe", e.LinkText)
+            Me.BrowserProcess = Process.Start("iexplore.exe", linkArg)
         Catch
             Try
-                Me.BrowserProcess = Process.Start("360SE.exe", e.LinkText)
+                Me.BrowserProcess = Process.Start("360SE.exe", linkArg)
             Catch
                 Try
-                    Me.BrowserProcess = Process.Start("QQBrowser.exe", e.LinkText)
+                    Me.BrowserProcess = Process.Start("QQBrowser.exe", linkArg)
                 Catch
                     Try
-                        Me.BrowserProcess = Process.Start("chrome.exe", e.LinkText)
+                        Me.BrowserProcess = Process.Start("chrome.exe", linkArg)
                     Catch
                     End Try
                 End Try
