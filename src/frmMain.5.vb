@@ -57,6 +57,7 @@ Partial Friend Class frmMain
             ' can have raised it, including any handler fired by unticking the checkbox.
             If BaziChart.UseAltRule126 = True Then
                 GetPrintControl().Text = ""
+                Cursor = Cursors.Default
                 Exit Sub
             End If
         End If
@@ -111,6 +112,7 @@ Partial Friend Class frmMain
         LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA)
         If BaziChart.UseAltRule126 = True Then
             GetPrintControl().Text = ""
+            Cursor = Cursors.Default
             Exit Sub
         End If
         BaziChart.ComputeGanzhi(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex)
@@ -170,14 +172,14 @@ Partial Friend Class frmMain
             PillarRelations.ResetState()
             LifeStageCalculator.InitializeTables()
             PillarRelations.EvaluateBranchPairs()
-            PillarRelations.ScoreStemAdjacency()
-            PillarRelations.ScoreElementRelations()
-            PillarRelations.ScoreHarmfulPairs()
             PillarRelations.DetectStemCombinations()
-            PillarRelations.DetectBranchRelations()
             PillarRelations.DetectSecondElements()
             PillarRelations.DetectFirstElements()
             PillarRelations.DetectThirdElements()
+            PillarRelations.DetectBranchRelations()
+            PillarRelations.ScoreStemAdjacency()
+            PillarRelations.ScoreElementRelations()
+            PillarRelations.ScoreHarmfulPairs()
             ' Refresh repaints the print control at once, so the placeholder text is visible while
             ' the rest of the chart is computed on the UI thread.
             GetPrintControl().Refresh()
@@ -918,6 +920,7 @@ Partial Friend Class frmMain
             GetTextBox1().Text = BaziChart.GodText
             _isPrinting = True
             BaziChart.UseAltRule126 = False
+            Cursor = Cursors.Default
         Else
             GetPrintControl().Text = _unregisteredMessage
             Cursor = Cursors.Default
