@@ -804,7 +804,7 @@ Partial Class frmMain
         pos = InStr(GetPrintControl().Text, "茶水晶（烟晶）——灵性开发（火）", CompareMethod.Binary)
         If pos <> 0 Then
             GetPrintControl().SelectionStart = pos - 1
-            GetPrintControl().SelectionLength = 15
+            GetPrintControl().SelectionLength = 16
             GetPrintControl().SelectionColor = Color.Blue
         End If
         pos = InStr(GetPrintControl().Text, "红幽灵（火）", CompareMethod.Binary)
