@@ -110,14 +110,16 @@ Partial Friend Class frmPaiBazi
                                                         Dim checkDate As DateTime
                                                         Try
                                                             ' The DateTime constructor throws for a day past the
-                                                            ' end of its month, for example 2023-02-30. This
-                                                            ' check runs for both calendars, before any lunar
-                                                            ' conversion.
+                                                            ' end of its month, for example 2023-02-30. A
+                                                            ' failure rejects only a solar date; a lunar date
+                                                            ' goes on to the lunar conversion.
                                                             checkDate = New DateTime(CType(BaziChart.CellHeightA, Integer), CType(BaziChart.CellHeightB, Integer), CType(BaziChart.CellHeightC, Integer), 12, 14, 0)
                                                         Catch ex As Exception
-                                                            MessageBox.Show("日期不对，请重新输入。")
-                                                            inputError = 1
-                                                            Return
+                                                            If (BaziChart.TopPaddingText = "阳") Then
+                                                                MessageBox.Show("日期不对，请重新输入。")
+                                                                inputError = 1
+                                                                Return
+                                                            End If
                                                         End Try
                                                         If ((BaziChart.TopPaddingText = "阳") And (Err.Number <> 0)) Then
                                                             Me.CalendarTypeBox.ForeColor = System.Drawing.Color.Red
