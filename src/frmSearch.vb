@@ -20,7 +20,7 @@ Friend Class frmSearch
 
     Private Sub txtReplaceText_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles txtReplaceText.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 13 Then
+        If KeyAscii = 13 AndAlso cmdReplace.Enabled Then
             cmdReplace_Click(cmdReplace, New System.EventArgs())
         End If
         eventArgs.KeyChar = Chr(KeyAscii)
