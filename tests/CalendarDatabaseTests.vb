@@ -82,6 +82,25 @@ Public Class CalendarDatabaseTests
         window.Close()
     End Sub
 
+    <Test>
+    Public Sub MissingWorkingCopyGivesNoPillars()
+        Dim window As frmPaiBazi = Calvedor.My.MyProject.Forms.frmPaiBazi
+        Dim shipped As String = DatabaseSetup.DatabasePath
+        window.Show()
+        Try
+            window.CalendarTypeBox.Text = "阳" : window.LeapMonthBox.Text = "否"
+            window.YearBox.Text = "2020" : window.MonthBox.Text = "6" : window.DayBox.Text = "1"
+            window.HourBox.Text = "8" : window.MinuteBox.Text = "0"
+            window.ConfirmButton.PerformClick()
+            DatabaseSetup.DatabasePath = Path.Combine(folder, "missing.mdb")
+            Assert.AreEqual(1, MessageBoxesClosedDuring(Sub() window.ConfirmButton.PerformClick()))
+            Assert.AreEqual("", window.ResultBox.Text)
+        Finally
+            DatabaseSetup.DatabasePath = shipped
+            window.Close()
+        End Try
+    End Sub
+
     ' Runs the action while a timer closes every message box it opens, and counts them.
     Private Function MessageBoxesClosedDuring(action As Action) As Integer
         Dim boxes As Integer = 0
