@@ -433,10 +433,6 @@ Partial Module DayPillarReadings
         If (FourPillarsChart.PillarGanZhi(3) = "丁酉" And FourPillarsChart.PillarGanZhi(4) = "丁未") Then
             PendingText = "丁酉日丁未时生，以日贵格论。如果生于亥月或卯未寅月，生活殷实。生于寅月，且行金水运，官至光禄大夫或御史。"
             If (BaziChart.PillarNames(4) = "卯" Or BaziChart.PillarNames(4) = "亥" Or BaziChart.PillarNames(4) = "未" Or BaziChart.PillarNames(4) = "寅") Then BaziChart.TextD += "生于亥月或卯未寅月，生活殷实。"
-            ' These two tests use the same sets as the previous block's 巳酉丑 and 寅午戌 remarks,
-            ' together with the month test above.
-            If (BaziChart.PillarNames(2) = "巳" Or BaziChart.PillarNames(2) = "酉" Or BaziChart.PillarNames(2) = "丑") And (BaziChart.PillarNames(4) = "巳" Or BaziChart.PillarNames(4) = "酉" Or BaziChart.PillarNames(4) = "丑") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then BaziChart.TextD += "是巳酉丑，衣禄一般。"
-            If (BaziChart.PillarNames(2) = "寅" Or BaziChart.PillarNames(2) = "午" Or BaziChart.PillarNames(2) = "戌") And (BaziChart.PillarNames(4) = "寅" Or BaziChart.PillarNames(4) = "午" Or BaziChart.PillarNames(4) = "戌") And BaziChart.PillarNames(2) <> BaziChart.PillarNames(4) Then BaziChart.TextD += "年月支是寅午戌，富足。"
             ' A 寅 month passes only with a 戌 luck row, on top of the month-only remark above.
             If (BaziChart.PillarNames(4) = "寅" And (FourPillarsChart.SplitCharacters(2, 2) = "戌" Or FourPillarsChart.SplitCharacters(3, 2) = "戌" Or FourPillarsChart.SplitCharacters(4, 2) = "戌" Or FourPillarsChart.SplitCharacters(5, 2) = "戌")) Then BaziChart.TextD += "生于寅月，且行金水运，官运亨通。"
         End If
