@@ -210,7 +210,7 @@ Module BaziTextGenerator
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在丑月临库地，地支无强根，比肩力弱。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And (FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10)) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在丑月临库地，地支无强根，比肩力弱。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在丑月临库地，地支无强根，劫财力弱。"
                 End If
                 ' The hidden-god group for the 丑 block. Each line needs both stem flags of its
                 ' pair to be False. All of these lines use branch flags except the 偏印 line, which
@@ -512,7 +512,7 @@ Module BaziTextGenerator
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在辰月不得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And (FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10)) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在辰月不得令，地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在辰月不得令，地支无强根，劫财无力。"
                 End If
                 ' The hidden-god group for the 辰 block. The 正印 line uses a count sum, and the rest
                 ' use branch flags.
@@ -1105,7 +1105,7 @@ Module BaziTextGenerator
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在戌月得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And (FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10)) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在戌月不得令，地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在戌月不得令，地支无强根，劫财无力。"
                 End If
                 ' The hidden-god group for the 戌 block. The 正印 line uses a count sum, and the
                 ' others use branch flags.
