@@ -210,7 +210,7 @@ Module DayStemMonthReader
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在丑月临库地，地支无强根，比肩力弱。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在丑月临库地，地支无强根，比肩力弱。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在丑月临库地，地支无强根，劫财力弱。"
                 End If
                 ' Branch-only section for this month. It appends only when both gods of the pair
                 ' are missing from the stems.
@@ -520,7 +520,7 @@ Module DayStemMonthReader
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在辰月不得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在辰月不得令，地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在辰月不得令，地支无强根，劫财无力。"
                 End If
                 ' Branch-only section for this month. Each pair is checked only when neither of
                 ' its gods shows in the stems.
@@ -1122,7 +1122,7 @@ Module DayStemMonthReader
                     BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干比肩透出，在戌月不得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在戌月得令，地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel = BaZiPatternDeterminer.YearLabel & "天干劫财透出，在戌月得令，地支无强根，劫财无力。"
                 End If
                 ' Branch-only section for this month. It appends only when both gods of the pair
                 ' are missing from the stems.
