@@ -215,10 +215,10 @@ Module MonthStrengthReader
                     BaZiPatternDeterminer.YearLabel &= "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，得令，且地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，地支无强根，劫财无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And FourPillarsChart.TenGodInBranches(1) = True Then
                     BaZiPatternDeterminer.YearLabel &= "地支有正官，天干不透，丑月不太旺。"
@@ -508,10 +508,10 @@ Module MonthStrengthReader
                     BaZiPatternDeterminer.YearLabel &= "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，且地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，且地支无强根，劫财无力。"
                 End If
                 ' The hidden 正官 rule here needs slots 5 and 11 to sum to at least 2, rather than
                 ' TenGodInBranches(1). Slot 5 is this month's place in the 子…亥 order. A sum of 1
@@ -791,10 +791,10 @@ Module MonthStrengthReader
                     BaZiPatternDeterminer.YearLabel &= "天干偏印透出，不得令，且地支无强根，偏印无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，且地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，且地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，不得令，且地支无强根，劫财无力。"
                 End If
                 ' Hidden 正官 is gated on TenGodInBranches(1) with no minimum, while hidden 七杀 below
                 ' uses the slot 2 plus slot 8 threshold.
@@ -1076,10 +1076,10 @@ Module MonthStrengthReader
                     BaZiPatternDeterminer.YearLabel &= "天干偏印透出，得令，地支无强根，偏印无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(9) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干比肩透出，不得令，地支无强根，比肩无力。"
                 End If
                 If FourPillarsChart.TenGodInStems(10) = True And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，得令但受克，地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel &= "天干劫财透出，得令但受克，地支无强根，劫财无力。"
                 End If
                 ' Same threshold form as in the 辰 block: slots 5 and 11 must sum to at least 2.
                 ' Here slot 11 is this month's place in the 子…亥 order. With 5 = 0 and 11 = 1 the
