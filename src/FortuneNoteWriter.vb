@@ -102,11 +102,11 @@ Friend Module FortuneNoteWriter
                 ' This is the counterpart of the index 5 check with a non-zero sum, using the same
                 ' slots 9 and 10. Keep the two slot lists identical.
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在子月不得令，且地支无强根，偏财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在子月不得令，且地支无强根，正财无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，虽长生在子月但不得力，且地支无强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，虽长生在子月但不得力，且地支无强根，偏财无力。"
                 End If
 
                 ' This is the counterpart of the index 7 check with a non-zero sum. Both variants
@@ -116,7 +116,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在子月处病地，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在子月处病地，且地支无强根，偏印无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
@@ -256,7 +256,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在丑月不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在丑月不得令，且地支无强根，偏印无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
@@ -368,19 +368,19 @@ Friend Module FortuneNoteWriter
                 ' The zero-count section starts here and skips indices 7 and 8, since those notes
                 ' above already ignore counts.
                 If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正官透出，不得令，且地支无强根，七杀无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正官透出，不得令，且地支无强根，正官无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，得令而泄气，且地支无强根，正官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，得令而泄气，且地支无强根，七杀无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(3) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，得令但受克，且地支无强根，食神无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，得令但受克，且地支无强根，伤官无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在寅月不得令，且地支无强根，伤官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在寅月不得令，且地支无强根，食神无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
@@ -418,11 +418,11 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInBranches(5) Then
-                    BaZiPatternDeterminer.YearLabel += "地支申金正财，与月令相冲克，天干不透，寅月偏财无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支申金正财，与月令相冲克，天干不透，寅月正财无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInBranches(6) Then
-                    BaZiPatternDeterminer.YearLabel += "地支酉金偏财，天干不透，寅月正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支酉金偏财，天干不透，寅月偏财无力。"
                 End If
 
                 ' This compares count slot 3 with 2 instead of testing TenGodInBranches(7), so a
@@ -494,19 +494,19 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正官透出，不得令，且地支无强根，七杀无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正官透出，不得令，且地支无强根，正官无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，得令而泄气，且地支无强根，正官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，得令而泄气，且地支无强根，七杀无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(3) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，得令但受克，且地支无强根，食神无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，得令但受克，且地支无强根，伤官无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在卯月不得令，且地支无强根，伤官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在卯月不得令，且地支无强根，食神无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
@@ -544,11 +544,11 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInBranches(5) Then
-                    BaZiPatternDeterminer.YearLabel += "地支申金正财，天干不透，卯月偏财无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支申金正财，天干不透，卯月正财无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(5) And Not FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInBranches(6) Then
-                    BaZiPatternDeterminer.YearLabel += "地支酉金偏财，与月令相冲克，天干不透，卯月正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支酉金偏财，与月令相冲克，天干不透，卯月偏财无力。"
                 End If
 
                 ' In this block the index 7 note uses the flag. The threshold check moves to index
@@ -592,11 +592,11 @@ Friend Module FortuneNoteWriter
                 ' The note depends on the stem flag alone, and no zero-count variant for indices 3
                 ' or 4 exists in this block.
                 If FourPillarsChart.TenGodInStems(3) Then
-                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，在辰月得令又有根，食神有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，在辰月得令又有根，伤官有力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在辰月不得令但有根，伤官有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在辰月不得令但有根，食神有力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) <> 0 Then
@@ -650,21 +650,21 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干比肩透出帮身，不得令，且地支无强根，劫财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干比肩透出帮身，不得令，且地支无强根，比肩无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干劫财透出帮身，虽得令，但地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干劫财透出帮身，虽得令，但地支无强根，劫财无力。"
                 End If
 
                 ' The branch-only section starts here. For each pair, both stems must be unset
                 ' before either note appears.
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(1) Then
-                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，临辰月水库，七杀有力。"
+                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，临辰月水库，正官有力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(2) Then
-                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，子辰合水，正官有力。"
+                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，子辰合水，七杀有力。"
                 End If
 
                 ' Instead of TenGodInBranches(3), this sums count slots 5 and 11 and compares the
@@ -780,11 +780,11 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正印透出生身，不得令，且地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正印透出生身，不得令，且地支无强根，正印无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出生身，得令但泄气，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出生身，得令但泄气，且地支无强根，偏印无力。"
                 End If
 
                 ' The branch-only section starts here, with the same pair guards as the other
@@ -907,23 +907,23 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，不得令，且地支无强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，不得令，且地支无强根，偏财无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正印透出生身，不得令，且地支无强根，偏印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正印透出生身，不得令，且地支无强根，正印无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出生身，得令但泄气，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出生身，得令但泄气，且地支无强根，偏印无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(1) Then
-                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，夏天水弱，七杀无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，夏天水弱，正官无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(2) Then
-                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，与月令冲克，正官无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，与月令冲克，七杀无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TenGodInBranches(3) Then
@@ -1023,11 +1023,11 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在未月虽得令但无强根，偏财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在未月虽得令但无强根，正财无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，在未月不得令，且地支无强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，在未月不得令，且地支无强根，偏财无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
@@ -1056,7 +1056,7 @@ Friend Module FortuneNoteWriter
 
                 ' The index 3 branch note uses the flag directly.
                 If Not FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TenGodInBranches(3) Then
-                    BaZiPatternDeterminer.YearLabel += "地支有伤官，虽天干不透，食神得令而旺。"
+                    BaZiPatternDeterminer.YearLabel += "地支有伤官，虽天干不透，伤官得令而旺。"
                 End If
 
                 ' This sums count slots 2 and 8 and compares the total with 2, instead of testing
@@ -1098,7 +1098,7 @@ Friend Module FortuneNoteWriter
                 ' Indices 1 and 2 use count slots 1 and 12, with zero-sum counterparts further
                 ' down.
                 If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) <> 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正官透出，得令且地支有强根，七杀旺相。"
+                    BaZiPatternDeterminer.YearLabel += "天干正官透出，得令且地支有强根，正官旺相。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) <> 0 Then
@@ -1141,11 +1141,11 @@ Friend Module FortuneNoteWriter
                 ' This is the zero-sum counterpart of the index 1 check with slots 1 and 12. Its
                 ' text still credits strength.
                 If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正官透出，长生于月令，虽地支无强根，七杀有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正官透出，长生于月令，虽地支无强根，正官有力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，不得令，且地支无强根，正官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干七杀透出，不得令，且地支无强根，七杀无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(3) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
@@ -1153,7 +1153,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，得令但不得势，且地支无强根，伤官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，得令但不得势，且地支无强根，食神无力。"
                 End If
 
                 ' The zero-count section skips indices 5 and 6. It continues with indices 7 to 10,
@@ -1167,19 +1167,19 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干比肩透出，得令但不得势，且地支无强根，劫财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干比肩透出，得令但不得势，且地支无强根，比肩无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干劫财透出，不得令，且地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干劫财透出，不得令，且地支无强根，劫财无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(1) Then
-                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，天干不透，得月令之生，七杀不弱。"
+                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，天干不透，得月令之生，正官不弱。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(2) Then
-                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，与月令合水，正官旺相。"
+                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，与月令合水，七杀旺相。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(3) And Not FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TenGodInBranches(3) Then
@@ -1226,7 +1226,7 @@ Friend Module FortuneNoteWriter
                 ' Indices 1 and 2 use count slots 1 and 12, with zero-sum counterparts further
                 ' down.
                 If FourPillarsChart.TenGodInStems(1) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) <> 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正官透出，得令且地支有强根，七杀旺相。"
+                    BaZiPatternDeterminer.YearLabel += "天干正官透出，得令且地支有强根，正官旺相。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TwelveStageCounts(1) + FourPillarsChart.TwelveStageCounts(12) <> 0 Then
@@ -1282,7 +1282,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) And FourPillarsChart.TwelveStageCounts(2) + FourPillarsChart.TwelveStageCounts(5) + FourPillarsChart.TwelveStageCounts(8) + FourPillarsChart.TwelveStageCounts(11) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，得令但不得势，且地支无强根，伤官无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，得令但不得势，且地支无强根，食神无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(7) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
@@ -1294,15 +1294,15 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干比肩透出，得令但不得势，且地支无强根，劫财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干比肩透出，得令但不得势，且地支无强根，比肩无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(10) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干劫财透出，不得令，且地支无强根，比肩无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干劫财透出，不得令，且地支无强根，劫财无力。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(1) Then
-                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，天干不透，得月令之生，七杀不弱。"
+                    BaZiPatternDeterminer.YearLabel += "地支亥水正官，天干不透，得月令之生，正官不弱。"
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(2) Then
@@ -1364,11 +1364,11 @@ Friend Module FortuneNoteWriter
                 ' This depends only on the stem flag, and there is no zero-count variant for
                 ' indices 3 or 4.
                 If FourPillarsChart.TenGodInStems(3) Then
-                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，在戌月得令又有根，食神有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干伤官透出，在戌月得令又有根，伤官有力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(4) Then
-                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在戌月不得令但有根，伤官有力。"
+                    BaZiPatternDeterminer.YearLabel += "天干食神透出，在戌月不得令但有根，食神有力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) <> 0 Then
@@ -1433,7 +1433,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If Not FourPillarsChart.TenGodInStems(1) And Not FourPillarsChart.TenGodInStems(2) And FourPillarsChart.TenGodInBranches(2) Then
-                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，受戌土克制，正官无力。"
+                    BaZiPatternDeterminer.YearLabel += "地支子水七杀，受戌土克制，七杀无力。"
                 End If
 
                 ' This sums count slots 5 and 11 and compares the total with 2, instead of testing
@@ -1533,11 +1533,11 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(5) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在亥月不得令，且地支无强根，偏财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干正财透出，在亥月不得令，且地支无强根，正财无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TwelveStageCounts(9) + FourPillarsChart.TwelveStageCounts(10) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，虽在亥月得令但不得力，且地支无强根，正财无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏财透出，虽在亥月得令但不得力，且地支无强根，偏财无力。"
                 End If
 
                 ' This is the zero-count variant for index 7. Like its 子 block equivalent, it
@@ -1547,7 +1547,7 @@ Friend Module FortuneNoteWriter
                 End If
 
                 If FourPillarsChart.TenGodInStems(8) And FourPillarsChart.TwelveStageCounts(3) + FourPillarsChart.TwelveStageCounts(4) = 0 Then
-                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在亥月不得令，且地支无强根，正印无力。"
+                    BaZiPatternDeterminer.YearLabel += "天干偏印透出，在亥月不得令，且地支无强根，偏印无力。"
                 End If
 
                 If FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TwelveStageCounts(6) + FourPillarsChart.TwelveStageCounts(7) = 0 Then
