@@ -104,4 +104,11 @@ Public Class ReadingsTests
         MarriageFortune.LovePerson()
         Assert.AreEqual("", MarriageFortune.SectionFour)
     End Sub
+
+    <Test>
+    Public Sub JiDayInChouMonthWithoutXinOrGuiStemIsPianCaiPattern()
+        ' 己 day, 丑 month, neither 辛 nor 癸 among the stems.
+        SetChart("甲子丁丑己卯丙寅")
+        Assert.AreEqual("偏财格。", BaZiPatternDeterminer.DetermineStructure())
+    End Sub
 End Class
