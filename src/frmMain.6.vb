@@ -84,7 +84,10 @@ Partial Friend Class frmMain
             BaziChart.CellHeightC = CShort(GetComboBox4.Text)
             BirthData.BirthHour = CShort(GetComboBox2.Text)
             BirthData.BirthMinute = CShort(GetComboBox3.Text)
-            Dim checkDate As New DateTime(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC, BirthData.BirthHour, BirthData.BirthMinute, 0)
+            Dim checkDate As New DateTime(BaziChart.CellHeightA, BaziChart.CellHeightB, 1, BirthData.BirthHour, BirthData.BirthMinute, 0)
+            ' A lunar day is checked against a 31-day month, as frmPaiBazi does: a lunar 2nd month
+            ' can have a 30th.
+            checkDate = New DateTime(BaziChart.CellHeightA, If(BaziChart.TopPaddingText = "阴", 1, BaziChart.CellHeightB), BaziChart.CellHeightC)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
             _configShort0 = 1
