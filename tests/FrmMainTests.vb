@@ -31,7 +31,7 @@ Public Class FrmMainTests
 
     ' Runs act on the first shown form that match accepts, once, from the message loop of the
     ' modal dialog the test is about to open.
-    Private Shared Sub WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form))
+    Private Shared Function WhenShown(match As Func(Of Form, Boolean), act As Action(Of Form)) As Timer
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
@@ -43,7 +43,8 @@ Public Class FrmMainTests
                                Next
                            End Sub
         t.Start()
-    End Sub
+        Return t
+    End Function
 
     Private Shared Function FindButton(parent As Control, text As String) As Button
         For Each c As Control In parent.Controls
@@ -97,6 +98,57 @@ Public Class FrmMainTests
         Finally
             main.MenuItem36.Enabled = False
             CalendarOptions.IsRegistered = False
+        End Try
+    End Sub
+
+    ' Answers the 日期不对 box, should one show, and notes that it did.
+    Private _dateRefused As Boolean
+    Private Function AnswerDateRefusal() As Timer
+        _dateRefused = False
+        Return WhenShown(Function(f) f IsNot main AndAlso FindButton(f, "OK") IsNot Nothing,
+                         Sub(f)
+                             _dateRefused = True
+                             FindButton(f, "OK").PerformClick()
+                         End Sub)
+    End Function
+
+    ' Lunar 2023-2-30 (二月 has 30 days that year) is solar 2023-03-21, a 戊寅 day.
+    <Test>
+    Public Sub ExecuteChartsTheThirtiethOfALunarSecondMonth()
+        Dim answer = AnswerDateRefusal()
+        Dim dateBefore = {main.GetComboBox6().Text, main.GetComboBox5().Text, main.GetComboBox4().Text}
+        CalendarOptions.IsRegistered = True
+        main.FourthRadioButton.Checked = True   ' 阴历
+        Try
+            main.GetComboBox1().Text = "未知地"
+            main.GetComboBox6().Text = "2023" : main.GetComboBox5().Text = "2" : main.GetComboBox4().Text = "30"
+            main.GetComboBox2().Text = "12" : main.GetComboBox3().Text = "0"
+            main.FourthButton.PerformClick()   ' 执行
+            Assert.IsFalse(_dateRefused)
+            Assert.AreEqual("癸 乙 戊 戊" & vbCrLf & "卯 卯 寅 午", main.GetTextBox1().Text)
+        Finally
+            answer.Stop()
+            main.ThirdRadioButton.Checked = True   ' and a solar date the later builds accept
+            main.GetComboBox6().Text = dateBefore(0) : main.GetComboBox5().Text = dateBefore(1) : main.GetComboBox4().Text = dateBefore(2)
+            CalendarOptions.IsRegistered = False
+        End Try
+    End Sub
+
+    <Test>
+    Public Sub PaiBaziWindowChartsTheThirtiethOfALunarSecondMonth()
+        main.MenuItem222.PerformClick()   ' 工具 › 排八字小窗口
+        Dim dialog = Calvedor.My.MyProject.Forms.frmPaiBazi
+        Dim answer = AnswerDateRefusal()
+        Try
+            dialog.CalendarTypeBox.Text = "阴" : dialog.LeapMonthBox.Text = "否"
+            dialog.YearBox.Text = "2023" : dialog.MonthBox.Text = "2" : dialog.DayBox.Text = "30"
+            dialog.HourBox.Text = "12" : dialog.MinuteBox.Text = "0"
+            dialog.ConfirmButton.PerformClick()
+            Assert.IsFalse(_dateRefused)
+            Assert.AreEqual("癸卯　乙卯　戊寅　戊午", dialog.ResultBox.Text)
+        Finally
+            answer.Stop()
+            dialog.Close()
         End Try
     End Sub
 
