@@ -86,7 +86,7 @@ Partial Module BaziChart
     ''' frmPersonalInfo writes as "抬头信息：…结尾信息：…". Without the file both texts stay as they are.
     ''' </summary>
     Public Sub m_frmPersonalInfo()
-        Dim fileName As String = AppInstances.GetMainForm().Info.DirectoryPath
+        Dim fileName As String = My.Application.Info.DirectoryPath
         If Strings.Right(fileName, 1) <> "\" Then fileName &= "\"
         fileName &= "Info.txt"
         If Not File.Exists(fileName) Then Exit Sub

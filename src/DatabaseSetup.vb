@@ -6,7 +6,7 @@ Module DatabaseSetup
     Public Sub InitializeDatabase()
         ' A root folder such as "C:\" already ends in a backslash, so one is added only to longer
         ' paths.
-        Dim calvedorCaledadr1 As String = CStr(IIf(Len(AppInstances.GetMainForm.Info.DirectoryPath) > 3, AppInstances.GetMainForm.Info.DirectoryPath + "\", AppInstances.GetMainForm.Info.DirectoryPath) + "CalvedorCld.mdb")
+        Dim calvedorCaledadr1 As String = CStr(IIf(Len(My.Application.Info.DirectoryPath) > 3, My.Application.Info.DirectoryPath + "\", My.Application.Info.DirectoryPath) + "CalvedorCld.mdb")
         DatabasePath = Path.Combine(CalendarOptions.string_9, "pbz1Cale1ndar1.mdb")
 
         ' An existing working copy is kept and never overwritten by the shipped file.

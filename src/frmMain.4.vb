@@ -49,28 +49,28 @@ Partial Class frmMain
     ''' </summary>
     Private Sub LoadWindowBounds()
         Dim key As String = "HKEY_CURRENT_USER\Software\renvario .net\CalveDor221"
-        If AppInstances.GetAppHost().Registry.GetValue(key, "MainLeft", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(key, "MainLeft", Nothing) Is Nothing Then
             Me.Left = 40
         Else
             ' CInt throws if the stored value cannot be converted to an Integer.
-            Me.Left = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainLeft", Nothing))
+            Me.Left = CInt(My.Computer.Registry.GetValue(key, "MainLeft", Nothing))
         End If
-        If AppInstances.GetAppHost().Registry.GetValue(key, "MainTop", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(key, "MainTop", Nothing) Is Nothing Then
             Me.Top = 40
         Else
-            Me.Top = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainTop", Nothing))
+            Me.Top = CInt(My.Computer.Registry.GetValue(key, "MainTop", Nothing))
         End If
-        If AppInstances.GetAppHost().Registry.GetValue(key, "MainWidth", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(key, "MainWidth", Nothing) Is Nothing Then
             ' &H3E8 is 1000 pixels.
             Me.Width = &H3E8
         Else
-            Me.Width = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainWidth", Nothing))
+            Me.Width = CInt(My.Computer.Registry.GetValue(key, "MainWidth", Nothing))
         End If
-        If AppInstances.GetAppHost().Registry.GetValue(key, "MainHeight", Nothing) Is Nothing Then
+        If My.Computer.Registry.GetValue(key, "MainHeight", Nothing) Is Nothing Then
             ' &H2D0 is 720 pixels, so the default window is 1000 x 720 at (40, 40).
             Me.Height = &H2D0
         Else
-            Me.Height = CInt(AppInstances.GetAppHost().Registry.GetValue(key, "MainHeight", Nothing))
+            Me.Height = CInt(My.Computer.Registry.GetValue(key, "MainHeight", Nothing))
         End If
     End Sub
 

@@ -851,7 +851,7 @@ Partial Class frmMain
         ' A drive root such as "C:\" is 3 characters and already ends in a backslash, so no second
         ' one is added. For example, "C:\" gives "C:\bazi.rtf" and "C:\App" gives
         ' "C:\App\bazi.rtf".
-        Dim fileName As String = CStr(IIf(Len(AppInstances.GetMainForm().Info.DirectoryPath) > 3, AppInstances.GetMainForm().Info.DirectoryPath & "\", AppInstances.GetMainForm().Info.DirectoryPath) + "bazi.rtf")
+        Dim fileName As String = CStr(IIf(Len(My.Application.Info.DirectoryPath) > 3, My.Application.Info.DirectoryPath & "\", My.Application.Info.DirectoryPath) + "bazi.rtf")
         Try
             ' Output mode creates the file or overwrites an existing bazi.rtf. File number 1 must
             ' not already be open when this runs.

@@ -90,7 +90,7 @@ Partial Friend Class frmMain
         ' The settings read on each build fall back to their defaults only when the key exists.
         My.Computer.Registry.CurrentUser.CreateSubKey("Software\renvario .net\CalveDor221")
         ' EmptyText is the help folder; records are PrefixText & "group.record.rtf", listed in SuffixText.
-        BaziChart.EmptyText = AppInstances.GetMainForm().Info.DirectoryPath
+        BaziChart.EmptyText = My.Application.Info.DirectoryPath
         BaziChart.PrefixText = BaziChart.EmptyText & "\Mulu\"
         BaziChart.SuffixText = BaziChart.EmptyText & "\Mulu.txt"
         LoadWindowBounds()

@@ -26,10 +26,10 @@ Friend Class frmPersonalInfo
         Err.Clear()
         ' Avoids a doubled or missing separator: both "C:\App\" and "C:\App" give
         ' "C:\App\Info.txt".
-        If Microsoft.VisualBasic.Strings.Right(AppInstances.GetMainForm().Info.DirectoryPath, 1) = "\" Then
-            FileOpen(1, AppInstances.GetMainForm().Info.DirectoryPath & "Info.txt", OpenMode.Output)
+        If Microsoft.VisualBasic.Strings.Right(My.Application.Info.DirectoryPath, 1) = "\" Then
+            FileOpen(1, My.Application.Info.DirectoryPath & "Info.txt", OpenMode.Output)
         Else
-            FileOpen(1, AppInstances.GetMainForm().Info.DirectoryPath & "\Info.txt", OpenMode.Output)
+            FileOpen(1, My.Application.Info.DirectoryPath & "\Info.txt", OpenMode.Output)
         End If
         ' Opening fails when another program holds Info.txt; leaving here keeps the current texts
         ' unchanged.
