@@ -322,7 +322,7 @@ Friend Partial Class frmMain
     Private Sub UpdateEditCommands(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem10.DropDownOpening
         ' Len returns 0 for both an empty string and Nothing, so the two selection-dependent items
         ' are disabled whenever nothing is selected.
-        If Len(CType(Me.GetPrintControl(), RichTextBox).SelectedText) = 0 Then
+        If Len(Me.GetPrintControl().SelectedText) = 0 Then
             Me.MenuItem12.Enabled = False
             Me.MenuItem13.Enabled = False
         Else
@@ -388,9 +388,9 @@ Friend Partial Class frmMain
                 ' reaches the message box. An RTF file opened under the text filter shows its raw
                 ' markup.
                 If openf.FilterIndex = 1 Then
-                    CType(Me.GetPrintControl(), RichTextBox).LoadFile(filename, RichTextBoxStreamType.RichText)
+                    Me.GetPrintControl().LoadFile(filename, RichTextBoxStreamType.RichText)
                 Else
-                    CType(Me.GetPrintControl(), RichTextBox).LoadFile(filename, RichTextBoxStreamType.PlainText)
+                    Me.GetPrintControl().LoadFile(filename, RichTextBoxStreamType.PlainText)
                 End If
             Catch ex As System.Exception
                 ' Any load error is only reported. The control keeps whatever text it held before.
@@ -486,14 +486,14 @@ Friend Partial Class frmMain
         myFontDialog.ShowColor = True
         ' The dialog starts from the control's base Font, not from the font of the current
         ' selection.
-        myFontDialog.Font = CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Font
+        myFontDialog.Font = Me.GetPrintControl().Font
         If myFontDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' Only the selected text gets the new font and colour. With an empty selection, they
             ' apply to text typed next at the caret.
             CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).SelectionFont = myFontDialog.Font
             ' ShowColor is on, so the colour picked in the dialog is applied together with the
             ' font.
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).SelectionColor = myFontDialog.Color
+            Me.GetPrintControl().SelectionColor = myFontDialog.Color
         End If
     End Sub
     '帮助菜单
@@ -650,7 +650,7 @@ Friend Partial Class frmMain
         ' UseAltRule126 is read only after BuildChart has run. When it is True, the report is
         ' emptied, and the highlighted save and the pillar refresh are skipped.
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             ' SaveHighlightedReport runs before RefreshPillarTextBoxes in every preset.
             Call SaveHighlightedReport()
@@ -671,7 +671,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "范志毅"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -691,7 +691,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "聂耳"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -714,7 +714,7 @@ Friend Partial Class frmMain
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -740,7 +740,7 @@ Friend Partial Class frmMain
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -763,7 +763,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "邵力子"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -782,7 +782,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "溥仪"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -802,7 +802,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "林彪"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -822,7 +822,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "朱博士"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -845,7 +845,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "阮玲玉"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -865,7 +865,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "李光耀"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -887,7 +887,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "邓丽君"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -907,7 +907,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "阎锡山"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -928,7 +928,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "胡蝶"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -949,7 +949,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "张学良"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -969,7 +969,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "胡适"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -989,7 +989,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "孙传芳"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1011,7 +1011,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "比尔盖茨"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1031,7 +1031,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "汪精卫"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1051,7 +1051,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "周恩来"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1071,7 +1071,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "蔡锷"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1091,7 +1091,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "朱自清"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1115,7 +1115,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "雷锋"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1136,7 +1136,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "戴安娜"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
@@ -1156,7 +1156,7 @@ Friend Partial Class frmMain
         Me.GetInputTextBox().Text = "潘汉年"
         Call BuildChart()
         If BaziChart.UseAltRule126 = True Then
-            CType(Me.GetPrintControl(), Windows.Forms.RichTextBox).Text = ""
+            Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
