@@ -29,7 +29,7 @@ Partial Module AlmanacNotes
         Next lineIndex
         PendingText = ""
         PendingText = PendingText & "一生重大关口：   （君子问祸不问福，不走正道丢衣禄；损德毁誉事莫做，诚信仁义子孙足！）" & vbCrLf
-        'Step 8 for 是否超过命主生日
+        '是否超过命主生日
         If BaziChart.CurrentMonth < BaziChart.BaseMonth Or (BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay) Then
             startAge = BaziChart.BirthYear + 1
         Else
@@ -49,11 +49,11 @@ Partial Module AlmanacNotes
             ' LuckPillars(0), 14–23 take LuckPillars(1), and so on. Each range spans ten offsets
             ' and is open at its low end. Character 1 of a luck pillar is its stem and character 2
             ' is its branch.
-            If yearOffset <= startAge Then 'Step 8 小于等于开运年之前
+            If yearOffset <= startAge Then '小于等于开运年之前
                 luckStems(yearOffset) = BaziChart.PillarNames(3)
                 luckBranches(yearOffset) = BaziChart.PillarNames(4)
             End If
-            If yearOffset > startAge And yearOffset <= startAge + 10 Then 'Step 8 找出大运起始年的大运
+            If yearOffset > startAge And yearOffset <= startAge + 10 Then '找出大运起始年的大运
                 luckStems(yearOffset) = Mid(BaziChart.LuckPillars(0), 1, 1)
                 luckBranches(yearOffset) = Mid(BaziChart.LuckPillars(0), 2, 1)
             End If
@@ -169,7 +169,7 @@ Partial Module AlmanacNotes
                 eventLines(lineIndex) = eventLines(lineIndex) & BaseYear + yearIndex & "(" & yearStems(yearIndex) & yearBranches(yearIndex) & ")" & vbCrLf
                 lineIndex = lineIndex + 1
             End If
-            'step 8 增加冲 to loop
+            '增加冲 to loop
             If (LifeStageCalculator.IsStemControlling(BaziChart.PillarNames(1), yearStems(yearIndex)) Or LifeStageCalculator.IsStemControlling(yearStems(yearIndex), BaziChart.PillarNames(1))) And LifeStageCalculator.IsBranchClash(BaziChart.PillarNames(2), yearBranches(yearIndex)) And (yearIndex > 4 And yearIndex < 8 Or yearIndex > 50 And yearIndex < 58) Then
                 eventLines(lineIndex) = eventLines(lineIndex) & BaseYear + yearIndex & "(" & yearStems(yearIndex) & yearBranches(yearIndex) & ")" & vbCrLf
                 lineIndex = lineIndex + 1

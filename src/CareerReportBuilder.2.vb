@@ -130,9 +130,9 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、食伤生财，宜学习和从事商务、金融、财政、贸易、或技术性商业。" & vbCrLf
 
         End If
-        ' The thresholds are complementary to 287. This rule needs ElementTally46 or
-        ' ElementTally50 above 8, while 287 needs both at or below 8, so the two lines never
-        ' appear together.
+        ' The thresholds are complementary to the 身旺财轻 rule further down. This rule needs
+        ' ElementTally46 or ElementTally50 above 8, while that rule needs both at or below 8, so the
+        ' two lines never appear together.
         If (StemBranchRules.SlotFlags(1) Or StemBranchRules.SlotFlags(2)) And (StemBranchRules.ElementTally46 > 8 Or StemBranchRules.ElementTally50 > 8) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身财两停，宜商务，贸易等。" & vbCrLf
@@ -212,9 +212,10 @@ Partial Module CareerReportBuilder
         End If
         ' And binds tighter than Or, so this is four separate groups joined by Or. Each pairs the
         ' index-7 flags of one row with star checks against PillarNames(2), (4), (6) and (8) in
-        ' turn, and any one group is enough. Branch row 2 has no stem flag beside it, and stem row
-        ' 2 goes with branch row 3, the same pairing used at 205 and 247. And and Or do not
-        ' short-circuit, so every helper call here runs even after an earlier group has matched.
+        ' turn, and any one group is enough. Branch row 2 has no stem flag beside it, and stem row 2
+        ' goes with branch row 3, the same pairing the 食神带刃坐官星 and 食神与正印同柱 rules below
+        ' use. And and Or do not short-circuit, so every helper call here runs even after an earlier
+        ' group has matched.
         If (FourPillarsChart.StemTenGodFlags(0, 7) Or FourPillarsChart.BranchTenGodFlags(0, 7)) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(2)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(2)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(2))) _
             Or (FourPillarsChart.StemTenGodFlags(1, 7) Or FourPillarsChart.BranchTenGodFlags(1, 7)) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(4)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(3), BaziChart.PillarNames(4)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(4)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(6), BaziChart.PillarNames(4))) _
             Or FourPillarsChart.BranchTenGodFlags(2, 7) And (StarRules.IsWenChang(BaziChart.PillarNames(1), BaziChart.PillarNames(6)) Or StarRules.IsWenChang(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) Or StarRules.IsCanopyStar(BaziChart.PillarNames(2), BaziChart.PillarNames(6)) Or StarRules.IsVoidBranch(FourPillarsChart.PillarGanZhi(1), BaziChart.PillarNames(6))) _
@@ -252,8 +253,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、比肩或劫财为喜用，适合经营共同事业，公司，同时可添设分支机构。也可自己赤手空拳创一番事业。" & vbCrLf
         End If
-        ' This uses the same tie rule as 182 and 187: strict > here and < at 235, so equal sums
-        ' write neither line. Earth day stems are excluded from both.
+        ' This uses the same tie rule as the two 身强杀旺带刃 rules above: strict > here and < in
+        ' the next rule, so equal sums write neither line. Earth day stems are excluded from both.
         If StarRules.YangBladeScore <> 0 And LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5)) <> "土" And (StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 + StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 > StemBranchRules.ElementTally23 * StemBranchRules.ElementTally43 + StemBranchRules.ElementTally22 * StemBranchRules.ElementTally42) Then
 
             _retryCount += 1
@@ -329,7 +330,7 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺偏财旺，带空破，可做一小商人，或是善于外交辞令的商人。" & vbCrLf
         End If
-        ' This pairs with 307 through > and <, so equal sums write neither line.
+        ' This pairs with the next rule through > and <, so equal sums write neither line.
         If FourPillarsChart.TenGodInStems(6) And FourPillarsChart.TenGodInStems(3) And (StemBranchRules.ElementTally27 * StemBranchRules.ElementTally45 + StemBranchRules.ElementTally30 * StemBranchRules.ElementTally50 > StemBranchRules.ElementTally29 * StemBranchRules.ElementTally48 + StemBranchRules.ElementTally26 * StemBranchRules.ElementTally46) Then
 
             _retryCount += 1
@@ -340,9 +341,9 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、偏财遇伤官，且其力弱于正财与食神，应选择'文市行业'，如公务员、文秘、文档、文教、行政等方面或者范围。" & vbCrLf
 
         End If
-        ' This needs TenGodInStems(9) True and (10) False, and 317 asks for the opposite. At most
-        ' one of the two lines is written, and when both flags are set or neither is, neither line
-        ' fires.
+        ' This needs TenGodInStems(9) True and (10) False, and the next rule asks for the opposite.
+        ' At most one of the two lines is written, and when both flags are set or neither is,
+        ' neither line fires.
         If (StemBranchRules.SlotFlags(4) Or StemBranchRules.SlotFlags(3)) And (StemBranchRules.ElementTally26 + StemBranchRules.ElementTally30 >= 3) And FourPillarsChart.SpareFlag17 And FourPillarsChart.TenGodInStems(9) And FourPillarsChart.TenGodInStems(10) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、财多身弱，比肩为用，适合与友人合伙经营生意，适合银行、会计等工作。" & vbCrLf
@@ -377,9 +378,9 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、四柱纯阴，喜僧道医卜相等类别的神秘文化。" & vbCrLf
         End If
-        ' This and 357 compare the same two products in opposite strict directions, so they never
-        ' both fire and a tie writes neither. Only this one also demands an ElementTally46 of at
-        ' least 8.
+        ' This and the 四柱偏财强于正财 rule below compare the same two products in opposite strict
+        ' directions, so they never both fire and a tie writes neither. Only this one also demands
+        ' an ElementTally46 of at least 8.
         If StemBranchRules.ElementTally26 <> 0 And StemBranchRules.ElementTally46 >= 8 And (StemBranchRules.ElementTally26 * StemBranchRules.ElementTally46 > StemBranchRules.ElementTally30 * StemBranchRules.ElementTally50) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、四柱正财强于偏财者，若经商，宜开门市店为好。" & vbCrLf
@@ -408,8 +409,8 @@ Partial Module CareerReportBuilder
             PrimaryText = PrimaryText & "　　" & _retryCount & "、四柱官杀印甚弱，食神偏财强于伤官正财，不宜从公，经商为上，最适合产品加工，推销，批发代理商等；还可从事出版业，文具店，书店，花店，艺术业等。" & vbCrLf
 
         End If
-        ' Any one of IsPillarFlag2 through IsPillarFlag12 is enough. IsPillarFlag19, tested at 241
-        ' and 267, is not part of this set.
+        ' Any one of IsPillarFlag2 through IsPillarFlag12 is enough. IsPillarFlag19, tested by the
+        ' two 食神格 rules above, is not part of this set.
         If ((BaZiPatternDeterminer.IsPillarFlag2) Or (BaZiPatternDeterminer.IsPillarFlag3) Or (BaZiPatternDeterminer.IsPillarFlag4) Or (BaZiPatternDeterminer.IsPillarFlag5) Or (BaZiPatternDeterminer.IsPillarFlag6) Or (BaZiPatternDeterminer.IsPillarFlag7) Or (BaZiPatternDeterminer.IsPillarFlag8) Or (BaZiPatternDeterminer.IsPillarFlag9) Or (BaZiPatternDeterminer.IsPillarFlag10) Or (BaZiPatternDeterminer.IsPillarFlag11) Or (BaZiPatternDeterminer.IsPillarFlag12)) Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、本命局为特殊格局，如行运不悖，最易致富。" & vbCrLf
@@ -434,7 +435,7 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身旺，有食伤生财为喜用，如行运吉顺，最易致富。" & vbCrLf
         End If
-        ' This and 395 share every condition except the branch helper they call.
+        ' This and the next rule share every condition except the branch helper they call.
         If (BaZiPatternDeterminer.PillarWeights(1) < 18 And BaZiPatternDeterminer.PillarWeights(4) > 40) And StarRules.IsProsperityBranch(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) And FourPillarsChart.StemTenGodFlags(2, 1) = False And FourPillarsChart.StemTenGodFlags(2, 2) = False And FourPillarsChart.BranchTenGodFlags(2, 1) = False And FourPillarsChart.BranchTenGodFlags(2, 2) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、财多身弱，得禄于时支，且日支和时干无官杀星来破坏，如行运吉顺，最易致富。" & vbCrLf
@@ -444,8 +445,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、财多身弱，得刃于时支，且日支和时干无官杀星来破坏，如行运吉顺，最易致富。" & vbCrLf
         End If
-        ' This needs PillarWeights(4) below 10 and 404 needs it above 10, so they never both fire.
-        ' A weight of exactly 10 fails both.
+        ' This needs PillarWeights(4) below 10 and the next rule needs it above 10, so they never
+        ' both fire. A weight of exactly 10 fails both.
         If BaZiPatternDeterminer.PillarWeights(1) > 40 And (FourPillarsChart.TenGodInStems(10) Or FourPillarsChart.TenGodInStems(9)) And FourPillarsChart.TenGodInStems(1) = False And FourPillarsChart.TenGodInStems(2) = False And BaziChart.IsCalendarLoaded = False And FourPillarsChart.SpareFlag17 = False And FourPillarsChart.SpareFlag18 = False And BaZiPatternDeterminer.PillarWeights(4) < 10 Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身强，比劫透干无制，如果行运不利，则难于创业，适宜做上班族。" & vbCrLf
@@ -464,8 +465,8 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、用神孤悬天干，孤悬无助，难于创业，适宜做上班族。" & vbCrLf
         End If
-        ' Unlike 409, this checks only ColumnFlags(0) and (2) and BranchGodPresent(0) and (3).
-        ' Entries 1 and 2 play no part.
+        ' Unlike the rule above, this checks only ColumnFlags(0) and (2) and BranchGodPresent(0) and
+        ' (3). Entries 1 and 2 play no part.
         If BaziChart.IsCalendarLoaded = False And LifeStageCalculator.ColumnFlags(0) = False And LifeStageCalculator.ColumnFlags(2) = False And LifeStageCalculator.BranchGodPresent(0) = False And LifeStageCalculator.BranchGodPresent(3) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、年柱时柱均为忌神，如行运不顺，则难于创业，适宜做上班族。" & vbCrLf
@@ -474,9 +475,9 @@ Partial Module CareerReportBuilder
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身强印旺，没有食伤泄秀生财，反见官杀生印，如果行运不利，则难于创业，适宜做上班族。" & vbCrLf
         End If
-        ' A weight below 17 here and above 28 at 426 keeps those two apart. Both also demand
-        ' TenGodInStems(8) False while 430 demands it True, so at most one of the three
-        ' clothing-trade lines appears.
+        ' A weight below 17 here and above 28 in the next rule keeps those two apart. Both also
+        ' demand TenGodInStems(8) False while the rule after them demands it True, so at most one of
+        ' the three clothing-trade lines appears.
         If (BaZiPatternDeterminer.PillarWeights(1) < 17 And (FourPillarsChart.BranchTenGodFlags(1, 3) Or FourPillarsChart.BranchTenGodFlags(1, 4))) And StemBranchRules.ElementTally21 <> 0 And StemBranchRules.ElementTally21 >= StemBranchRules.ElementTally24 And FourPillarsChart.TenGodInStems(8) = False And FourPillarsChart.TenGodInStems(3) = False And FourPillarsChart.TenGodInStems(4) = False Then
             _retryCount += 1
             PrimaryText = PrimaryText & "　　" & _retryCount & "、身弱，食伤坐于月令，有偏印生身，适合服装行业，如服装设计。" & vbCrLf
