@@ -220,36 +220,36 @@ Module StemBranchRules
     ''' Returns the largest argument: each later value replaces the running result when it is
     ''' greater or equal. Example: (3, 9, 2, 5) gives 9.
     ''' </summary>
-    Public Function MinOfFour(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short) As Short
-        MinOfFour = value1
-        If MinOfFour <= value2 Then MinOfFour = value2
-        If MinOfFour <= value3 Then MinOfFour = value3
-        If MinOfFour <= value4 Then MinOfFour = value4
+    Public Function MaxOfFour(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short) As Short
+        MaxOfFour = value1
+        If MaxOfFour <= value2 Then MaxOfFour = value2
+        If MaxOfFour <= value3 Then MaxOfFour = value3
+        If MaxOfFour <= value4 Then MaxOfFour = value4
     End Function
     ''' <summary>
-    ''' Same rule as MinOfFour over five arguments, so it returns the largest.
+    ''' Same rule as MaxOfFour over five arguments, so it returns the largest.
     ''' </summary>
-    Public Function MinOfFive(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short, ByRef value5 As Short) As Short
-        MinOfFive = value1
-        If MinOfFive <= value2 Then MinOfFive = value2
-        If MinOfFive <= value3 Then MinOfFive = value3
-        If MinOfFive <= value4 Then MinOfFive = value4
-        If MinOfFive <= value5 Then MinOfFive = value5
+    Public Function MaxOfFive(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short, ByRef value5 As Short) As Short
+        MaxOfFive = value1
+        If MaxOfFive <= value2 Then MaxOfFive = value2
+        If MaxOfFive <= value3 Then MaxOfFive = value3
+        If MaxOfFive <= value4 Then MaxOfFive = value4
+        If MaxOfFive <= value5 Then MaxOfFive = value5
     End Function
     ''' <summary>
     ''' Same rule over ten arguments; with all values zero it returns 0.
     ''' </summary>
-    Public Function MinOfTen(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short, ByRef value5 As Short, ByRef value6 As Short, ByRef value7 As Short, ByRef value8 As Short, ByRef value9 As Short, ByRef value10 As Short) As Short
-        MinOfTen = value1
-        If MinOfTen <= value2 Then MinOfTen = value2
-        If MinOfTen <= value3 Then MinOfTen = value3
-        If MinOfTen <= value4 Then MinOfTen = value4
-        If MinOfTen <= value5 Then MinOfTen = value5
-        If MinOfTen <= value6 Then MinOfTen = value6
-        If MinOfTen <= value7 Then MinOfTen = value7
-        If MinOfTen <= value8 Then MinOfTen = value8
-        If MinOfTen <= value9 Then MinOfTen = value9
-        If MinOfTen <= value10 Then MinOfTen = value10
+    Public Function MaxOfTen(ByRef value1 As Short, ByRef value2 As Short, ByRef value3 As Short, ByRef value4 As Short, ByRef value5 As Short, ByRef value6 As Short, ByRef value7 As Short, ByRef value8 As Short, ByRef value9 As Short, ByRef value10 As Short) As Short
+        MaxOfTen = value1
+        If MaxOfTen <= value2 Then MaxOfTen = value2
+        If MaxOfTen <= value3 Then MaxOfTen = value3
+        If MaxOfTen <= value4 Then MaxOfTen = value4
+        If MaxOfTen <= value5 Then MaxOfTen = value5
+        If MaxOfTen <= value6 Then MaxOfTen = value6
+        If MaxOfTen <= value7 Then MaxOfTen = value7
+        If MaxOfTen <= value8 Then MaxOfTen = value8
+        If MaxOfTen <= value9 Then MaxOfTen = value9
+        If MaxOfTen <= value10 Then MaxOfTen = value10
     End Function
 #End Region
 End Module
