@@ -24,9 +24,9 @@ Partial Module BaZiPatternDeterminer
         ' TimeLabel and ElementText are not cleared.
         ResetState()
         Call ApplyBranchStats()
-        Call smethod_9()
-        Call smethod_4()
-        Call smethod_5()
+        Call ComputeStrength()
+        Call DeterminePatternAndFavouredGods()
+        Call BuildMonthReadings()
     End Sub
 
     ''' <summary>
@@ -52,7 +52,7 @@ Partial Module BaZiPatternDeterminer
     ''' even chart sits at 0, and StemBranchRules.SlotFlags(0) to (4) mark its band from 过旺 to 过弱,
     ''' the bands BuildChart prints.
     ''' </summary>
-    Public Sub smethod_9()
+    Public Sub ComputeStrength()
         Dim elements() As String = {"金", "木", "水", "火", "土"}
         Dim dayElement As String = LifeStageCalculator.GetStemElement(BaziChart.PillarNames(5))
         For index As Short = 0 To 4
@@ -78,7 +78,7 @@ Partial Module BaZiPatternDeterminer
     ''' DetectPattern and then TimeLabel, after the 《穷通宝鉴》 seasonal rules of the day stem have
     ''' added their 用神 to it and their passage to AlmanacNotes.AnalysisText.
     ''' </summary>
-    Public Sub smethod_4()
+    Public Sub DeterminePatternAndFavouredGods()
         TimeLabel = ""
         If Not BaziChart.ShowLunarDate Then
             ResetPatternFlags()
@@ -114,7 +114,7 @@ Partial Module BaZiPatternDeterminer
     ''' commentary in SharedText, which BuildChart prints after MonthLabel. MonthLabel joins
     ''' YearLabel, the 《穷通宝鉴》 passage and DayLabel.
     ''' </summary>
-    Public Sub smethod_5()
+    Public Sub BuildMonthReadings()
         BaziMonthAnalyzer.AppendMonthReading(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
         WoodDayMasterReadings.AppendYiDayMasterReading(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
         BaZiAnalyzer.AppendDayMasterAnalysis(BaziChart.PillarNames(5), BaziChart.PillarNames(4))

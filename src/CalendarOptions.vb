@@ -20,7 +20,7 @@ Module CalendarOptions
     ''' The user's own folder for the working copy of the calendar database, created on first use
     ''' under the application-data folder.
     ''' </summary>
-    Public string_9 As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Calvedor")).FullName
+    Public UserDataFolder As String = Directory.CreateDirectory(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "Calvedor")).FullName
 
     ''' <summary>
     ''' Opens a web address or a mailto link with the program the system has for it, as the Windows

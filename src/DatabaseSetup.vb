@@ -7,7 +7,7 @@ Module DatabaseSetup
         ' A root folder such as "C:\" already ends in a backslash, so one is added only to longer
         ' paths.
         Dim calvedorCaledadr1 As String = CStr(IIf(Len(My.Application.Info.DirectoryPath) > 3, My.Application.Info.DirectoryPath + "\", My.Application.Info.DirectoryPath) + "CalvedorCld.mdb")
-        DatabasePath = Path.Combine(CalendarOptions.string_9, "pbz1Cale1ndar1.mdb")
+        DatabasePath = Path.Combine(CalendarOptions.UserDataFolder, "pbz1Cale1ndar1.mdb")
 
         ' An existing working copy is kept and never overwritten by the shipped file.
         If File.Exists(DatabasePath) Then
@@ -28,8 +28,8 @@ Module DatabaseSetup
         End If
     End Sub
 
-    Sub CompressFile(ByVal string_1 As String, ByVal string_2 As String)
-        If Not File.Exists(string_1) Then
+    Sub CompressFile(ByVal sourcePath As String, ByVal targetPath As String)
+        If Not File.Exists(sourcePath) Then
             Throw New System.IO.FileNotFoundException
         End If
 
@@ -41,11 +41,11 @@ Module DatabaseSetup
         Dim zipstream As System.IO.Compression.GZipStream = Nothing
         Try
 
-            reader = New System.IO.FileStream(string_1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+            reader = New System.IO.FileStream(sourcePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             ReDim IngestBytes(CInt(reader.Length) - 1)
             reader.Read(IngestBytes, 0, IngestBytes.Length)
 
-            WriteStream = New System.IO.FileStream(string_2, System.IO.FileMode.Create, System.IO.FileAccess.Write)
+            WriteStream = New System.IO.FileStream(targetPath, System.IO.FileMode.Create, System.IO.FileAccess.Write)
             zipstream = New System.IO.Compression.GZipStream(WriteStream, System.IO.Compression.CompressionMode.Compress, True)
             zipstream.Write(IngestBytes, 0, IngestBytes.Length)
 
@@ -60,9 +60,9 @@ Module DatabaseSetup
         End Try
     End Sub
 
-    Sub DecompressFile(ByVal string_1 As String, ByVal string_2 As String)
+    Sub DecompressFile(ByVal sourcePath As String, ByVal targetPath As String)
 
-        If Not File.Exists(string_1) Then
+        If Not File.Exists(sourcePath) Then
             Throw New System.IO.FileNotFoundException
         End If
 
@@ -77,7 +77,7 @@ Module DatabaseSetup
         Dim bytesRead As Integer
         Dim Writer As System.IO.FileStream = Nothing
         Try
-            fsInput = New System.IO.FileStream(string_1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
+            fsInput = New System.IO.FileStream(sourcePath, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read)
             gzipStream = New System.IO.Compression.GZipStream(fsInput, System.IO.Compression.CompressionMode.Decompress, True)
             ReDim tmpBuffer(4)
             ' The gzip format ends with the uncompressed length in its last four bytes,
@@ -95,7 +95,7 @@ Module DatabaseSetup
                 bytesRead = gzipStream.Read(extractBuffer, FilledArrayCellCount, 100)
                 FilledArrayCellCount += bytesRead
             Loop While bytesRead <> 0
-            Writer = New System.IO.FileStream(string_2, System.IO.FileMode.Create)
+            Writer = New System.IO.FileStream(targetPath, System.IO.FileMode.Create)
             Writer.Write(extractBuffer, 0, FilledArrayCellCount)
             Writer.Flush()
 

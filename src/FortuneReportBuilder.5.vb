@@ -1129,10 +1129,10 @@ Partial Module FortuneReportBuilder
                 And (BaziChart.GetBranchIndex(yearBranches(age)) - BaziChart.GetBranchIndex(BaziChart.PillarNames(6)) = 7 Or BaziChart.GetBranchIndex(yearBranches(age)) + 12 - BaziChart.GetBranchIndex(BaziChart.PillarNames(6)) = 7) Then
                 SenaryValues(age) = SenaryValues(age) & "　　此年冲隔角煞，防牢狱之灾。" & vbNewLine
             End If
-            ' The branch that StarRules.smethod_42 returns for PillarNames(2) must sit in
+            ' The branch that StarRules.GetGuanfuBranch returns for PillarNames(2) must sit in
             ' PillarNames(4), (6) or (8) and must also be the year branch; ages 18 to 64.
-            If (BaziChart.PillarNames(4) = StarRules.smethod_42(BaziChart.PillarNames(2)) Or BaziChart.PillarNames(6) = StarRules.smethod_42(BaziChart.PillarNames(2)) Or BaziChart.PillarNames(8) = StarRules.smethod_42(BaziChart.PillarNames(2))) _
-                And yearBranches(age) = StarRules.smethod_42(BaziChart.PillarNames(2)) And age > 17 And age < 65 Then
+            If (BaziChart.PillarNames(4) = StarRules.GetGuanfuBranch(BaziChart.PillarNames(2)) Or BaziChart.PillarNames(6) = StarRules.GetGuanfuBranch(BaziChart.PillarNames(2)) Or BaziChart.PillarNames(8) = StarRules.GetGuanfuBranch(BaziChart.PillarNames(2))) _
+                And yearBranches(age) = StarRules.GetGuanfuBranch(BaziChart.PillarNames(2)) And age > 17 And age < 65 Then
                 SenaryValues(age) = SenaryValues(age) & "　　命局有官符，此年再遇官符，防牢狱之灾。" & vbNewLine
             End If
             ' This rule and the next both need PillarWeights(1) under 15, PillarWeights(3) over

@@ -345,7 +345,7 @@ Module StarRules
     ''' <summary>
     ''' The 官符 branch of a year branch, by BaziChart.GetSpiritName; "" for no branch.
     ''' </summary>
-    Public Function smethod_42(ByRef yearBranch As String) As String
+    Public Function GetGuanfuBranch(ByRef yearBranch As String) As String
         For index As Short = 1 To 12
             If BaziChart.GetSpiritName(yearBranch, BaziChart.EarthlyBranches(index)) = "官符" Then Return BaziChart.EarthlyBranches(index)
         Next

@@ -333,21 +333,21 @@ terminate:
     ''' <summary>
     ''' Writes each group's full paths, then a "1" line as its terminator.
     ''' </summary>
-    Private Sub savetreeview(ByVal treeView_1 As TreeView)
+    Private Sub savetreeview(ByVal tree As TreeView)
         Dim myNode As TreeNode
 
-        For Each myNode In treeView_1.Nodes
+        For Each myNode In tree.Nodes
             treeNodes(myNode)
             _cachedInput = _cachedInput & "1" & vbNewLine
         Next
     End Sub
 
-    Private Sub treeNodes(ByVal treeNode_1 As TreeNode)
+    Private Sub treeNodes(ByVal node As TreeNode)
         ' With "." as the separator, record x of group A maps to the file PrefixText & "A.x.rtf".
-        treeNode_1.TreeView.PathSeparator = "."
-        _cachedInput = _cachedInput & treeNode_1.FullPath & vbNewLine
+        node.TreeView.PathSeparator = "."
+        _cachedInput = _cachedInput & node.FullPath & vbNewLine
 
-        For Each n As TreeNode In treeNode_1.Nodes
+        For Each n As TreeNode In node.Nodes
             treeNodes(n)
         Next
     End Sub

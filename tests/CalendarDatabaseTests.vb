@@ -11,7 +11,7 @@ Public Class CalendarDatabaseTests
     Public Sub UnpackShippedDatabase()
         folder = Path.Combine(Path.GetTempPath(), "calvedor-db-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        CalendarOptions.string_9 = folder
+        CalendarOptions.UserDataFolder = folder
         DatabaseSetup.InitializeDatabase()
     End Sub
 

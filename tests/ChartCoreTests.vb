@@ -76,7 +76,7 @@ Public Class ChartCoreTests
 
     <Test>
     Public Sub KnownBirthGivesItsFourPillars()
-        CalendarOptions.string_9 = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "calvedor-chart")).FullName
+        CalendarOptions.UserDataFolder = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "calvedor-chart")).FullName
         DatabaseSetup.InitializeDatabase()
         BirthData.SolarYear = 1940 : BirthData.SolarMonth = 12 : BirthData.SolarDay = 19
         BirthData.BirthHour = 2 : BirthData.BirthMinute = 10

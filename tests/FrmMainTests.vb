@@ -16,7 +16,7 @@ Public Class FrmMainTests
         If Not File.Exists(Path.Combine(TestContext.CurrentContext.TestDirectory, "CalvedorCld.mdb")) Then Assert.Fail("CalvedorCld.mdb is not shipped beside the program.")
         folder = Path.Combine(Path.GetTempPath(), "calvedor-main-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
-        CalendarOptions.string_9 = folder
+        CalendarOptions.UserDataFolder = folder
         My.Computer.Registry.SetValue(ProgramKey, "StartPass", "")
         main = Calvedor.My.MyProject.Forms.frmMain
         main.Show()

@@ -67,7 +67,7 @@ Public Class StarRulesTests
         Assert.IsTrue(StarRules.IsFuneralDoor("子", "寅"))
         Assert.IsTrue(StarRules.IsMourningGuest("子", "戌"))
         Assert.IsTrue(StarRules.IsSackcloth("子", "酉"))
-        Assert.AreEqual("辰", StarRules.smethod_42("子"))
+        Assert.AreEqual("辰", StarRules.GetGuanfuBranch("子"))
     End Sub
 
     <Test>
