@@ -70,7 +70,7 @@ Partial Module BaziChart
     End Sub
 
     ''' <summary>
-    ''' The luck pillars and the flowing years of the 80 years from MarginTop whose branch is in the
+    ''' The luck pillars and the flowing years of the 80 years from TrueSolarYear whose branch is in the
     ''' day pillar's 旬空.
     ''' </summary>
     Public Sub BuildXunKongText()
@@ -80,7 +80,7 @@ Partial Module BaziChart
         For index As Short = 0 To 7
             If InStr(voidBranches, Mid(LuckPillars(index), 2, 1)) <> 0 Then lucks = lucks & LuckPillars(index) & "、"
         Next
-        For year As Short = MarginTop To MarginTop + 79
+        For year As Short = TrueSolarYear To TrueSolarYear + 79
             If InStr(voidBranches, Mid(LifeStageCalculator.GetGanzhiName(year), 2, 1)) <> 0 Then years = years & year & "、"
         Next
         If Len(lucks) = 0 Then lucks = "无、"
@@ -89,15 +89,15 @@ Partial Module BaziChart
     End Sub
 
     ''' <summary>
-    ''' Sixty flowing years from MarginTop, each with its stem-branch and the ten god of its stem to
+    ''' Sixty flowing years from TrueSolarYear, each with its stem-branch and the ten god of its stem to
     ''' the day stem, six to a line.
     ''' </summary>
     Public Sub BuildDetailedReading()
         Dim pillar As String
         TextG = "六十年流年干支：" & vbCrLf
         For offset As Short = 0 To 59
-            pillar = LifeStageCalculator.GetGanzhiName(MarginTop + offset)
-            TextG = TextG & (MarginTop + offset) & pillar & "(" & GetTenGodRelation(PillarNames(5), Mid(pillar, 1, 1)) & ")"
+            pillar = LifeStageCalculator.GetGanzhiName(TrueSolarYear + offset)
+            TextG = TextG & (TrueSolarYear + offset) & pillar & "(" & GetTenGodRelation(PillarNames(5), Mid(pillar, 1, 1)) & ")"
             If offset Mod 6 = 5 Then TextG = TextG & vbCrLf Else TextG = TextG & "　"
         Next
     End Sub
@@ -228,17 +228,17 @@ Partial Module BaziChart
 
     ''' <summary>
     ''' 五行用事 of the birth: the season's element, and 土 in the last eighteen days of 辰, 未, 戌 and
-    ''' 丑. The days are counted from the month's 节, whose day in the solar month MarginRight is
+    ''' 丑. The days are counted from the month's 节, whose day in the solar month TrueSolarMonth is
     ''' YearStemIndex; a month that began in the previous solar month counts from the same day
     ''' there, which puts a birth before this month's 节 among the last eighteen days either way.
     ''' </summary>
     Public Function GetElementInCharge() As String
         Dim daysIn As Integer
         Dim element As String = ""
-        If PillarNames(4) = EarthlyBranches((MarginRight Mod 12) + 1) Then
-            daysIn = MarginBottom - YearStemIndex
+        If PillarNames(4) = EarthlyBranches((TrueSolarMonth Mod 12) + 1) Then
+            daysIn = TrueSolarDay - YearStemIndex
         Else
-            daysIn = MarginBottom + DaysInMonth(((MarginRight + 10) Mod 12) + 1) - YearStemIndex
+            daysIn = TrueSolarDay + DaysInMonth(((TrueSolarMonth + 10) Mod 12) + 1) - YearStemIndex
         End If
         Select Case PillarNames(4)
             Case "寅", "卯" : element = "木"

@@ -26,8 +26,8 @@ Partial Module BaziChart
     ''' 数字命运 from the digits of the true-solar birth date.
     ''' </summary>
     Public Sub BuildTiesuanText()
-        Dim dateNumber As Integer = CInt(MarginTop & MarginRight & MarginBottom)
-        HighlightText = "数字命运：" & vbCrLf & "　　" & MarginTop & "年" & MarginRight & "月" & MarginBottom & "日出生，生日数字相加" & GetNumberReading(dateNumber) & vbCrLf
+        Dim dateNumber As Integer = CInt(TrueSolarYear & TrueSolarMonth & TrueSolarDay)
+        HighlightText = "数字命运：" & vbCrLf & "　　" & TrueSolarYear & "年" & TrueSolarMonth & "月" & TrueSolarDay & "日出生，生日数字相加" & GetNumberReading(dateNumber) & vbCrLf
     End Sub
 
     Public Sub BuildHolisticNumberText(ByRef holisticNumber As Short)

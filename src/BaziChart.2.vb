@@ -244,7 +244,7 @@ Partial Module BaziChart
         ' reflects a month that overflows into a year.
         BirthMonth = Int(monthValue)
         BirthYear = Int(yearValue)
-        If DayStemIndex + Int(hourValue + 0.5) < 24 Then
+        If TrueSolarHour + Int(hourValue + 0.5) < 24 Then
             roundedValue = startHour + Int(hourValue + 0.5)
         Else : roundedValue = startHour + Int(hourValue) - 24
             dayValue = dayValue + 1

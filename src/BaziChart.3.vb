@@ -3,7 +3,7 @@ Partial Module BaziChart
     ''' <summary>
     ''' Builds the luck-cycle section into TextH as eight ten-year cycles (LuckPillars(0) to
     ''' LuckPillars(7)), each shown as four aligned lines: years, stem-branch names,
-    ''' LongTextA/LongTextB codes and ages. Throughout, the column for year MarginTop + n shows
+    ''' LongTextA/LongTextB codes and ages. Throughout, the column for year TrueSolarYear + n shows
     ''' LongTextA(n + 1), LongTextB(n + 1) and age label n + 1, so the code and age cells sit one
     ''' index above the year offset.
     ''' </summary>
@@ -11,9 +11,9 @@ Partial Module BaziChart
         ' Starts at 0 and is never reset between cycles. Each post-loop age label relies on the
         ' value the previous For loop left behind.
         Dim age As Short
-        ' Offset of the first cycle from MarginTop, e.g. BirthHour 1997 and MarginTop 1990 give 7,
+        ' Offset of the first cycle from TrueSolarYear, e.g. BirthHour 1997 and TrueSolarYear 1990 give 7,
         ' so the first cycle runs 1997 to 2007.
-        Dim startAge As Short = BirthHour - MarginTop
+        Dim startAge As Short = BirthHour - TrueSolarYear
         Dim yearLine As String = ""
         Dim ganzhiLine As String = ""
         Dim tenGodLine As String = ""
@@ -24,12 +24,12 @@ Partial Module BaziChart
         ' Gender is 0 inside this branch, so every "Gender + k" here equals k and the cycle ranges
         ' read 0-10, 10-20 and so on up to 70-80.
         If Gender = 0 And startAge = 0 Then
-            ' age has not been assigned yet, so this single-column row is year MarginTop with age
+            ' age has not been assigned yet, so this single-column row is year TrueSolarYear with age
             ' label 01.
-            yearLine = yearLine & (MarginTop + age) & "/" & CurrentMonth & " "
+            yearLine = yearLine & (TrueSolarYear + age) & "/" & CurrentMonth & " "
             ' Pads by the width of the "/month " suffix on the year cell, e.g. CurrentMonth 11
             ' adds "/11 " (4 characters), so Space(4) keeps the name columns aligned.
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & Space(2 + Len(CStr(CurrentMonth)))
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(1) & LongTextB(1)
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -41,20 +41,20 @@ Partial Module BaziChart
             ' Each cycle row starts and ends with a boundary year marked "/month". A boundary year
             ' therefore appears at the end of one row and again at the start of the next.
             TextH = TextH & LuckPillars(0) & "运(" & Gender & "-" & (Gender + 10) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender) & Space(2 + Len(CStr(CurrentMonth)))
             ' This first cycle adds no code or age cell before the loop, so the loop writes index
             ' age rather than age + 1. Two extra cells are appended after it so every line still
             ' has 11 columns.
             For age = Gender + 1 To Gender + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age) & LongTextB(age) & "   "
                 ageLine = ageLine & Format(age, "0#") & "岁   "
             Next
             ' Closing column has no trailing spaces, so the year and name lines end flush.
-            yearLine = yearLine & (MarginTop + Gender + 10) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 10)
+            yearLine = yearLine & (TrueSolarYear + Gender + 10) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 10)
             ' These two cells fill columns 10 and 11 (indices Gender + 10 and Gender + 11),
             ' matching the 11 year columns.
             tenGodLine = tenGodLine & LongTextA(Gender + 10) & LongTextB(Gender + 10) & "   "
@@ -72,22 +72,22 @@ Partial Module BaziChart
             ' From here each cycle has the same shape: one leading cell, nine loop cells and one
             ' closing cell, each using index age + 1.
             TextH = TextH & LuckPillars(1) & "运(" & (Gender + 10) & "-" & (Gender + 20) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 10) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 10) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 10) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 10) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 10 + 1) & LongTextB(Gender + 10 + 1) & "   "
             ' age is still Gender + 10 from the previous loop, so this label is 11 for the column
-            ' of year MarginTop + 10.
+            ' of year TrueSolarYear + 10.
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             ' After this loop age is Gender + 20. The labels after it and at the start of the next
             ' cycle both print age + 1 = 21.
             For age = Gender + 10 + 1 To Gender + 10 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 20) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 20)
+            yearLine = yearLine & (TrueSolarYear + Gender + 20) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 20)
             tenGodLine = tenGodLine & LongTextA(Gender + 20 + 1) & LongTextB(Gender + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -97,18 +97,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(2) & "运(" & (Gender + 20) & "-" & (Gender + 30) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 20) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 20) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 20) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 20) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 20 + 1) & LongTextB(Gender + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 20 + 1 To Gender + 20 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 30) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 30)
+            yearLine = yearLine & (TrueSolarYear + Gender + 30) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 30)
             tenGodLine = tenGodLine & LongTextA(Gender + 30 + 1) & LongTextB(Gender + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -118,18 +118,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(3) & "运(" & (Gender + 30) & "-" & (Gender + 40) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 30) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 30) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 30) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 30) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 30 + 1) & LongTextB(Gender + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 30 + 1 To Gender + 30 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 40) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 40)
+            yearLine = yearLine & (TrueSolarYear + Gender + 40) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 40)
             tenGodLine = tenGodLine & LongTextA(Gender + 40 + 1) & LongTextB(Gender + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -139,18 +139,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(4) & "运(" & (Gender + 40) & "-" & (Gender + 50) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 40) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 40) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 40) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 40) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 40 + 1) & LongTextB(Gender + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 40 + 1 To Gender + 40 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 50) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 50)
+            yearLine = yearLine & (TrueSolarYear + Gender + 50) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 50)
             tenGodLine = tenGodLine & LongTextA(Gender + 50 + 1) & LongTextB(Gender + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -160,18 +160,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(5) & "运(" & (Gender + 50) & "-" & (Gender + 60) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 50) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 50) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 50) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 50) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 50 + 1) & LongTextB(Gender + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 50 + 1 To Gender + 50 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 60) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 60)
+            yearLine = yearLine & (TrueSolarYear + Gender + 60) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 60)
             tenGodLine = tenGodLine & LongTextA(Gender + 60 + 1) & LongTextB(Gender + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -181,18 +181,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(6) & "运(" & (Gender + 60) & "-" & (Gender + 70) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 60) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 60) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 60) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 60) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 60 + 1) & LongTextB(Gender + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 60 + 1 To Gender + 60 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 70) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 70)
+            yearLine = yearLine & (TrueSolarYear + Gender + 70) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 70)
             tenGodLine = tenGodLine & LongTextA(Gender + 70 + 1) & LongTextB(Gender + 70 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -202,18 +202,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(7) & "运(" & (Gender + 70) & "-" & (Gender + 80) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + Gender + 70) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 70) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + Gender + 70) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 70) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(Gender + 70 + 1) & LongTextB(Gender + 70 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = Gender + 70 + 1 To Gender + 70 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + Gender + 80) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + Gender + 80)
+            yearLine = yearLine & (TrueSolarYear + Gender + 80) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 80)
             ' The highest code index read in this layout is Gender + 81. LongTextA and LongTextB
             ' must reach that index.
             tenGodLine = tenGodLine & LongTextA(Gender + 80 + 1) & LongTextB(Gender + 80 + 1) & "   "
@@ -233,15 +233,15 @@ Partial Module BaziChart
             ' negative, the loop runs no times and leaves age at 0. Otherwise it leaves age at
             ' startAge.
             For age = 0 To startAge - 1
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
             ' The pre-cycle row ends on the first cycle's start year, which is repeated as the
             ' first column of the next row.
-            yearLine = yearLine & (MarginTop + startAge) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge)
+            yearLine = yearLine & (TrueSolarYear + startAge) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge)
             tenGodLine = tenGodLine & LongTextA(startAge + 1) & LongTextB(startAge + 1) & "   "
             ' age equals startAge here, so the label is startAge + 1, e.g. 08 for startAge 7,
             ' matching LongTextA(startAge + 1).
@@ -255,10 +255,10 @@ Partial Module BaziChart
             ' Cycle ranges are relative to startAge, e.g. startAge 7 gives 7-17, 17-27 and so on
             ' up to 77-87.
             TextH = TextH & LuckPillars(0) & "(" & startAge & "-" & (startAge + 10) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge) & "/" & CurrentMonth & " "
+            yearLine = yearLine & (TrueSolarYear + startAge) & "/" & CurrentMonth & " "
             ' Same padding rule as the zero-start layout: the "/month " suffix width is two plus
             ' the digit count of CurrentMonth.
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge) & Space(2 + Len(CStr(CurrentMonth)))
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 1) & LongTextB(startAge + 1) & "   "
             ' age still holds startAge from the pre-cycle loop, so this first label is startAge +
             ' 1. Changing that loop's bounds shifts this label.
@@ -266,13 +266,13 @@ Partial Module BaziChart
             ' After the loop age is startAge + 10, which the closing label and the next cycle's
             ' leading label both read as startAge + 11.
             For age = startAge + 1 To startAge + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 10) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 10)
+            yearLine = yearLine & (TrueSolarYear + startAge + 10) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 10)
             ' The closing code cell uses startAge + 11, one above the boundary year offset
             ' startAge + 10, consistent with every other column.
             tenGodLine = tenGodLine & LongTextA(startAge + 10 + 1) & LongTextB(startAge + 10 + 1) & "   "
@@ -284,18 +284,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(1) & "(" & (startAge + 10) & "-" & (startAge + 20) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 10) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 10) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 10) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 10) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 10 + 1) & LongTextB(startAge + 10 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 10 + 1 To startAge + 10 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 20) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 20)
+            yearLine = yearLine & (TrueSolarYear + startAge + 20) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 20)
             tenGodLine = tenGodLine & LongTextA(startAge + 20 + 1) & LongTextB(startAge + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -305,18 +305,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(2) & "(" & (startAge + 20) & "-" & (startAge + 30) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 20) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 20) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 20) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 20) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 20 + 1) & LongTextB(startAge + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 20 + 1 To startAge + 20 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 30) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 30)
+            yearLine = yearLine & (TrueSolarYear + startAge + 30) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 30)
             tenGodLine = tenGodLine & LongTextA(startAge + 30 + 1) & LongTextB(startAge + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -326,18 +326,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(3) & "(" & (startAge + 30) & "-" & (startAge + 40) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 30) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 30) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 30) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 30) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 30 + 1) & LongTextB(startAge + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 30 + 1 To startAge + 30 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 40) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 40)
+            yearLine = yearLine & (TrueSolarYear + startAge + 40) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 40)
             tenGodLine = tenGodLine & LongTextA(startAge + 40 + 1) & LongTextB(startAge + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -347,18 +347,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(4) & "(" & (startAge + 40) & "-" & (startAge + 50) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 40) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 40) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 40) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 40) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 40 + 1) & LongTextB(startAge + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 40 + 1 To startAge + 40 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 50) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 50)
+            yearLine = yearLine & (TrueSolarYear + startAge + 50) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 50)
             tenGodLine = tenGodLine & LongTextA(startAge + 50 + 1) & LongTextB(startAge + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -368,18 +368,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(5) & "(" & (startAge + 50) & "-" & (startAge + 60) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 50) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 50) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 50) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 50) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 50 + 1) & LongTextB(startAge + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 50 + 1 To startAge + 50 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 60) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 60)
+            yearLine = yearLine & (TrueSolarYear + startAge + 60) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 60)
             tenGodLine = tenGodLine & LongTextA(startAge + 60 + 1) & LongTextB(startAge + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -389,18 +389,18 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(6) & "(" & (startAge + 60) & "-" & (startAge + 70) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 60) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 60) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 60) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 60) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 60 + 1) & LongTextB(startAge + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 60 + 1 To startAge + 60 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (MarginTop + startAge + 70) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 70)
+            yearLine = yearLine & (TrueSolarYear + startAge + 70) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 70)
             tenGodLine = tenGodLine & LongTextA(startAge + 70 + 1) & LongTextB(startAge + 70 + 1) & "　　"
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -410,20 +410,20 @@ Partial Module BaziChart
             ageLine = ""
 
             TextH = TextH & LuckPillars(7) & "(" & (startAge + 70) & "-" & (startAge + 80) & ")：" & vbCrLf
-            yearLine = yearLine & (MarginTop + startAge + 70) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 70) & Space(2 + Len(CStr(CurrentMonth)))
+            yearLine = yearLine & (TrueSolarYear + startAge + 70) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 70) & Space(2 + Len(CStr(CurrentMonth)))
             tenGodLine = tenGodLine & LongTextA(startAge + 70 + 1) & LongTextB(startAge + 70 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             For age = startAge + 70 + 1 To startAge + 70 + 9
-                yearLine = yearLine & (MarginTop + age) & "   "
-                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + age) & "   "
+                yearLine = yearLine & (TrueSolarYear + age) & "   "
+                ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            ' The last year shown is MarginTop + startAge + 80, and GetGanzhiName is called with
+            ' The last year shown is TrueSolarYear + startAge + 80, and GetGanzhiName is called with
             ' that value.
-            yearLine = yearLine & (MarginTop + startAge + 80) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(MarginTop + startAge + 80)
+            yearLine = yearLine & (TrueSolarYear + startAge + 80) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + startAge + 80)
             ' The highest code index read in this layout is startAge + 81. LongTextA and LongTextB
             ' must reach that index.
             tenGodLine = tenGodLine & LongTextA(startAge + 80 + 1) & LongTextB(startAge + 80 + 1) & "   "

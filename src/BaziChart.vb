@@ -192,14 +192,14 @@ Partial Module BaziChart
     Public OffsetX As Short
     Public OffsetY As Short
     Public MarginLeft As Short
-    Public MarginTop As Short
-    Public MarginRight As Short
-    Public MarginBottom As Short
+    Public TrueSolarYear As Short
+    Public TrueSolarMonth As Short
+    Public TrueSolarDay As Short
     ''' <summary>
-    ''' The birth clock hour 0–23, which callers pass to ComputeMonthStem as its hour.
+    ''' The true-solar birth hour 0–23, which callers pass to ComputeMonthStem as its hour.
     ''' </summary>
-    Public DayStemIndex As Short
-    Public GridColumnA As Short
+    Public TrueSolarHour As Short
+    Public TrueSolarMinute As Short
     Public BaseYear2 As Short
     Public BaseMonth As Short
     Public BaseDay As Short

@@ -242,11 +242,11 @@ Partial Module BaziRemarks
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、木太弱，易得肝胆之疾。" & vbCrLf
         End If
         ' The comparison is strict, so a value of exactly 1990 gets no remark.
-        If FourPillarsChart.PillarGanZhi(3) = "甲申" And BaziChart.MarginTop > 1990 Then
+        If FourPillarsChart.PillarGanZhi(3) = "甲申" And BaziChart.TrueSolarYear > 1990 Then
             FirstShortValue += 1
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、甲申日，小儿易得风肝之疾，腿足有伤，防头痛之疾。" & vbCrLf
         End If
-        If FourPillarsChart.PillarGanZhi(3) = "乙酉" And BaziChart.MarginTop > 1990 Then
+        If FourPillarsChart.PillarGanZhi(3) = "乙酉" And BaziChart.TrueSolarYear > 1990 Then
             FirstShortValue += 1
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、乙酉日，小儿易得风肝之，腿足有伤。" & vbCrLf
         End If
@@ -272,12 +272,12 @@ Partial Module BaziRemarks
             ' appended after this item.
             PrimaryText = PrimaryText & "　　" & FirstShortValue & "、木弱火旺，易伤肝胆，皮肤干燥，内热口干，痰喘咯血。" & vbCrLf
             ' Requires both an exact gender string match and a value below 1980.
-            If BaziChart.Gender2 = "女" And BaziChart.MarginTop < 1980 Then
+            If BaziChart.Gender2 = "女" And BaziChart.TrueSolarYear < 1980 Then
                 PrimaryText = PrimaryText & "女性气血欠调，容易流产。" & vbCrLf
             End If
             ' This test is separate from the gender test above, so one item can receive both
             ' sentences.
-            If BaziChart.MarginTop >= 1995 Then
+            If BaziChart.TrueSolarYear >= 1995 Then
                 PrimaryText = PrimaryText & "小孩应预防惊风，夜间吵闹不安，咳嗽，面带青暗色。" & vbCrLf
             End If
         End If

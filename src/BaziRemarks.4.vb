@@ -105,7 +105,7 @@ Partial Module BaziRemarks
             PrimaryText &= "　　" & FirstShortValue & "、日柱庚午，时柱辛巳，多有心血之症。" & vbCrLf
         End If
 
-        If FourPillarsChart.PillarGanZhi(3) = "乙酉" And FourPillarsChart.PillarGanZhi(4) = "甲申" And BaziChart.MarginTop > 1990 Then
+        If FourPillarsChart.PillarGanZhi(3) = "乙酉" And FourPillarsChart.PillarGanZhi(4) = "甲申" And BaziChart.TrueSolarYear > 1990 Then
             FirstShortValue += 1
             PrimaryText &= "　　" & FirstShortValue & "、日柱乙酉，时柱甲申，小儿时多有肝风。" & vbCrLf
         End If

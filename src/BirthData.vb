@@ -34,18 +34,18 @@ Friend Class BirthData
         "香港,114.17,22.32", "澳门,113.54,22.20"}
 
     ''' <summary>
-    ''' Turns the Beijing birth moment into true solar time in BaziChart.MarginTop (year), MarginRight
-    ''' (month), MarginBottom (day), DayStemIndex (hour) and GridColumnA (minute). For 未知地 these keep
+    ''' Turns the Beijing birth moment into true solar time in BaziChart.TrueSolarYear, TrueSolarMonth,
+    ''' TrueSolarDay, TrueSolarHour and TrueSolarMinute. For 未知地 these keep
     ''' Beijing time. Otherwise the province in frmMain's ComboBox1 gives the longitude: four minutes
     ''' for every degree from the 120° east of Beijing time, plus the equation of time for the date.
     ''' The date moves with the clock, so a shift across midnight changes the day.
     ''' </summary>
     Public Shared Sub LoadPlace()
-        BaziChart.MarginTop = SolarYear
-        BaziChart.MarginRight = SolarMonth
-        BaziChart.MarginBottom = SolarDay
-        BaziChart.DayStemIndex = BirthHour
-        BaziChart.GridColumnA = BirthMinute
+        BaziChart.TrueSolarYear = SolarYear
+        BaziChart.TrueSolarMonth = SolarMonth
+        BaziChart.TrueSolarDay = SolarDay
+        BaziChart.TrueSolarHour = BirthHour
+        BaziChart.TrueSolarMinute = BirthMinute
         If IsPlaceUnknown Then Exit Sub
         For Each place As String In PlaceTable
             Dim fields() As String = Split(place, ",")
@@ -56,11 +56,11 @@ Friend Class BirthData
                 Dim angle As Double = 2 * Math.PI * (beijingTime.DayOfYear - 81) / 364
                 Dim minutes As Double = (Val(fields(1)) - 120) * 4 + 9.87 * Math.Sin(2 * angle) - 7.53 * Math.Cos(angle) - 1.5 * Math.Sin(angle)
                 Dim solarTime As Date = beijingTime.AddMinutes(Math.Round(minutes))
-                BaziChart.MarginTop = solarTime.Year
-                BaziChart.MarginRight = solarTime.Month
-                BaziChart.MarginBottom = solarTime.Day
-                BaziChart.DayStemIndex = solarTime.Hour
-                BaziChart.GridColumnA = solarTime.Minute
+                BaziChart.TrueSolarYear = solarTime.Year
+                BaziChart.TrueSolarMonth = solarTime.Month
+                BaziChart.TrueSolarDay = solarTime.Day
+                BaziChart.TrueSolarHour = solarTime.Hour
+                BaziChart.TrueSolarMinute = solarTime.Minute
             End If
         Next
     End Sub

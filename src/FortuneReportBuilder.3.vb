@@ -307,9 +307,9 @@ Partial Module FortuneReportBuilder
             ' Heading numbered from 1: offset 0 shows as item 1 with year BaseYear.
             PrimaryValues(临时计数) = (临时计数 + 1) & "、" & (AlmanacNotes.BaseYear + 临时计数) & "(" & 岁运模糊干(临时计数) & 岁运模糊综(临时计数) & ")：" & vbCrLf
             ' A luck-period heading is inserted at the offset whose last digit equals BirthHour −
-            ' MarginTop. Int(临时计数 / 10) picks both the period and the age span. Example: offset 23
+            ' TrueSolarYear. Int(临时计数 / 10) picks both the period and the age span. Example: offset 23
             ' uses LuckPillars(2) with ages 20 + Gender to 30 + Gender.
-            If 临时计数 Mod 10 = BaziChart.BirthHour - BaziChart.MarginTop Then
+            If 临时计数 Mod 10 = BaziChart.BirthHour - BaziChart.TrueSolarYear Then
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10)) & "运(" & 10 * Int(临时计数 / 10) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 2, 1))
@@ -318,11 +318,11 @@ Partial Module FortuneReportBuilder
                 ' of this line.
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & "　　" & TertiaryLabel & vbCrLf & "　　" & QuaternaryLabel & vbCrLf & vbCrLf
             End If
-            ' Mod 10 never yields 10, so the case BirthHour − MarginTop = 10 is handled here. The
+            ' Mod 10 never yields 10, so the case BirthHour − TrueSolarYear = 10 is handled here. The
             ' heading goes at offsets 10, 20 and so on, and shows the period before. 临时计数 > 0
             ' keeps the index from becoming −1. Example: offset 30 shows LuckPillars(2) with ages
             ' 20 + Gender to 30 + Gender.
-            If 临时计数 Mod 10 = 0 And BaziChart.BirthHour - BaziChart.MarginTop = 10 And 临时计数 > 0 Then
+            If 临时计数 Mod 10 = 0 And BaziChart.BirthHour - BaziChart.TrueSolarYear = 10 And 临时计数 > 0 Then
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10 - 1)) & "运(" & 10 * Int(临时计数 / 10 - 1) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10 - 1) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10 - 1)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 2, 1))

@@ -90,8 +90,8 @@ Partial Module LifeStageCalculator
         CurrentBranch = ""
         CurrentBranch &= "流年流月(84年):一    二    三    四    五    六    七    八    九    十   十一  十二" & vbCrLf & vbCrLf
         For yearOffset = 0 To 83
-            CurrentBranch = CurrentBranch & (BaziChart.MarginTop + yearOffset) & "(" & GetGanzhiName(BaziChart.MarginTop + yearOffset) & "): "
-            BaziChart.SetStemValueA(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1))
+            CurrentBranch = CurrentBranch & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & "): "
+            BaziChart.SetStemValueA(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1))
             For monthIndex = 0 To 11
                 ' Stems advance from the year's stem value and wrap 10 -> 10, 11 -> 1. With a
                 ' value of 3, month 8 gives (3 + 7) Mod 10 = 0, which becomes 10.
@@ -120,85 +120,85 @@ Partial Module LifeStageCalculator
         CurrentElement = vbCrLf & vbCrLf & vbCrLf
         CurrentElement &= "流年与大运、四柱天克地冲、天合地合：" & vbCrLf
         For yearOffset = 0 To 89
-            ' The offset BirthHour - MarginTop marks where luck periods change. When it is below
+            ' The offset BirthHour - TrueSolarYear marks where luck periods change. When it is below
             ' 10, a period starts every ten years from that offset, and Int(yearOffset / 10) picks
             ' the pillar.
-            If (yearOffset - (BaziChart.BirthHour - BaziChart.MarginTop)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.MarginTop) < 10 Then
-                CurrentElement = CurrentElement & (BaziChart.MarginTop + yearOffset) & "(" & GetGanzhiName(BaziChart.MarginTop + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int(yearOffset / 10))) & " 大运): "
-            ElseIf ((yearOffset - (BaziChart.BirthHour - BaziChart.MarginTop)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.MarginTop) >= 10) And yearOffset > 0 Then
-                CurrentElement = CurrentElement & (BaziChart.MarginTop + yearOffset) & "(" & GetGanzhiName(BaziChart.MarginTop + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int((yearOffset - 10) / 10))) & " 大运): "
+            If (yearOffset - (BaziChart.BirthHour - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 Then
+                CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int(yearOffset / 10))) & " 大运): "
+            ElseIf ((yearOffset - (BaziChart.BirthHour - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10) And yearOffset > 0 Then
+                CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int((yearOffset - 10) / 10))) & " 大运): "
             Else
-                CurrentElement = CurrentElement & (BaziChart.MarginTop + yearOffset) & "(" & GetGanzhiName(BaziChart.MarginTop + yearOffset) & "): "
+                CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & "): "
             End If
 
             ' A clash needs the stems to overcome each other in either direction, with the same
             ' polarity, and the branches to clash. PillarNames holds stems at odd indexes 1, 3, 5,
             ' 7 and branches at even indexes 2, 4, 6, 8 for year, month, day and hour.
-            If (IsStemControlling(BaziChart.PillarNames(1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(1))) _
-And GetStemPolarity(BaziChart.PillarNames(1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(BaziChart.PillarNames(2), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemControlling(BaziChart.PillarNames(1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(1))) _
+And GetStemPolarity(BaziChart.PillarNames(1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(BaziChart.PillarNames(2), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与年柱天克地冲） "
             End If
-            If (IsStemControlling(BaziChart.PillarNames(3), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(3))) _
-And GetStemPolarity(BaziChart.PillarNames(3)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(BaziChart.PillarNames(4), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemControlling(BaziChart.PillarNames(3), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(3))) _
+And GetStemPolarity(BaziChart.PillarNames(3)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(BaziChart.PillarNames(4), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与月柱天克地冲） "
             End If
-            If (IsStemControlling(BaziChart.PillarNames(5), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(5))) _
-And GetStemPolarity(BaziChart.PillarNames(5)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(BaziChart.PillarNames(6), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemControlling(BaziChart.PillarNames(5), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(5))) _
+And GetStemPolarity(BaziChart.PillarNames(5)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(BaziChart.PillarNames(6), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与日柱天克地冲） "
             End If
-            If (IsStemControlling(BaziChart.PillarNames(7), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(7))) _
-And GetStemPolarity(BaziChart.PillarNames(7)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemControlling(BaziChart.PillarNames(7), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(7))) _
+And GetStemPolarity(BaziChart.PillarNames(7)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与时柱天克地冲） "
             End If
 
             ' Only years at or after the start of the current decade's period are compared with
             ' that decade's luck pillar. The period number printed is the pillar index plus 1.
-            If (BaziChart.BirthHour - BaziChart.MarginTop) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.MarginTop And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.MarginTop + 10 _
-And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
-And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear + 10 _
+And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
+And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int(yearOffset / 10) + 1) & "步大运天克地冲）"
             End If
             ' Years 0..9 are skipped because no shifted period exists yet. With yearOffset >= 10
             ' the index Int((yearOffset - 10) / 10) is never negative.
-            If (BaziChart.BirthHour - BaziChart.MarginTop) >= 10 And yearOffset >= 10 _
-And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
-And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) _
-And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
+And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
+And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
+And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int((yearOffset - 10) / 10) + 1) & "步大运天克地冲）"
             End If
 
             ' Harmony needs a stem combination in either order plus a six-combination of branches.
             ' Unlike the clash test, polarity is not compared.
-            If (IsStemCombination(BaziChart.PillarNames(1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(1))) _
-And IsBranchSixCombination(BaziChart.PillarNames(2), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemCombination(BaziChart.PillarNames(1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(1))) _
+And IsBranchSixCombination(BaziChart.PillarNames(2), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与年柱天合地合） "
             End If
-            If (IsStemCombination(BaziChart.PillarNames(3), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(3))) _
-And IsBranchSixCombination(BaziChart.PillarNames(4), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemCombination(BaziChart.PillarNames(3), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(3))) _
+And IsBranchSixCombination(BaziChart.PillarNames(4), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与月柱天合地合） "
             End If
-            If (IsStemCombination(BaziChart.PillarNames(5), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(5))) _
-And IsBranchSixCombination(BaziChart.PillarNames(6), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemCombination(BaziChart.PillarNames(5), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(5))) _
+And IsBranchSixCombination(BaziChart.PillarNames(6), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与日柱天合地合） "
             End If
-            If (IsStemCombination(BaziChart.PillarNames(7), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), BaziChart.PillarNames(7))) _
-And IsBranchSixCombination(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (IsStemCombination(BaziChart.PillarNames(7), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), BaziChart.PillarNames(7))) _
+And IsBranchSixCombination(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement &= "（此年与时柱天合地合） "
             End If
 
-            If (BaziChart.BirthHour - BaziChart.MarginTop) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.MarginTop And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.MarginTop + 10 _
-And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
-And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear + 10 _
+And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
+And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int(yearOffset / 10) + 1) & "步大运天合地合）"
             End If
-            If (BaziChart.BirthHour - BaziChart.MarginTop) >= 10 And yearOffset >= 10 _
-And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
-And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.MarginTop + yearOffset), 2, 1)) Then
+            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
+And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
+And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int((yearOffset - 10) / 10) + 1) & "步大运天合地合）"
             End If
             CurrentElement &= vbCrLf

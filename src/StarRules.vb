@@ -646,8 +646,8 @@ Module StarRules
     Public Sub BuildExtraStarText()
         ExtraStarText = vbCrLf & vbCrLf & "流年神煞：" & vbCrLf
         For offset As Short = 0 To 83
-            Dim pillar As String = LifeStageCalculator.GetGanzhiName(BaziChart.MarginTop + offset)
-            ExtraStarText = ExtraStarText & (BaziChart.MarginTop + offset) & "(" & pillar & "): " & StarsOf(Mid(pillar, 1, 1), Mid(pillar, 2, 1)) & vbCrLf
+            Dim pillar As String = LifeStageCalculator.GetGanzhiName(BaziChart.TrueSolarYear + offset)
+            ExtraStarText = ExtraStarText & (BaziChart.TrueSolarYear + offset) & "(" & pillar & "): " & StarsOf(Mid(pillar, 1, 1), Mid(pillar, 2, 1)) & vbCrLf
         Next
     End Sub
 

@@ -22,66 +22,66 @@ Module Tables
             HeaderCells(index) = ""
         Next
         ' offset is the number of years before the first period, listed at the start of row 1.
-        ' Example: MarginTop 1990 and BirthHour 1994 give offset 4. Row 1 then holds 1990–1993 and
+        ' Example: TrueSolarYear 1990 and BirthHour 1994 give offset 4. Row 1 then holds 1990–1993 and
         ' six blanks, row 2 holds 1994–2003, and row 9 holds 2064–2073. An offset below -1 or
         ' above 11 makes the row 1 loops index outside the array and throw.
-        Dim offset As Integer = BaziChart.BirthHour - BaziChart.MarginTop
+        Dim offset As Integer = BaziChart.BirthHour - BaziChart.TrueSolarYear
         index = 0
         If BaziChart.Gender = 0 Then
             For index = 0 To 9
-                ' Row 1 is all blank here because the first period starts at MarginTop.
+                ' Row 1 is all blank here because the first period starts at TrueSolarYear.
                 DisplayNames(1, index + 1) = "　　"
                 CodeValues(1, index + 1) = "　　"
             Next
             col = 1
-            ' Gender is 0 in this branch, so row 2 starts at MarginTop and each later row starts
+            ' Gender is 0 in this branch, so row 2 starts at TrueSolarYear and each later row starts
             ' ten years after the one before.
             For index = BaziChart.Gender To BaziChart.Gender + 9
-                DisplayNames(2, col) = CStr(BaziChart.MarginTop + index)
-                ' CShort throws OverflowException once MarginTop + index passes 32767.
-                CodeValues(2, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(2, col) = CStr(BaziChart.TrueSolarYear + index)
+                ' CShort throws OverflowException once TrueSolarYear + index passes 32767.
+                CodeValues(2, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 10 To BaziChart.Gender + 10 + 9
-                DisplayNames(3, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(3, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(3, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(3, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 20 To BaziChart.Gender + 20 + 9
-                DisplayNames(4, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(4, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(4, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(4, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 30 To BaziChart.Gender + 30 + 9
-                DisplayNames(5, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(5, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(5, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(5, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 40 To BaziChart.Gender + 40 + 9
-                DisplayNames(6, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(6, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(6, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(6, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 50 To BaziChart.Gender + 50 + 9
-                DisplayNames(7, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(7, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(7, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(7, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 60 To BaziChart.Gender + 60 + 9
-                DisplayNames(8, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(8, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(8, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(8, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = BaziChart.Gender + 70 To BaziChart.Gender + 70 + 9
-                DisplayNames(9, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(9, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(9, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(9, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
         End If
@@ -90,8 +90,8 @@ Module Tables
         ' overwrites every row the block above filled.
         If Not offset = 0 Or offset = 0 And Not BaziChart.Gender = 0 Then
             For index = 0 To offset - 1
-                DisplayNames(1, index + 1) = CStr(BaziChart.MarginTop + index)
-                CodeValues(1, index + 1) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(1, index + 1) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(1, index + 1) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
             Next
             For index = offset To 9
                 DisplayNames(1, index + 1) = "　　"
@@ -99,50 +99,50 @@ Module Tables
             Next
             col = 1
             For index = offset To offset + 9
-                DisplayNames(2, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(2, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(2, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(2, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 10 To offset + 10 + 9
-                DisplayNames(3, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(3, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(3, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(3, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 20 To offset + 20 + 9
-                DisplayNames(4, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(4, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(4, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(4, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 30 To offset + 30 + 9
-                DisplayNames(5, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(5, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(5, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(5, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 40 To offset + 40 + 9
-                DisplayNames(6, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(6, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(6, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(6, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 50 To offset + 50 + 9
-                DisplayNames(7, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(7, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(7, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(7, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 60 To offset + 60 + 9
-                DisplayNames(8, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(8, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(8, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(8, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
             For index = offset + 70 To offset + 70 + 9
-                DisplayNames(9, col) = CStr(BaziChart.MarginTop + index)
-                CodeValues(9, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.MarginTop + index))
+                DisplayNames(9, col) = CStr(BaziChart.TrueSolarYear + index)
+                CodeValues(9, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
         End If

@@ -778,7 +778,7 @@ Partial Friend Class frmMain
                 GetComboBox5.Text = BaziChart.CellHeightB
                 GetComboBox4.Text = BaziChart.CellHeightC
                 ' Here combo boxes 2 and 3 take CellHeightD and OffsetX. RefreshPillarTextBoxes
-                ' fills the same boxes from DayStemIndex and GridColumnA instead.
+                ' fills the same boxes from TrueSolarHour and TrueSolarMinute instead.
                 GetComboBox2.Text = BaziChart.CellHeightD
                 GetComboBox3.Text = BaziChart.OffsetX
                 ' Rebuilds the chart through the same button that Enter in the input boxes clicks.
@@ -833,15 +833,15 @@ Partial Friend Class frmMain
         BaziChart.NayinText = BaziChart.NayinText + "癸   卯   寅   丑   子   亥   戌 酉 申 未 午 巳 辰" + vbCrLf
     End Sub
     ''' <summary>
-    ''' Combo boxes 6, 5 and 4 match what PromptBirthDate writes. Boxes 2 and 3 take DayStemIndex
-    ''' and GridColumnA here but CellHeightD and OffsetX there. Values are assigned to Text by
+    ''' Combo boxes 6, 5 and 4 match what PromptBirthDate writes. Boxes 2 and 3 take TrueSolarHour
+    ''' and TrueSolarMinute here but CellHeightD and OffsetX there. Values are assigned to Text by
     ''' implicit conversion.
     ''' </summary>
     Private Sub RefreshPillarTextBoxes()
         GetComboBox6.Text = BaziChart.CellHeightA
         GetComboBox5.Text = BaziChart.CellHeightB
         GetComboBox4.Text = BaziChart.CellHeightC
-        GetComboBox2.Text = BaziChart.DayStemIndex
-        GetComboBox3.Text = BaziChart.GridColumnA
+        GetComboBox2.Text = BaziChart.TrueSolarHour
+        GetComboBox3.Text = BaziChart.TrueSolarMinute
     End Sub
 End Class

@@ -82,16 +82,16 @@ Partial Friend Class frmMain
             Exit Sub
         End Try
         ' These two checks apply only when _isActive is False and pull the flowing year into a
-        ' window tied to MarginTop. A value below MarginTop becomes MarginTop + 10, and a value
-        ' above MarginTop + 90 becomes MarginTop + 60. The corrected value is written back to the
-        ' text box. With MarginTop 1990: an entry of 1980 becomes 2000, and an entry of 2090
+        ' window tied to TrueSolarYear. A value below TrueSolarYear becomes TrueSolarYear + 10, and a value
+        ' above TrueSolarYear + 90 becomes TrueSolarYear + 60. The corrected value is written back to the
+        ' text box. With TrueSolarYear 1990: an entry of 1980 becomes 2000, and an entry of 2090
         ' becomes 2050.
-        If BaziChart.ColumnCount < BaziChart.MarginTop And _isActive = False Then
-            BaziChart.ColumnCount = BaziChart.MarginTop + 10
+        If BaziChart.ColumnCount < BaziChart.TrueSolarYear And _isActive = False Then
+            BaziChart.ColumnCount = BaziChart.TrueSolarYear + 10
             GetTextBox0().Text = CStr(BaziChart.ColumnCount)
         End If
-        If BaziChart.ColumnCount > BaziChart.MarginTop + 90 And _isActive = False Then
-            BaziChart.ColumnCount = BaziChart.MarginTop + 60
+        If BaziChart.ColumnCount > BaziChart.TrueSolarYear + 90 And _isActive = False Then
+            BaziChart.ColumnCount = BaziChart.TrueSolarYear + 60
             GetTextBox0().Text = CStr(BaziChart.ColumnCount)
         End If
 
@@ -105,18 +105,18 @@ Partial Friend Class frmMain
         GetPrintControl().SelectionFont = f2
         GetPrintControl().SelectionFont = New System.Drawing.Font("宋体", BaziChart.DefaultScale, FontStyle.Regular)
         GetPrintControl().Text = "请等待......"
-        ' MarginTop, MarginRight, MarginBottom, DayStemIndex and GridColumnA are the year, month,
-        ' day, hour and minute that the header prints as true solar time. The same five values
+        ' TrueSolarYear, TrueSolarMonth, TrueSolarDay, TrueSolarHour and TrueSolarMinute are the
+        ' birth moment that the header prints as true solar time. The same five values
         ' feed the solar-term and stem-branch steps. BuildSolarTermInfo can raise the abort flag,
         ' so the check after it must stay before ComputeGanzhi.
-        LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA)
+        LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute)
         If BaziChart.UseAltRule126 = True Then
             GetPrintControl().Text = ""
             Cursor = Cursors.Default
             Exit Sub
         End If
-        BaziChart.ComputeGanzhi(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex)
-        BaziChart.ComputeMonthStem(BaziChart.DayStemIndex)
+        BaziChart.ComputeGanzhi(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour)
+        BaziChart.ComputeMonthStem(BaziChart.TrueSolarHour)
         ' The full-width space for a non-leap month gives the month column the same width as 闰.
         ' Any other BottomPaddingText value leaves the mark empty.
         If BaziChart.BottomPaddingText = "是" Then leapMark = "闰"
@@ -136,7 +136,7 @@ Partial Friend Class frmMain
             End If
             BaziChart.SetMonthStem(BaziChart.PillarNames(1), BaziChart.LifePalacePillars(1))
             BaziChart.FillPillarCycle(BaziChart.PillarNames(3), BaziChart.PillarNames(4), BaziChart.PillarNames(2), BaziChart.GetGenderCode(BaziChart.Gender2))
-            BaziChart.ComputeBirthDateTime(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA, BaziChart.LabelWidth, BaziChart.LabelHeight, BaziChart.IconSize, BaziChart.IconPadding)
+            BaziChart.ComputeBirthDateTime(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute, BaziChart.LabelWidth, BaziChart.LabelHeight, BaziChart.IconSize, BaziChart.IconPadding)
 
             BaziChart.CurrentDay = 0
             BaziChart.CurrentMonth = 0
@@ -217,8 +217,8 @@ Partial Friend Class frmMain
             Else
                 _headerText = _headerText & "出生地区：" & GetComboBox1().Text & GetComboBox0().Text & "　经度：" & BirthData.Longitude & " 纬度：" & BirthData.Latitude & vbCrLf &
                     "公历日期：" & BirthData.SolarYear & "年" & BirthData.SolarMonth & "月" & BirthData.SolarDay & "日" & BirthData.BirthHour & "时" & BirthData.BirthMinute & "分出生（北京时间）" & vbCrLf &
-                    "真太阳时：" & BaziChart.MarginTop & "年" & BaziChart.MarginRight & "月" & BaziChart.MarginBottom & "日" & BaziChart.DayStemIndex & "时" & BaziChart.GridColumnA & "分，" &
-                    BaziChart.WeekdayNames(Weekday(CDate(BaziChart.MarginTop & "-" & BaziChart.MarginRight & "-" & BaziChart.MarginBottom), FirstDayOfWeek.Monday)) & vbCrLf
+                    "真太阳时：" & BaziChart.TrueSolarYear & "年" & BaziChart.TrueSolarMonth & "月" & BaziChart.TrueSolarDay & "日" & BaziChart.TrueSolarHour & "时" & BaziChart.TrueSolarMinute & "分，" &
+                    BaziChart.WeekdayNames(Weekday(CDate(BaziChart.TrueSolarYear & "-" & BaziChart.TrueSolarMonth & "-" & BaziChart.TrueSolarDay), FirstDayOfWeek.Monday)) & vbCrLf
             End If
 
             ' PengZuText is assigned rather than appended here, so it starts with the same header
@@ -586,7 +586,7 @@ Partial Friend Class frmMain
             BaziChart.WarningText = BaziChart.WarningText & StarRules.StarDetails & vbCrLf & vbCrLf
             ' A fixed verse is added only when the true-solar year, month, day and hour match one
             ' set of values and the name box holds one exact name. Any other input skips it.
-            If BaziChart.MarginTop = 1907 And BaziChart.MarginRight = 12 And BaziChart.MarginBottom = 7 And BaziChart.DayStemIndex = 7 And GetInputTextBox().Text = "林彪" Then
+            If BaziChart.TrueSolarYear = 1907 And BaziChart.TrueSolarMonth = 12 And BaziChart.TrueSolarDay = 7 And BaziChart.TrueSolarHour = 7 And GetInputTextBox().Text = "林彪" Then
                 BaziChart.WarningText = BaziChart.WarningText & "林中一只虎，背后三把刀；如若他当权，上下有一闹；居官宜当正，掌印不能偏！三六逢运转（18岁数），宏福齐卦边（64岁数）！" & vbCrLf & vbCrLf
             End If
             ' The five score slots are read in the order metal, wood, water, fire, earth. The
@@ -686,8 +686,8 @@ Partial Friend Class frmMain
                 BaziChart.WarningText = BaziChart.WarningText & "法秤数：" & str1_ & "两：" & BaziChart.ListTextA & vbCrLf & vbCrLf
             End If
 
-            ' MarginBottom is the true-solar day of the month, the same value shown in the header.
-            BaziChart.WarningText = BaziChart.WarningText & "阳历生日论命：" & BaziChart.GetSolarBirthdayReading(BaziChart.MarginBottom) & vbCrLf & vbCrLf
+            ' TrueSolarDay is the day of the month, the same value shown in the header.
+            BaziChart.WarningText = BaziChart.WarningText & "阳历生日论命：" & BaziChart.GetSolarBirthdayReading(BaziChart.TrueSolarDay) & vbCrLf & vbCrLf
             BaziChart.BuildChongText(BaziChart.PillarNames(5) & BaziChart.PillarNames(6))
             If Len(BaziChart.ChongText) = 0 Then BaziChart.WarningText = BaziChart.WarningText Else BaziChart.WarningText = BaziChart.WarningText & BaziChart.ChongText & vbCrLf & vbCrLf
 

@@ -35,19 +35,19 @@ Partial Friend Class frmMain
             BaziChart.ShowLunarDate = False
 
             '判断是不是阴立春
-            If BaziChart.TopPaddingText = "阴" And Not BaziChart.DayStemIndex = 23 Then
+            If BaziChart.TopPaddingText = "阴" And Not BaziChart.TrueSolarHour = 23 Then
                 GetComboBox6().Text = BaziChart.BaseYear2
                 GetComboBox5().Text = BaziChart.BaseMonth
                 GetComboBox4().Text = BaziChart.BaseDay
             End If
 
-            If BaziChart.TopPaddingText = "阴" And BaziChart.DayStemIndex = 23 And BaziChart.BaseDay >= 2 And BaziChart.BaseDay <= 30 Then
+            If BaziChart.TopPaddingText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.BaseDay >= 2 And BaziChart.BaseDay <= 30 Then
                 GetComboBox6().Text = BaziChart.BaseYear2
                 GetComboBox5().Text = BaziChart.BaseMonth
                 If BaziChart.IsLeapMonth Then
                     GetComboBox4().Text = BaziChart.BaseDay
                 Else
-                    ' With the "阴" marker, DayStemIndex 23 and BaseDay from 2 to 30, a non-leap
+                    ' With the "阴" marker, TrueSolarHour 23 and BaseDay from 2 to 30, a non-leap
                     ' month shows the previous day, so 15 becomes 14; leap months keep BaseDay.
                     GetComboBox4().Text = BaziChart.BaseDay - 1
                 End If

@@ -46,12 +46,12 @@ Partial Friend Class frmPaiBazi
                     inputError = 1
                 Else
                     Err.Clear()
-                    If Not Short.TryParse(Me.HourBox.Text, BaziChart.DayStemIndex) Then
+                    If Not Short.TryParse(Me.HourBox.Text, BaziChart.TrueSolarHour) Then
                         MsgBox("小时输入太大或不是数字！", , vbNullString)
                         inputError = 1
                     Else
                         Err.Clear()
-                        If Not Short.TryParse(Me.MinuteBox.Text, BaziChart.GridColumnA) Then
+                        If Not Short.TryParse(Me.MinuteBox.Text, BaziChart.TrueSolarMinute) Then
                             MsgBox("分钟输入太大或不是数字！", , vbNullString)
                             inputError = 1
                         Else
@@ -76,12 +76,12 @@ Partial Friend Class frmPaiBazi
                                         Dim answer As Short = CShort(MsgBox("日期必须是1至31", 0, "日期不对"))
                                         inputError = 1
                                     Else
-                                        If ((BaziChart.DayStemIndex < 0) Or (BaziChart.DayStemIndex > 23)) Then
+                                        If ((BaziChart.TrueSolarHour < 0) Or (BaziChart.TrueSolarHour > 23)) Then
                                             Me.HourBox.ForeColor = System.Drawing.Color.Red
                                             Dim answer As Short = CShort(MsgBox("小时必须是0至23", 0, "小时不对"))
                                             inputError = 1
                                         Else
-                                            If ((BaziChart.GridColumnA < 0) Or (BaziChart.GridColumnA > 59)) Then
+                                            If ((BaziChart.TrueSolarMinute < 0) Or (BaziChart.TrueSolarMinute > 59)) Then
                                                 Me.MinuteBox.ForeColor = System.Drawing.Color.Red
                                                 Dim answer As Short = CShort(MsgBox("分钟必须是1至60", 0, "分钟不对"))
                                                 inputError = 1
@@ -128,19 +128,19 @@ Partial Friend Class frmPaiBazi
                                                             inputError = 1
                                                         Else
                                                             If (BaziChart.TopPaddingText = "阳") Then
-                                                                ' BuildSolarTermInfo always reads MarginTop,
-                                                                ' MarginRight and MarginBottom. This solar branch
+                                                                ' BuildSolarTermInfo always reads TrueSolarYear,
+                                                                ' TrueSolarMonth and TrueSolarDay. This solar branch
                                                                 ' assigns them from the parsed year, month and day;
                                                                 ' the lunar branch from the solar date it finds.
-                                                                BaziChart.MarginTop = BaziChart.CellHeightA
-                                                                BaziChart.MarginRight = BaziChart.CellHeightB
-                                                                BaziChart.MarginBottom = BaziChart.CellHeightC
+                                                                BaziChart.TrueSolarYear = BaziChart.CellHeightA
+                                                                BaziChart.TrueSolarMonth = BaziChart.CellHeightB
+                                                                BaziChart.TrueSolarDay = BaziChart.CellHeightC
                                                             End If
                                                             If (BaziChart.TopPaddingText = "阴") Then
                                                                 LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC)
-                                                                BaziChart.MarginTop = BirthData.SolarYear
-                                                                BaziChart.MarginRight = BirthData.SolarMonth
-                                                                BaziChart.MarginBottom = BirthData.SolarDay
+                                                                BaziChart.TrueSolarYear = BirthData.SolarYear
+                                                                BaziChart.TrueSolarMonth = BirthData.SolarMonth
+                                                                BaziChart.TrueSolarDay = BirthData.SolarDay
                                                                 If BaziChart.IsPrinting Then
                                                                     Me.LeapMonthBox.Text = "否"
                                                                 End If
@@ -151,15 +151,15 @@ Partial Friend Class frmPaiBazi
                                                                     Return
                                                                 End If
                                                             End If
-                                                            LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA)
+                                                            LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute)
                                                             ' The flag is checked again because
                                                             ' BuildSolarTermInfo may also leave it set.
                                                             If BaziChart.UseAltRule126 Then
                                                                 Me.ResultBox.Text = ""
                                                                 Return
                                                             End If
-                                                            BaziChart.ComputeGanzhi(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex)
-                                                            BaziChart.ComputeMonthStem(BaziChart.DayStemIndex)
+                                                            BaziChart.ComputeGanzhi(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour)
+                                                            BaziChart.ComputeMonthStem(BaziChart.TrueSolarHour)
                                                             If (BaziChart.BottomPaddingText = "是") Then
                                                                 leapPrefix = "闰"
                                                             End If

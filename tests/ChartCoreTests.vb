@@ -44,12 +44,12 @@ Public Class ChartCoreTests
         Global.Calvedor.My.MyProject.Forms.frmMain.GetComboBox1().Text = "新疆"
         BirthData.IsPlaceUnknown = True
         BirthData.LoadPlace()
-        Assert.AreEqual({1990S, 6S, 15S, 0S, 30S}, {BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA})
+        Assert.AreEqual({1990S, 6S, 15S, 0S, 30S}, {BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute})
         ' 87.62° east lies about 130 minutes behind Beijing time, which takes 00:30 back into the
         ' evening of the day before.
         BirthData.IsPlaceUnknown = False
         BirthData.LoadPlace()
-        Assert.AreEqual({1990S, 6S, 14S, 22S}, {BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex})
+        Assert.AreEqual({1990S, 6S, 14S, 22S}, {BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour})
         Assert.AreEqual("87.62", BirthData.Longitude)
     End Sub
 
@@ -82,9 +82,9 @@ Public Class ChartCoreTests
         BirthData.BirthHour = 2 : BirthData.BirthMinute = 10
         BirthData.IsPlaceUnknown = True
         BirthData.LoadPlace()
-        LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex, BaziChart.GridColumnA)
-        BaziChart.ComputeGanzhi(BaziChart.MarginTop, BaziChart.MarginRight, BaziChart.MarginBottom, BaziChart.DayStemIndex)
-        BaziChart.ComputeMonthStem(BaziChart.DayStemIndex)
+        LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute)
+        BaziChart.ComputeGanzhi(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour)
+        BaziChart.ComputeMonthStem(BaziChart.TrueSolarHour)
         Assert.AreEqual("庚辰戊子丙申己丑", String.Concat(BaziChart.PillarNames))
     End Sub
 End Class

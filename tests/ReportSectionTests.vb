@@ -70,14 +70,14 @@ Public Class ReportSectionTests
     <Test>
     Public Sub EarthRulesTheLastEighteenDaysOfAFinalMonth()
         BaziChart.PillarNames(4) = "辰"
-        BaziChart.MarginRight = 4
+        BaziChart.TrueSolarMonth = 4
         BaziChart.YearStemIndex = 5
-        BaziChart.MarginBottom = 8
+        BaziChart.TrueSolarDay = 8
         Assert.AreEqual("辰月木旺用事。", BaziChart.GetElementInCharge())
-        BaziChart.MarginBottom = 25
+        BaziChart.TrueSolarDay = 25
         Assert.AreEqual("辰月土旺用事。", BaziChart.GetElementInCharge())
-        BaziChart.MarginRight = 5
-        BaziChart.MarginBottom = 3
+        BaziChart.TrueSolarMonth = 5
+        BaziChart.TrueSolarDay = 3
         Assert.AreEqual("辰月土旺用事。", BaziChart.GetElementInCharge())
     End Sub
 
@@ -94,7 +94,7 @@ Public Class ReportSectionTests
     <Test>
     Public Sub FlowingYearsAndPillarReadings()
         SetChart("庚辰戊子甲申丙寅")
-        BaziChart.MarginTop = 1984
+        BaziChart.TrueSolarYear = 1984
         BaziChart.BuildDetailedReading()
         StringAssert.StartsWith("六十年流年干支：" & vbCrLf & "1984甲子(比)　1985乙丑(劫)", BaziChart.TextG)
         Assert.AreEqual(12, Split(BaziChart.TextG, vbCrLf).Length)
@@ -108,7 +108,7 @@ Public Class ReportSectionTests
         Assert.AreEqual("15日生人，化为六，重责任，顾家有爱心。", BaziChart.GetSolarBirthdayReading(15))
         BaziChart.BuildHolisticNumberText(789)
         StringAssert.StartsWith("化为六", BaziChart.TextJ)
-        BaziChart.MarginTop = 1984 : BaziChart.MarginRight = 2 : BaziChart.MarginBottom = 3
+        BaziChart.TrueSolarYear = 1984 : BaziChart.TrueSolarMonth = 2 : BaziChart.TrueSolarDay = 3
         BaziChart.BuildTiesuanText()
         StringAssert.StartsWith("数字命运：", BaziChart.HighlightText)
         StringAssert.Contains("化为九", BaziChart.HighlightText)

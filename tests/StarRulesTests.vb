@@ -100,7 +100,7 @@ Public Class StarRulesTests
         For index As Integer = 1 To 8
             BaziChart.PillarNames(index) = pillars(index)
         Next
-        BaziChart.MarginTop = 1984
+        BaziChart.TrueSolarYear = 1984
         BaziChart.SetYearPillar(BaziChart.PillarNames(3), BaziChart.PillarNames(4))
         BaziChart.SetMonthBranch(BaziChart.PillarNames(4), BaziChart.PillarNames(8))
         BaziChart.SetMonthStem(BaziChart.PillarNames(1), BaziChart.LifePalacePillars(1))
