@@ -25,12 +25,13 @@ Partial Module BaziChart
     ''' Reads one birth entry: calendar (1 solar, 0 lunar), year, month, day, hour, minute, sex (1
     ''' male, 0 female) and, for a lunar date, the leap-month flag (1 leap, 0 not), separated by
     ''' spaces, optionally after a name and a colon, as in "1 1997 12 2 13 40 1". The values go to
-    ''' CellWidthD, CellHeightA, CellHeightB, CellHeightC, CellHeightD, OffsetX, OffsetY and
-    ''' MarginLeft, and UseAltRule125 is set only when the whole line is well formed. Whether the
-    ''' date and time exist is left to the rebuild that follows, which says so.
+    ''' EnteredCalendarCode, EnteredYear, EnteredMonth, EnteredDay, EnteredHour, EnteredMinute,
+    ''' EnteredGenderCode and EnteredLeapMonthCode, and IsBirthInputValid is set only when the whole
+    ''' line is well formed. Whether the date and time exist is left to the rebuild that follows,
+    ''' which says so.
     ''' </summary>
     Public Sub ParseBirthInput(ByRef text As String)
-        UseAltRule125 = False
+        IsBirthInputValid = False
         Dim fields() As String = Array.FindAll(Split(Trim(Mid(text, InStrRev(text, ":") + 1))), Function(field) field <> "")
         If fields.Length <> 7 And fields.Length <> 8 Then Exit Sub
         Dim values(7) As Short
@@ -39,15 +40,15 @@ Partial Module BaziChart
         Next
         ' A lunar date must give the leap-month flag; a solar one may leave it out.
         If values(0) = 0 And fields.Length = 7 Then Exit Sub
-        CellWidthD = values(0)
-        CellHeightA = values(1)
-        CellHeightB = values(2)
-        CellHeightC = values(3)
-        CellHeightD = values(4)
-        OffsetX = values(5)
-        OffsetY = values(6)
-        MarginLeft = values(7)
-        UseAltRule125 = True
+        EnteredCalendarCode = values(0)
+        EnteredYear = values(1)
+        EnteredMonth = values(2)
+        EnteredDay = values(3)
+        EnteredHour = values(4)
+        EnteredMinute = values(5)
+        EnteredGenderCode = values(6)
+        EnteredLeapMonthCode = values(7)
+        IsBirthInputValid = True
     End Sub
 
     ''' <summary>

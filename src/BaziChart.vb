@@ -35,7 +35,7 @@ Partial Module BaziChart
     Public GodText As String
     Public StarText As String
     Public UseSolarTerms As Boolean
-    Public SolarTermText As String
+    Public BirthInputText As String
     Public ShowLunarDate As Boolean
     Public Gender As Short
     Public ChongText As String
@@ -184,14 +184,14 @@ Partial Module BaziChart
     Public CellWidthA As Short
     Public CellWidthB As Short
     Public CellWidthC As Short
-    Public CellWidthD As Short
-    Public CellHeightA As Short
-    Public CellHeightB As Short
-    Public CellHeightC As Short
-    Public CellHeightD As Short
-    Public OffsetX As Short
-    Public OffsetY As Short
-    Public MarginLeft As Short
+    Public EnteredCalendarCode As Short
+    Public EnteredYear As Short
+    Public EnteredMonth As Short
+    Public EnteredDay As Short
+    Public EnteredHour As Short
+    Public EnteredMinute As Short
+    Public EnteredGenderCode As Short
+    Public EnteredLeapMonthCode As Short
     Public TrueSolarYear As Short
     Public TrueSolarMonth As Short
     Public TrueSolarDay As Short
@@ -223,7 +223,7 @@ Partial Module BaziChart
     Public ElementNames(3) As String
     Public StemValueA As Short
     Public StemValueB As Short
-    Public UseAltRule125 As Boolean
+    Public IsBirthInputValid As Boolean
     Public LongTextA(100) As String
     Public LongTextB(100) As String
     Public TextOffset As Short

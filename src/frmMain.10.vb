@@ -2,17 +2,18 @@ Partial Friend Class frmMain
     Inherits Form
 
     ''' <summary>
-    ''' Each preset overwrites the same fields: gender, the two padding texts, CellHeightA/B/C, BirthHour
-    ''' and BirthMinute. CellHeightD, OffsetX, OffsetY, MarginLeft and CellWidthD are not touched, so
-    ''' they keep whatever the previous chart or PromptBirthDate left in them.
+    ''' Each preset overwrites the same fields: gender, the two padding texts, EnteredYear/Month/Day,
+    ''' BirthHour and BirthMinute. EnteredHour, EnteredMinute, EnteredGenderCode, EnteredLeapMonthCode
+    ''' and EnteredCalendarCode are not touched, so they keep whatever the previous chart or
+    ''' PromptBirthDate left in them.
     ''' </summary>
     Public Sub ApplyPresetChenGuofu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem46.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1892
-        BaziChart.CellHeightB = 10
-        BaziChart.CellHeightC = 27
+        BaziChart.EnteredYear = 1892
+        BaziChart.EnteredMonth = 10
+        BaziChart.EnteredDay = 27
         ' Every preset uses BirthMinute = 20; only BirthHour varies between presets.
         BirthData.BirthHour = 16
         BirthData.BirthMinute = 20
@@ -33,9 +34,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1892
-        BaziChart.CellHeightB = 11
-        BaziChart.CellHeightC = 16
+        BaziChart.EnteredYear = 1892
+        BaziChart.EnteredMonth = 11
+        BaziChart.EnteredDay = 16
         BirthData.BirthHour = 12
         BirthData.BirthMinute = 20
         _isActive = True
@@ -52,9 +53,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1896
-        BaziChart.CellHeightB = 3
-        BaziChart.CellHeightC = 22
+        BaziChart.EnteredYear = 1896
+        BaziChart.EnteredMonth = 3
+        BaziChart.EnteredDay = 22
         BirthData.BirthHour = 20
         BirthData.BirthMinute = 20
         _isActive = True
@@ -71,9 +72,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1901
-        BaziChart.CellHeightB = 8
-        BaziChart.CellHeightC = 26
+        BaziChart.EnteredYear = 1901
+        BaziChart.EnteredMonth = 8
+        BaziChart.EnteredDay = 26
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -90,9 +91,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1904
-        BaziChart.CellHeightB = 7
-        BaziChart.CellHeightC = 29
+        BaziChart.EnteredYear = 1904
+        BaziChart.EnteredMonth = 7
+        BaziChart.EnteredDay = 29
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -109,9 +110,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1886
-        BaziChart.CellHeightB = 12
-        BaziChart.CellHeightC = 1
+        BaziChart.EnteredYear = 1886
+        BaziChart.EnteredMonth = 12
+        BaziChart.EnteredDay = 1
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -128,9 +129,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1963
-        BaziChart.CellHeightB = 4
-        BaziChart.CellHeightC = 26
+        BaziChart.EnteredYear = 1963
+        BaziChart.EnteredMonth = 4
+        BaziChart.EnteredDay = 26
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -147,9 +148,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1935
-        BaziChart.CellHeightB = 4
-        BaziChart.CellHeightC = 25
+        BaziChart.EnteredYear = 1935
+        BaziChart.EnteredMonth = 4
+        BaziChart.EnteredDay = 25
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -166,9 +167,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1923
-        BaziChart.CellHeightB = 1
-        BaziChart.CellHeightC = 15
+        BaziChart.EnteredYear = 1923
+        BaziChart.EnteredMonth = 1
+        BaziChart.EnteredDay = 15
         BirthData.BirthHour = 3
         BirthData.BirthMinute = 20
         _isActive = True
@@ -185,9 +186,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1936
-        BaziChart.CellHeightB = 8
-        BaziChart.CellHeightC = 27
+        BaziChart.EnteredYear = 1936
+        BaziChart.EnteredMonth = 8
+        BaziChart.EnteredDay = 27
         BirthData.BirthHour = 20
         BirthData.BirthMinute = 20
         _isActive = True
@@ -204,9 +205,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1928
-        BaziChart.CellHeightB = 6
-        BaziChart.CellHeightC = 13
+        BaziChart.EnteredYear = 1928
+        BaziChart.EnteredMonth = 6
+        BaziChart.EnteredDay = 13
         BirthData.BirthHour = 3
         BirthData.BirthMinute = 20
         _isActive = True
@@ -223,9 +224,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1911
-        BaziChart.CellHeightB = 2
-        BaziChart.CellHeightC = 6
+        BaziChart.EnteredYear = 1911
+        BaziChart.EnteredMonth = 2
+        BaziChart.EnteredDay = 6
         BirthData.BirthHour = 2
         BirthData.BirthMinute = 20
         _isActive = True
@@ -242,9 +243,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1917
-        BaziChart.CellHeightB = 5
-        BaziChart.CellHeightC = 29
+        BaziChart.EnteredYear = 1917
+        BaziChart.EnteredMonth = 5
+        BaziChart.EnteredDay = 29
         BirthData.BirthHour = 14
         BirthData.BirthMinute = 20
         _isActive = True
@@ -261,9 +262,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1924
-        BaziChart.CellHeightB = 6
-        BaziChart.CellHeightC = 12
+        BaziChart.EnteredYear = 1924
+        BaziChart.EnteredMonth = 6
+        BaziChart.EnteredDay = 12
         BirthData.BirthHour = 12
         BirthData.BirthMinute = 20
         _isActive = True
@@ -280,9 +281,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1946
-        BaziChart.CellHeightB = 7
-        BaziChart.CellHeightC = 6
+        BaziChart.EnteredYear = 1946
+        BaziChart.EnteredMonth = 7
+        BaziChart.EnteredDay = 6
         BirthData.BirthHour = 8
         BirthData.BirthMinute = 20
         _isActive = True
@@ -299,9 +300,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1889
-        BaziChart.CellHeightB = 4
-        BaziChart.CellHeightC = 20
+        BaziChart.EnteredYear = 1889
+        BaziChart.EnteredMonth = 4
+        BaziChart.EnteredDay = 20
         BirthData.BirthHour = 18
         BirthData.BirthMinute = 20
         _isActive = True
@@ -318,9 +319,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1896
-        BaziChart.CellHeightB = 7
-        BaziChart.CellHeightC = 5
+        BaziChart.EnteredYear = 1896
+        BaziChart.EnteredMonth = 7
+        BaziChart.EnteredDay = 5
         BirthData.BirthHour = 22
         BirthData.BirthMinute = 20
         _isActive = True
@@ -337,9 +338,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1899
-        BaziChart.CellHeightB = 1
-        BaziChart.CellHeightC = 29
+        BaziChart.EnteredYear = 1899
+        BaziChart.EnteredMonth = 1
+        BaziChart.EnteredDay = 29
         BirthData.BirthHour = 18
         BirthData.BirthMinute = 20
         _isActive = True
@@ -355,15 +356,15 @@ Partial Friend Class frmMain
 
 
     ''' <summary>
-    ''' Shares CellHeightA with ApplyPresetLiLianjie (1963); the other values differ.
+    ''' Shares EnteredYear with ApplyPresetLiLianjie (1963); the other values differ.
     ''' </summary>
     Public Sub ApplyPresetJordan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_QiaoDan.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1963
-        BaziChart.CellHeightB = 2
-        BaziChart.CellHeightC = 17
+        BaziChart.EnteredYear = 1963
+        BaziChart.EnteredMonth = 2
+        BaziChart.EnteredDay = 17
         BirthData.BirthHour = 10
         BirthData.BirthMinute = 20
         _isActive = True
@@ -377,16 +378,16 @@ Partial Friend Class frmMain
         End If
     End Sub
     ''' <summary>
-    ''' Same CellHeightA/B/C as ApplyPresetXiaoBush (1946, 7, 6); only Hour differs (20 here, 8
+    ''' Same EnteredYear/Month/Day as ApplyPresetXiaoBush (1946, 7, 6); only Hour differs (20 here, 8
     ''' there).
     ''' </summary>
     Public Sub ApplyPresetStallone(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_ShiTaiLong.Click
         BaziChart.Gender2 = "男"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1946
-        BaziChart.CellHeightB = 7
-        BaziChart.CellHeightC = 6
+        BaziChart.EnteredYear = 1946
+        BaziChart.EnteredMonth = 7
+        BaziChart.EnteredDay = 6
         BirthData.BirthHour = 20
         BirthData.BirthMinute = 20
         _isActive = True
@@ -404,9 +405,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1926
-        BaziChart.CellHeightB = 6
-        BaziChart.CellHeightC = 1
+        BaziChart.EnteredYear = 1926
+        BaziChart.EnteredMonth = 6
+        BaziChart.EnteredDay = 1
         BirthData.BirthHour = 10
         BirthData.BirthMinute = 20
         _isActive = True
@@ -425,9 +426,9 @@ Partial Friend Class frmMain
         BaziChart.Gender2 = "女"
         BaziChart.TopPaddingText = "阳"
         BaziChart.BottomPaddingText = "否"
-        BaziChart.CellHeightA = 1926
-        BaziChart.CellHeightB = 4
-        BaziChart.CellHeightC = 21
+        BaziChart.EnteredYear = 1926
+        BaziChart.EnteredMonth = 4
+        BaziChart.EnteredDay = 21
         BirthData.BirthHour = 2
         BirthData.BirthMinute = 20
         _isActive = True
@@ -732,55 +733,55 @@ Partial Friend Class frmMain
         prompt = prompt + vbCrLf + "如：1 1997 12 2 13 40 1（阳历1997年12月2日13点40分，男性）"
         prompt = prompt + vbCrLf + "    0 1997 12 2 13 40 0 0（阴历1997年12月2日13点40分，女性）"
         title = "输入生日"
-        default_value = BaziChart.SolarTermText
+        default_value = BaziChart.BirthInputText
         ' Zeroes these eight fields before prompting, so a value the parser does not set cannot
         ' carry over from the previous chart.
-        BaziChart.CellWidthD = 0
-        BaziChart.CellHeightA = 0
-        BaziChart.CellHeightB = 0
-        BaziChart.CellHeightC = 0
-        BaziChart.CellHeightD = 0
-        BaziChart.OffsetX = 0
-        BaziChart.OffsetY = 0
-        BaziChart.MarginLeft = 0
-        ' Cancel or an empty reply stores an empty SolarTermText. The fields above stay zeroed,
+        BaziChart.EnteredCalendarCode = 0
+        BaziChart.EnteredYear = 0
+        BaziChart.EnteredMonth = 0
+        BaziChart.EnteredDay = 0
+        BaziChart.EnteredHour = 0
+        BaziChart.EnteredMinute = 0
+        BaziChart.EnteredGenderCode = 0
+        BaziChart.EnteredLeapMonthCode = 0
+        ' Cancel or an empty reply stores an empty BirthInputText. The fields above stay zeroed,
         ' and the next prompt starts with an empty default.
-        BaziChart.SolarTermText = InputBox(prompt, title, default_value)
+        BaziChart.BirthInputText = InputBox(prompt, title, default_value)
         ' Replies of two characters or fewer are not parsed.
-        If Len(BaziChart.SolarTermText) > 2 Then
+        If Len(BaziChart.BirthInputText) > 2 Then
             ' vbNarrow turns full-width digits and spaces into half-width ones, so "１ １９９７ …"
             ' parses like "1 1997 …".
-            narrowText = StrConv(BaziChart.SolarTermText, vbNarrow)
+            narrowText = StrConv(BaziChart.BirthInputText, vbNarrow)
             BaziChart.ParseBirthInput(narrowText)
             ' The radio buttons, check box and combo boxes are updated, and the chart rebuilt,
-            ' only when UseAltRule125 is set after parsing.
-            If BaziChart.UseAltRule125 = True Then
+            ' only when IsBirthInputValid is set after parsing.
+            If BaziChart.IsBirthInputValid = True Then
                 ' Only the value 1 selects the third radio button; any other value, including 0,
                 ' selects the fourth.
-                If (BaziChart.CellWidthD = 1) Then
+                If (BaziChart.EnteredCalendarCode = 1) Then
                     GetThirdRadioButton.Checked = True
                 Else
                     GetFourthRadioButton.Checked = True
                 End If
-                ' Same rule as above: OffsetY = 1 selects the second button, anything else the
+                ' Same rule as above: EnteredGenderCode = 1 selects the second button, anything else the
                 ' first.
-                If (BaziChart.OffsetY = 1) Then
+                If (BaziChart.EnteredGenderCode = 1) Then
                     GetSecondRadioButton.Checked = True
                 Else
                     GetFirstRadioButton.Checked = True
                 End If
-                If (BaziChart.MarginLeft = 1) Then
+                If (BaziChart.EnteredLeapMonthCode = 1) Then
                     GetOptionCheckBox.Checked = True
                 Else
                     GetOptionCheckBox.Checked = False
                 End If
-                GetComboBox6.Text = BaziChart.CellHeightA
-                GetComboBox5.Text = BaziChart.CellHeightB
-                GetComboBox4.Text = BaziChart.CellHeightC
-                ' Here combo boxes 2 and 3 take CellHeightD and OffsetX. RefreshPillarTextBoxes
+                GetComboBox6.Text = BaziChart.EnteredYear
+                GetComboBox5.Text = BaziChart.EnteredMonth
+                GetComboBox4.Text = BaziChart.EnteredDay
+                ' Here combo boxes 2 and 3 take EnteredHour and EnteredMinute. RefreshPillarTextBoxes
                 ' fills the same boxes from TrueSolarHour and TrueSolarMinute instead.
-                GetComboBox2.Text = BaziChart.CellHeightD
-                GetComboBox3.Text = BaziChart.OffsetX
+                GetComboBox2.Text = BaziChart.EnteredHour
+                GetComboBox3.Text = BaziChart.EnteredMinute
                 ' Rebuilds the chart through the same button that Enter in the input boxes clicks.
                 Call GetFourthButton.PerformClick()
             End If
@@ -834,13 +835,13 @@ Partial Friend Class frmMain
     End Sub
     ''' <summary>
     ''' Combo boxes 6, 5 and 4 match what PromptBirthDate writes. Boxes 2 and 3 take TrueSolarHour
-    ''' and TrueSolarMinute here but CellHeightD and OffsetX there. Values are assigned to Text by
+    ''' and TrueSolarMinute here but EnteredHour and EnteredMinute there. Values are assigned to Text by
     ''' implicit conversion.
     ''' </summary>
     Private Sub RefreshPillarTextBoxes()
-        GetComboBox6.Text = BaziChart.CellHeightA
-        GetComboBox5.Text = BaziChart.CellHeightB
-        GetComboBox4.Text = BaziChart.CellHeightC
+        GetComboBox6.Text = BaziChart.EnteredYear
+        GetComboBox5.Text = BaziChart.EnteredMonth
+        GetComboBox4.Text = BaziChart.EnteredDay
         GetComboBox2.Text = BaziChart.TrueSolarHour
         GetComboBox3.Text = BaziChart.TrueSolarMinute
     End Sub

@@ -40,16 +40,16 @@ Partial Friend Class frmMain
         If BaziChart.Gender2 = "女" Then
             BaziChart.BlankText = "女命"
         End If
-        ' CellHeightA, CellHeightB and CellHeightC carry the entered year, month and day. A solar
+        ' EnteredYear, EnteredMonth and EnteredDay are solar or lunar as entered. A solar
         ' entry is copied straight into BirthData, while a lunar entry goes through
         ' AdvanceLunarMonth first.
         If BaziChart.TopPaddingText = "阳" Then
-            BirthData.SolarYear = BaziChart.CellHeightA
-            BirthData.SolarMonth = BaziChart.CellHeightB
-            BirthData.SolarDay = BaziChart.CellHeightC
+            BirthData.SolarYear = BaziChart.EnteredYear
+            BirthData.SolarMonth = BaziChart.EnteredMonth
+            BirthData.SolarDay = BaziChart.EnteredDay
         End If
         If BaziChart.TopPaddingText = "阴" Then
-            LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC)
+            LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.EnteredYear, BaziChart.EnteredMonth, BaziChart.EnteredDay)
             If BaziChart.IsPrinting = True Then
                 GetOptionCheckBox().Checked = False
             End If

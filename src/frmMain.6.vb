@@ -74,20 +74,20 @@ Partial Friend Class frmMain
         If GetSecondRadioButton.Checked Then BaziChart.Gender2 = "男" Else BaziChart.Gender2 = "女"
         If GetThirdRadioButton.Checked Then BaziChart.TopPaddingText = "阳" Else BaziChart.TopPaddingText = "阴"
         If GetOptionCheckBox.Checked Then BaziChart.BottomPaddingText = "是" Else BaziChart.BottomPaddingText = "否"
-        If Not Short.TryParse(GetComboBox6.Text, BaziChart.CellHeightA) OrElse BaziChart.CellHeightA < 1882 OrElse BaziChart.CellHeightA > 2060 Then
+        If Not Short.TryParse(GetComboBox6.Text, BaziChart.EnteredYear) OrElse BaziChart.EnteredYear < 1882 OrElse BaziChart.EnteredYear > 2060 Then
             MsgBox("年必须是1882至2060之间", 0, "年不对")
             _configShort0 = 1
             Exit Sub
         End If
         Try
-            BaziChart.CellHeightB = CShort(GetComboBox5.Text)
-            BaziChart.CellHeightC = CShort(GetComboBox4.Text)
+            BaziChart.EnteredMonth = CShort(GetComboBox5.Text)
+            BaziChart.EnteredDay = CShort(GetComboBox4.Text)
             BirthData.BirthHour = CShort(GetComboBox2.Text)
             BirthData.BirthMinute = CShort(GetComboBox3.Text)
-            Dim checkDate As New DateTime(BaziChart.CellHeightA, BaziChart.CellHeightB, 1, BirthData.BirthHour, BirthData.BirthMinute, 0)
+            Dim checkDate As New DateTime(BaziChart.EnteredYear, BaziChart.EnteredMonth, 1, BirthData.BirthHour, BirthData.BirthMinute, 0)
             ' A lunar day is checked against a 31-day month, as frmPaiBazi does: a lunar 2nd month
             ' can have a 30th.
-            checkDate = New DateTime(BaziChart.CellHeightA, If(BaziChart.TopPaddingText = "阴", 1, BaziChart.CellHeightB), BaziChart.CellHeightC)
+            checkDate = New DateTime(BaziChart.EnteredYear, If(BaziChart.TopPaddingText = "阴", 1, BaziChart.EnteredMonth), BaziChart.EnteredDay)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
             _configShort0 = 1

@@ -246,9 +246,9 @@ Partial Friend Class frmMain
 
         ' These fixed values are assigned to the chart as they stand; the build that follows takes
         ' its input from the fields set here.
-        BaziChart.CellHeightA = 1887
-        BaziChart.CellHeightB = 10
-        BaziChart.CellHeightC = 31
+        BaziChart.EnteredYear = 1887
+        BaziChart.EnteredMonth = 10
+        BaziChart.EnteredDay = 31
 
         BirthData.BirthHour = 12
         BirthData.BirthMinute = 20

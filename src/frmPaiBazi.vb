@@ -31,17 +31,17 @@ Partial Friend Class frmPaiBazi
         Err.Clear()
         ' TryParse writes straight into the shared BaziChart fields, and a failed parse leaves 0
         ' there. Each later field is parsed only if the earlier one succeeded.
-        If Not Short.TryParse(Me.YearBox.Text, BaziChart.CellHeightA) Then
+        If Not Short.TryParse(Me.YearBox.Text, BaziChart.EnteredYear) Then
             MsgBox("年份输入太大或不是数字！", , vbNullString)
             inputError = 1
         Else
             Err.Clear()
-            If Not Short.TryParse(Me.MonthBox.Text, BaziChart.CellHeightB) Then
+            If Not Short.TryParse(Me.MonthBox.Text, BaziChart.EnteredMonth) Then
                 MsgBox("月份输入太大或不是数字！", , vbNullString)
                 inputError = 1
             Else
                 Err.Clear()
-                If Not Short.TryParse(Me.DayBox.Text, BaziChart.CellHeightC) Then
+                If Not Short.TryParse(Me.DayBox.Text, BaziChart.EnteredDay) Then
                     MsgBox("日期输入太大或不是数字！", , vbNullString)
                     inputError = 1
                 Else
@@ -61,17 +61,17 @@ Partial Friend Class frmPaiBazi
                             BaziChart.BottomPaddingText = Me.LeapMonthBox.Text
                             ' These limits match the year list, 1882 + 0..178, which gives
                             ' 1882..2060.
-                            If ((BaziChart.CellHeightA < 1882) Or (BaziChart.CellHeightA > 2060)) Then
+                            If ((BaziChart.EnteredYear < 1882) Or (BaziChart.EnteredYear > 2060)) Then
                                 Me.YearBox.ForeColor = System.Drawing.Color.Red
                                 Dim answer As Short = CShort(MsgBox("年必须是1882至2060之间", 0, "年不对"))
                                 inputError = 1
                             Else
-                                If ((BaziChart.CellHeightB < 1) Or (BaziChart.CellHeightB > 12)) Then
+                                If ((BaziChart.EnteredMonth < 1) Or (BaziChart.EnteredMonth > 12)) Then
                                     Me.MonthBox.ForeColor = System.Drawing.Color.Red
                                     Dim answer As Short = CShort(MsgBox("月份必须是1至12", 0, "月份不对"))
                                     inputError = 1
                                 Else
-                                    If ((BaziChart.CellHeightC < 1) Or (BaziChart.CellHeightC > 31)) Then
+                                    If ((BaziChart.EnteredDay < 1) Or (BaziChart.EnteredDay > 31)) Then
                                         Me.DayBox.ForeColor = System.Drawing.Color.Red
                                         Dim answer As Short = CShort(MsgBox("日期必须是1至31", 0, "日期不对"))
                                         inputError = 1
@@ -113,7 +113,7 @@ Partial Friend Class frmPaiBazi
                                                             ' end of its month, for example 2023-02-30. A
                                                             ' failure rejects only a solar date; a lunar date
                                                             ' goes on to the lunar conversion.
-                                                            checkDate = New DateTime(CType(BaziChart.CellHeightA, Integer), CType(BaziChart.CellHeightB, Integer), CType(BaziChart.CellHeightC, Integer), 12, 14, 0)
+                                                            checkDate = New DateTime(CType(BaziChart.EnteredYear, Integer), CType(BaziChart.EnteredMonth, Integer), CType(BaziChart.EnteredDay, Integer), 12, 14, 0)
                                                         Catch ex As Exception
                                                             If (BaziChart.TopPaddingText = "阳") Then
                                                                 MessageBox.Show("日期不对，请重新输入。")
@@ -132,12 +132,12 @@ Partial Friend Class frmPaiBazi
                                                                 ' TrueSolarMonth and TrueSolarDay. This solar branch
                                                                 ' assigns them from the parsed year, month and day;
                                                                 ' the lunar branch from the solar date it finds.
-                                                                BaziChart.TrueSolarYear = BaziChart.CellHeightA
-                                                                BaziChart.TrueSolarMonth = BaziChart.CellHeightB
-                                                                BaziChart.TrueSolarDay = BaziChart.CellHeightC
+                                                                BaziChart.TrueSolarYear = BaziChart.EnteredYear
+                                                                BaziChart.TrueSolarMonth = BaziChart.EnteredMonth
+                                                                BaziChart.TrueSolarDay = BaziChart.EnteredDay
                                                             End If
                                                             If (BaziChart.TopPaddingText = "阴") Then
-                                                                LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC)
+                                                                LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.EnteredYear, BaziChart.EnteredMonth, BaziChart.EnteredDay)
                                                                 BaziChart.TrueSolarYear = BirthData.SolarYear
                                                                 BaziChart.TrueSolarMonth = BirthData.SolarMonth
                                                                 BaziChart.TrueSolarDay = BirthData.SolarDay

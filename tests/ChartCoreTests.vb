@@ -56,15 +56,15 @@ Public Class ChartCoreTests
     <Test>
     Public Sub ParseBirthInputReadsTheOneLineEntry()
         BaziChart.ParseBirthInput("0 1978 4 5 4 20 1 1")
-        Assert.IsTrue(BaziChart.UseAltRule125)
-        Assert.AreEqual({0S, 1978S, 4S, 5S, 4S, 20S, 1S, 1S}, {BaziChart.CellWidthD, BaziChart.CellHeightA, BaziChart.CellHeightB, BaziChart.CellHeightC, BaziChart.CellHeightD, BaziChart.OffsetX, BaziChart.OffsetY, BaziChart.MarginLeft})
+        Assert.IsTrue(BaziChart.IsBirthInputValid)
+        Assert.AreEqual({0S, 1978S, 4S, 5S, 4S, 20S, 1S, 1S}, {BaziChart.EnteredCalendarCode, BaziChart.EnteredYear, BaziChart.EnteredMonth, BaziChart.EnteredDay, BaziChart.EnteredHour, BaziChart.EnteredMinute, BaziChart.EnteredGenderCode, BaziChart.EnteredLeapMonthCode})
         BaziChart.ParseBirthInput("张三:1  1997 12 2 13 40 0")
-        Assert.IsTrue(BaziChart.UseAltRule125)
-        Assert.AreEqual({1S, 1997S, 13S, 0S, 0S}, {BaziChart.CellWidthD, BaziChart.CellHeightA, BaziChart.CellHeightD, BaziChart.OffsetY, BaziChart.MarginLeft})
+        Assert.IsTrue(BaziChart.IsBirthInputValid)
+        Assert.AreEqual({1S, 1997S, 13S, 0S, 0S}, {BaziChart.EnteredCalendarCode, BaziChart.EnteredYear, BaziChart.EnteredHour, BaziChart.EnteredGenderCode, BaziChart.EnteredLeapMonthCode})
         ' A lunar date without its leap flag and a word for a number are both refused.
         For Each line As String In {"0 1978 4 5 4 20 1", "1 1997 十二 2 13 40 1"}
             BaziChart.ParseBirthInput(line)
-            Assert.IsFalse(BaziChart.UseAltRule125, line)
+            Assert.IsFalse(BaziChart.IsBirthInputValid, line)
         Next
     End Sub
 

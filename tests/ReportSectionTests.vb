@@ -139,7 +139,7 @@ Public Class ReportSectionTests
         BaziChart.ClientDataFile = IO.Path.GetTempFileName()
         Calvedor.My.MyProject.Forms.frmMain.GetInputTextBox().Text = "张三"
         BaziChart.TopPaddingText = "阳" : BaziChart.Gender2 = "女"
-        BaziChart.CellHeightA = 1978 : BaziChart.CellHeightB = 4 : BaziChart.CellHeightC = 5
+        BaziChart.EnteredYear = 1978 : BaziChart.EnteredMonth = 4 : BaziChart.EnteredDay = 5
         BirthData.BirthHour = 4 : BirthData.BirthMinute = 20
         BaziChart.cmdZhell()
         BaziChart.TopPaddingText = "阴" : BaziChart.BottomPaddingText = "是" : BaziChart.Gender2 = "男"
