@@ -75,8 +75,8 @@ Partial Module BaziChart
     ''' lunar entry.
     ''' </summary>
     Public Sub cmdZhell()
-        Dim entry As String = Trim(frmMain.GetInputTextBox().Text) & "：" & IIf(TopPaddingText = "阳", 1, 0) & " " & EnteredYear & " " & EnteredMonth & " " & EnteredDay & " " & BirthData.BirthHour & " " & BirthData.BirthMinute & " " & IIf(Gender2 = "男", 1, 0)
-        If TopPaddingText = "阴" Then entry = entry & " " & IIf(BottomPaddingText = "是", 1, 0)
+        Dim entry As String = Trim(frmMain.GetInputTextBox().Text) & "：" & IIf(CalendarTypeText = "阳", 1, 0) & " " & EnteredYear & " " & EnteredMonth & " " & EnteredDay & " " & BirthData.BirthHour & " " & BirthData.BirthMinute & " " & IIf(Gender2 = "男", 1, 0)
+        If CalendarTypeText = "阴" Then entry = entry & " " & IIf(LeapMonthText = "是", 1, 0)
         System.IO.File.AppendAllText(ClientDataFile, entry & vbCrLf)
     End Sub
 

@@ -179,8 +179,8 @@ Partial Module BaziChart
     Public IsPrinting As Boolean
     Public LeftPaddingText As String
     Public Gender2 As String
-    Public TopPaddingText As String
-    Public BottomPaddingText As String
+    Public CalendarTypeText As String
+    Public LeapMonthText As String
     Public CellWidthA As Short
     Public CellWidthB As Short
     Public CellWidthC As Short

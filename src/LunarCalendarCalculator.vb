@@ -414,7 +414,7 @@ Module LunarCalendarCalculator
         End If
         If BaziChart.BaseDay > 0 And BaziChart.BaseDay <= lunarMonthDays And monthAdjusted = 0 And (leapFlags(1) = "True" Or leapFlags(1) = "Yes" Or leapFlags(1) = "On") Then
             BaziChart.BaseMonth = lunarMonth
-            BaziChart.BottomPaddingText = "是"
+            BaziChart.LeapMonthText = "是"
         End If
         ' A day past this lunar month's length spills into the next lunar month. If the next row
         ' is flagged leap, the month number stays the same, because the following month repeats it
@@ -426,7 +426,7 @@ Module LunarCalendarCalculator
         If BaziChart.BaseDay > 0 And BaziChart.BaseDay > lunarMonthDays And monthAdjusted = 0 And (leapFlags(2) = "True" Or leapFlags(2) = "Yes" Or leapFlags(2) = "On") Then
             BaziChart.BaseMonth = lunarMonth
             BaziChart.BaseDay = BaziChart.BaseDay - lunarMonthDays
-            BaziChart.BottomPaddingText = "是"
+            BaziChart.LeapMonthText = "是"
         End If
 
         If BaziChart.BaseMonth > 12 Then
@@ -502,8 +502,8 @@ Module LunarCalendarCalculator
         Dim dayOffset As Short
         Dim jieqiDay As Short
         Dim monthDays As Short
-        If BaziChart.BottomPaddingText = "是" Then isLeap = 1
-        If BaziChart.BottomPaddingText = "否" Then isLeap = 0
+        If BaziChart.LeapMonthText = "是" Then isLeap = 1
+        If BaziChart.LeapMonthText = "否" Then isLeap = 0
         Dim isLeapYear As Short = 0
         Dim queryYear As Short
         Dim previousMonth As Short
@@ -614,7 +614,7 @@ Module LunarCalendarCalculator
             End If
             isLeap = 0
             MsgBox("农历本月非闰月，不要选择农历闰月！")
-            BaziChart.BottomPaddingText = "否"
+            BaziChart.LeapMonthText = "否"
             BaziChart.IsPrinting = True
         Loop
 

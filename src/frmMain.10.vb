@@ -2,15 +2,15 @@ Partial Friend Class frmMain
     Inherits Form
 
     ''' <summary>
-    ''' Each preset overwrites the same fields: gender, the two padding texts, EnteredYear/Month/Day,
-    ''' BirthHour and BirthMinute. EnteredHour, EnteredMinute, EnteredGenderCode, EnteredLeapMonthCode
-    ''' and EnteredCalendarCode are not touched, so they keep whatever the previous chart or
-    ''' PromptBirthDate left in them.
+    ''' Each preset overwrites the same fields: gender, CalendarTypeText, LeapMonthText,
+    ''' EnteredYear/Month/Day, BirthHour and BirthMinute. EnteredHour, EnteredMinute,
+    ''' EnteredGenderCode, EnteredLeapMonthCode and EnteredCalendarCode are not touched, so they keep
+    ''' whatever the previous chart or PromptBirthDate left in them.
     ''' </summary>
     Public Sub ApplyPresetChenGuofu(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem46.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1892
         BaziChart.EnteredMonth = 10
         BaziChart.EnteredDay = 27
@@ -32,8 +32,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetGuoMoruo(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem47.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1892
         BaziChart.EnteredMonth = 11
         BaziChart.EnteredDay = 16
@@ -51,8 +51,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetHeLong(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1896
         BaziChart.EnteredMonth = 3
         BaziChart.EnteredDay = 22
@@ -70,8 +70,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetChenYi(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem49.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1901
         BaziChart.EnteredMonth = 8
         BaziChart.EnteredDay = 26
@@ -89,8 +89,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetChenBoda(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem50.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1904
         BaziChart.EnteredMonth = 7
         BaziChart.EnteredDay = 29
@@ -108,8 +108,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetZhuDe(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem51.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1886
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 1
@@ -127,8 +127,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetLiLianjie(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem52.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1963
         BaziChart.EnteredMonth = 4
         BaziChart.EnteredDay = 26
@@ -146,8 +146,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetLiAo(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem53.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1935
         BaziChart.EnteredMonth = 4
         BaziChart.EnteredDay = 25
@@ -165,8 +165,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetLiDenghui(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem54.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1923
         BaziChart.EnteredMonth = 1
         BaziChart.EnteredDay = 15
@@ -184,8 +184,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetLianZhan(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem55.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1936
         BaziChart.EnteredMonth = 8
         BaziChart.EnteredDay = 27
@@ -203,8 +203,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetLiJiacheng(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem56.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1928
         BaziChart.EnteredMonth = 6
         BaziChart.EnteredDay = 13
@@ -222,8 +222,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetReagan(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem57.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1911
         BaziChart.EnteredMonth = 2
         BaziChart.EnteredDay = 6
@@ -241,8 +241,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetKennedy(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem58.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1917
         BaziChart.EnteredMonth = 5
         BaziChart.EnteredDay = 29
@@ -260,8 +260,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetBush(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem59.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1924
         BaziChart.EnteredMonth = 6
         BaziChart.EnteredDay = 12
@@ -279,8 +279,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetXiaoBush(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_LittleBuShi.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1946
         BaziChart.EnteredMonth = 7
         BaziChart.EnteredDay = 6
@@ -298,8 +298,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetHitler(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_Hittle.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1889
         BaziChart.EnteredMonth = 4
         BaziChart.EnteredDay = 20
@@ -317,8 +317,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetMaodun(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_MaoDun.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1896
         BaziChart.EnteredMonth = 7
         BaziChart.EnteredDay = 5
@@ -336,8 +336,8 @@ Partial Friend Class frmMain
     End Sub
     Public Sub ApplyPresetQuQiubai(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_QuQiuBai.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1899
         BaziChart.EnteredMonth = 1
         BaziChart.EnteredDay = 29
@@ -360,8 +360,8 @@ Partial Friend Class frmMain
     ''' </summary>
     Public Sub ApplyPresetJordan(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_QiaoDan.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1963
         BaziChart.EnteredMonth = 2
         BaziChart.EnteredDay = 17
@@ -383,8 +383,8 @@ Partial Friend Class frmMain
     ''' </summary>
     Public Sub ApplyPresetStallone(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_ShiTaiLong.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1946
         BaziChart.EnteredMonth = 7
         BaziChart.EnteredDay = 6
@@ -403,8 +403,8 @@ Partial Friend Class frmMain
     Public Sub ApplyPresetMarilyn(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_MarryLian.Click
         ' One of only two presets that set Gender2 to "女"; all the others use "男".
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1926
         BaziChart.EnteredMonth = 6
         BaziChart.EnteredDay = 1
@@ -424,8 +424,8 @@ Partial Friend Class frmMain
     Public Sub ApplyPresetElizabethII(ByVal sender As Object, ByVal e As System.EventArgs) Handles Menu_YiLiShaBai.Click
         ' Female preset, like ApplyPresetMarilyn.
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1926
         BaziChart.EnteredMonth = 4
         BaziChart.EnteredDay = 21

@@ -43,12 +43,12 @@ Partial Friend Class frmMain
         ' EnteredYear, EnteredMonth and EnteredDay are solar or lunar as entered. A solar
         ' entry is copied straight into BirthData, while a lunar entry goes through
         ' AdvanceLunarMonth first.
-        If BaziChart.TopPaddingText = "阳" Then
+        If BaziChart.CalendarTypeText = "阳" Then
             BirthData.SolarYear = BaziChart.EnteredYear
             BirthData.SolarMonth = BaziChart.EnteredMonth
             BirthData.SolarDay = BaziChart.EnteredDay
         End If
-        If BaziChart.TopPaddingText = "阴" Then
+        If BaziChart.CalendarTypeText = "阴" Then
             LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.EnteredYear, BaziChart.EnteredMonth, BaziChart.EnteredDay)
             If BaziChart.IsPrinting = True Then
                 GetOptionCheckBox().Checked = False
@@ -118,9 +118,9 @@ Partial Friend Class frmMain
         BaziChart.ComputeGanzhi(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour)
         BaziChart.ComputeMonthStem(BaziChart.TrueSolarHour)
         ' The full-width space for a non-leap month gives the month column the same width as 闰.
-        ' Any other BottomPaddingText value leaves the mark empty.
-        If BaziChart.BottomPaddingText = "是" Then leapMark = "闰"
-        If BaziChart.BottomPaddingText = "否" Then leapMark = "　"
+        ' Any other LeapMonthText value leaves the mark empty.
+        If BaziChart.LeapMonthText = "是" Then leapMark = "闰"
+        If BaziChart.LeapMonthText = "否" Then leapMark = "　"
         BaziChart.IsCalendarLoaded = False
         ' Everything from here up to the final output runs only for a registered copy.
         If CalendarOptions.IsRegistered Then

@@ -35,13 +35,13 @@ Partial Friend Class frmMain
             BaziChart.ShowLunarDate = False
 
             '判断是不是阴立春
-            If BaziChart.TopPaddingText = "阴" And Not BaziChart.TrueSolarHour = 23 Then
+            If BaziChart.CalendarTypeText = "阴" And Not BaziChart.TrueSolarHour = 23 Then
                 GetComboBox6().Text = BaziChart.BaseYear2
                 GetComboBox5().Text = BaziChart.BaseMonth
                 GetComboBox4().Text = BaziChart.BaseDay
             End If
 
-            If BaziChart.TopPaddingText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.BaseDay >= 2 And BaziChart.BaseDay <= 30 Then
+            If BaziChart.CalendarTypeText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.BaseDay >= 2 And BaziChart.BaseDay <= 30 Then
                 GetComboBox6().Text = BaziChart.BaseYear2
                 GetComboBox5().Text = BaziChart.BaseMonth
                 If BaziChart.IsLeapMonth Then
@@ -72,8 +72,8 @@ Partial Friend Class frmMain
     Private Sub cmdRefreshPaibazi_Click()
         _configShort0 = 0
         If GetSecondRadioButton.Checked Then BaziChart.Gender2 = "男" Else BaziChart.Gender2 = "女"
-        If GetThirdRadioButton.Checked Then BaziChart.TopPaddingText = "阳" Else BaziChart.TopPaddingText = "阴"
-        If GetOptionCheckBox.Checked Then BaziChart.BottomPaddingText = "是" Else BaziChart.BottomPaddingText = "否"
+        If GetThirdRadioButton.Checked Then BaziChart.CalendarTypeText = "阳" Else BaziChart.CalendarTypeText = "阴"
+        If GetOptionCheckBox.Checked Then BaziChart.LeapMonthText = "是" Else BaziChart.LeapMonthText = "否"
         If Not Short.TryParse(GetComboBox6.Text, BaziChart.EnteredYear) OrElse BaziChart.EnteredYear < 1882 OrElse BaziChart.EnteredYear > 2060 Then
             MsgBox("年必须是1882至2060之间", 0, "年不对")
             _configShort0 = 1
@@ -87,7 +87,7 @@ Partial Friend Class frmMain
             Dim checkDate As New DateTime(BaziChart.EnteredYear, BaziChart.EnteredMonth, 1, BirthData.BirthHour, BirthData.BirthMinute, 0)
             ' A lunar day is checked against a 31-day month, as frmPaiBazi does: a lunar 2nd month
             ' can have a 30th.
-            checkDate = New DateTime(BaziChart.EnteredYear, If(BaziChart.TopPaddingText = "阴", 1, BaziChart.EnteredMonth), BaziChart.EnteredDay)
+            checkDate = New DateTime(BaziChart.EnteredYear, If(BaziChart.CalendarTypeText = "阴", 1, BaziChart.EnteredMonth), BaziChart.EnteredDay)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
             _configShort0 = 1

@@ -241,8 +241,8 @@ Partial Friend Class frmMain
     Sub ResetToDefaults(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem41.Click
 
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
 
         ' These fixed values are assigned to the chart as they stand; the build that follows takes
         ' its input from the fields set here.

@@ -632,8 +632,8 @@ Friend Partial Class frmMain
     Public Sub LoadPresetJiangKun(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem34.Click
         '..按性别传递内存数据 
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1950
         BaziChart.EnteredMonth = 10
         BaziChart.EnteredDay = 20
@@ -660,8 +660,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetFanZhiyi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem35.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1969
         BaziChart.EnteredMonth = 11
         BaziChart.EnteredDay = 6
@@ -680,8 +680,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetNieEr(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1912
         BaziChart.EnteredMonth = 2
         BaziChart.EnteredDay = 15
@@ -700,8 +700,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetMaoZedong(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem20.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1893
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 26
@@ -726,8 +726,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetDengXiaoping(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem21.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1904
         BaziChart.EnteredMonth = 8
         BaziChart.EnteredDay = 22
@@ -752,8 +752,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetShaoLizi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem29.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1882
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 7
@@ -771,8 +771,8 @@ Friend Partial Class frmMain
     End Sub
     Public Sub LoadPresetPuyi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem22.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1906
         BaziChart.EnteredMonth = 2
         BaziChart.EnteredDay = 7
@@ -791,8 +791,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetLinBiao(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem23.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1907
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 7
@@ -811,8 +811,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetZhuBoshi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem24.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1957
         BaziChart.EnteredMonth = 9
         BaziChart.EnteredDay = 22
@@ -834,8 +834,8 @@ Friend Partial Class frmMain
         ' One of the four presets with Gender2 = "女". The others are LoadPresetDengLijun,
         ' LoadPresetHuDie and LoadPresetDaiAnna. All other fields follow the shared pattern.
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1910
         BaziChart.EnteredMonth = 6
         BaziChart.EnteredDay = 3
@@ -854,8 +854,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetLiGuangyao(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem25.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1923
         BaziChart.EnteredMonth = 9
         BaziChart.EnteredDay = 16
@@ -876,8 +876,8 @@ Friend Partial Class frmMain
         ' Female preset. Apart from Gender2, it uses the same assignments and order as the male
         ' presets.
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1954
         BaziChart.EnteredMonth = 1
         BaziChart.EnteredDay = 29
@@ -896,8 +896,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetYanXishan(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem28.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1883
         BaziChart.EnteredMonth = 10
         BaziChart.EnteredDay = 8
@@ -917,8 +917,8 @@ Friend Partial Class frmMain
     Public Sub LoadPresetHuDie(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
         ' Female preset with the same assignment order as the rest.
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1903
         BaziChart.EnteredMonth = 3
         BaziChart.EnteredDay = 26
@@ -937,8 +937,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetZhangXueliang(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem31.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1901
         BaziChart.EnteredMonth = 6
         BaziChart.EnteredDay = 3
@@ -958,8 +958,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetHuShi(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem32.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1891
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 17
@@ -978,8 +978,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetSunChuanfang(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem33.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1885
         BaziChart.EnteredMonth = 4
         BaziChart.EnteredDay = 17
@@ -998,8 +998,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetBillGates(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem36.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1955
         BaziChart.EnteredMonth = 10
         BaziChart.EnteredDay = 29
@@ -1020,8 +1020,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetWangJingwei(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem38.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1883
         BaziChart.EnteredMonth = 5
         BaziChart.EnteredDay = 4
@@ -1040,8 +1040,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetZhouEnlai(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem39.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1898
         BaziChart.EnteredMonth = 3
         BaziChart.EnteredDay = 5
@@ -1060,8 +1060,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetCaiE(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem40.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1882
         BaziChart.EnteredMonth = 2
         BaziChart.EnteredDay = 22
@@ -1080,8 +1080,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetZhuZiqing(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem42.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1898
         BaziChart.EnteredMonth = 11
         BaziChart.EnteredDay = 22
@@ -1104,8 +1104,8 @@ Friend Partial Class frmMain
     ''' </summary>
     Private Sub LoadPresetLeiFeng()
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1940
         BaziChart.EnteredMonth = 12
         BaziChart.EnteredDay = 19
@@ -1125,8 +1125,8 @@ Friend Partial Class frmMain
     Public Sub LoadPresetDaiAnna(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem44.Click
         ' Female preset with the shared assignment order.
         BaziChart.Gender2 = "女"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1961
         BaziChart.EnteredMonth = 7
         BaziChart.EnteredDay = 1
@@ -1145,8 +1145,8 @@ Friend Partial Class frmMain
 
     Public Sub LoadPresetPanHannian(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem45.Click
         BaziChart.Gender2 = "男"
-        BaziChart.TopPaddingText = "阳"
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.CalendarTypeText = "阳"
+        BaziChart.LeapMonthText = "否"
         BaziChart.EnteredYear = 1906
         BaziChart.EnteredMonth = 1
         BaziChart.EnteredDay = 12

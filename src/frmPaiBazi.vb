@@ -57,8 +57,8 @@ Partial Friend Class frmPaiBazi
                         Else
                             ' The calendar and leap texts are copied before the range checks,
                             ' because those checks read the BaziChart copies.
-                            BaziChart.TopPaddingText = Me.CalendarTypeBox.Text
-                            BaziChart.BottomPaddingText = Me.LeapMonthBox.Text
+                            BaziChart.CalendarTypeText = Me.CalendarTypeBox.Text
+                            BaziChart.LeapMonthText = Me.LeapMonthBox.Text
                             ' These limits match the year list, 1882 + 0..178, which gives
                             ' 1882..2060.
                             If ((BaziChart.EnteredYear < 1882) Or (BaziChart.EnteredYear > 2060)) Then
@@ -89,20 +89,20 @@ Partial Friend Class frmPaiBazi
                                                 ' This is an exact match. The calendar and leap
                                                 ' texts are not trimmed, so "阳 " with a trailing
                                                 ' space is rejected.
-                                                If ((BaziChart.TopPaddingText <> "阳") And (BaziChart.TopPaddingText <> "阴")) Then
+                                                If ((BaziChart.CalendarTypeText <> "阳") And (BaziChart.CalendarTypeText <> "阴")) Then
                                                     Me.CalendarTypeBox.ForeColor = System.Drawing.Color.Red
                                                     Dim answer As Short = CShort(MsgBox("阳、阴历必须是阳或阴", 0, "阳、阴历不对"))
                                                     inputError = 1
                                                 Else
-                                                    If ((BaziChart.BottomPaddingText <> "是") And (BaziChart.BottomPaddingText <> "否")) Then
+                                                    If ((BaziChart.LeapMonthText <> "是") And (BaziChart.LeapMonthText <> "否")) Then
                                                         Me.LeapMonthBox.ForeColor = System.Drawing.Color.Red
                                                         Dim answer As Short = CShort(MsgBox("闰月必须是是或否", 0, "闰月不对"))
                                                         inputError = 1
                                                     Else
                                                         ' A solar date marked as leap is corrected to 否 and
                                                         ' processing goes on, instead of being rejected.
-                                                        If ((BaziChart.TopPaddingText = "阳") And (BaziChart.BottomPaddingText = "是")) Then
-                                                            BaziChart.BottomPaddingText = "否"
+                                                        If ((BaziChart.CalendarTypeText = "阳") And (BaziChart.LeapMonthText = "是")) Then
+                                                            BaziChart.LeapMonthText = "否"
                                                             Dim answer As Short = CShort(MsgBox("如果选择按阳历输入，则闰月标志应为否", 0, "闰月标志不对"))
                                                             Me.LeapMonthBox.Text = "否"
                                                         End If
@@ -115,19 +115,19 @@ Partial Friend Class frmPaiBazi
                                                             ' goes on to the lunar conversion.
                                                             checkDate = New DateTime(CType(BaziChart.EnteredYear, Integer), CType(BaziChart.EnteredMonth, Integer), CType(BaziChart.EnteredDay, Integer), 12, 14, 0)
                                                         Catch ex As Exception
-                                                            If (BaziChart.TopPaddingText = "阳") Then
+                                                            If (BaziChart.CalendarTypeText = "阳") Then
                                                                 MessageBox.Show("日期不对，请重新输入。")
                                                                 inputError = 1
                                                                 Return
                                                             End If
                                                         End Try
-                                                        If ((BaziChart.TopPaddingText = "阳") And (Err.Number <> 0)) Then
+                                                        If ((BaziChart.CalendarTypeText = "阳") And (Err.Number <> 0)) Then
                                                             Me.CalendarTypeBox.ForeColor = System.Drawing.Color.Red
                                                             Me.YearBox.ForeColor = System.Drawing.Color.Red
                                                             Dim answer As Short = CShort(MsgBox("请检查月日是否正确", 0, "日期不对"))
                                                             inputError = 1
                                                         Else
-                                                            If (BaziChart.TopPaddingText = "阳") Then
+                                                            If (BaziChart.CalendarTypeText = "阳") Then
                                                                 ' BuildSolarTermInfo always reads TrueSolarYear,
                                                                 ' TrueSolarMonth and TrueSolarDay. This solar branch
                                                                 ' assigns them from the parsed year, month and day;
@@ -136,7 +136,7 @@ Partial Friend Class frmPaiBazi
                                                                 BaziChart.TrueSolarMonth = BaziChart.EnteredMonth
                                                                 BaziChart.TrueSolarDay = BaziChart.EnteredDay
                                                             End If
-                                                            If (BaziChart.TopPaddingText = "阴") Then
+                                                            If (BaziChart.CalendarTypeText = "阴") Then
                                                                 LunarCalendarCalculator.AdvanceLunarMonth(BaziChart.EnteredYear, BaziChart.EnteredMonth, BaziChart.EnteredDay)
                                                                 BaziChart.TrueSolarYear = BirthData.SolarYear
                                                                 BaziChart.TrueSolarMonth = BirthData.SolarMonth
@@ -160,10 +160,10 @@ Partial Friend Class frmPaiBazi
                                                             End If
                                                             BaziChart.ComputeGanzhi(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour)
                                                             BaziChart.ComputeMonthStem(BaziChart.TrueSolarHour)
-                                                            If (BaziChart.BottomPaddingText = "是") Then
+                                                            If (BaziChart.LeapMonthText = "是") Then
                                                                 leapPrefix = "闰"
                                                             End If
-                                                            If (BaziChart.BottomPaddingText = "否") Then
+                                                            If (BaziChart.LeapMonthText = "否") Then
                                                                 leapPrefix = ""
                                                             End If
                                                             ' Four two-character pillars built from

@@ -23,7 +23,7 @@ Public Class CalendarDatabaseTests
     <Test>
     Public Sub PillarsAndLunarDateFollowTheSolarTermRows()
         ' 立春 2000 falls on 4 February at 20:40 Beijing time.
-        BaziChart.BottomPaddingText = "否"
+        BaziChart.LeapMonthText = "否"
         LunarCalendarCalculator.BuildSolarTermInfo(2000, 2, 4, 20, 39)
         Assert.AreEqual("己卯丁丑", String.Join("", BaziChart.PillarNames, 1, 4))
         Assert.AreEqual(12, BaziChart.BaseMonth)
@@ -39,13 +39,13 @@ Public Class CalendarDatabaseTests
         LunarCalendarCalculator.BuildSolarTermInfo(2020, 6, 10, 12, 0)
         Assert.AreEqual(4, BaziChart.BaseMonth)
         Assert.AreEqual(19, BaziChart.BaseDay)
-        Assert.AreEqual("是", BaziChart.BottomPaddingText)
+        Assert.AreEqual("是", BaziChart.LeapMonthText)
     End Sub
 
     <Test>
     Public Sub LunarEntryInALeapMonthGivesItsSolarDate()
         ' 2044 闰七月初一 is 23 August 2044; the leap month is accepted without a warning.
-        BaziChart.BottomPaddingText = "是"
+        BaziChart.LeapMonthText = "是"
         Assert.AreEqual(0, MessageBoxesClosedDuring(Sub() LunarCalendarCalculator.AdvanceLunarMonth(2044, 7, 1)))
         Assert.AreEqual(New Short() {2044, 8, 23}, New Short() {BirthData.SolarYear, BirthData.SolarMonth, BirthData.SolarDay})
     End Sub

@@ -138,11 +138,11 @@ Public Class ReportSectionTests
     Public Sub AddingTheClientAppendsOneEntryLine()
         BaziChart.ClientDataFile = IO.Path.GetTempFileName()
         Calvedor.My.MyProject.Forms.frmMain.GetInputTextBox().Text = "张三"
-        BaziChart.TopPaddingText = "阳" : BaziChart.Gender2 = "女"
+        BaziChart.CalendarTypeText = "阳" : BaziChart.Gender2 = "女"
         BaziChart.EnteredYear = 1978 : BaziChart.EnteredMonth = 4 : BaziChart.EnteredDay = 5
         BirthData.BirthHour = 4 : BirthData.BirthMinute = 20
         BaziChart.cmdZhell()
-        BaziChart.TopPaddingText = "阴" : BaziChart.BottomPaddingText = "是" : BaziChart.Gender2 = "男"
+        BaziChart.CalendarTypeText = "阴" : BaziChart.LeapMonthText = "是" : BaziChart.Gender2 = "男"
         BaziChart.cmdZhell()
         Assert.AreEqual("张三：1 1978 4 5 4 20 0" & vbCrLf & "张三：0 1978 4 5 4 20 1 1" & vbCrLf, IO.File.ReadAllText(BaziChart.ClientDataFile))
     End Sub
