@@ -198,7 +198,7 @@ Partial Module AlmanacNotes
         ' These checks run in order and the last match wins. If none match, BaseYear keeps its
         ' earlier value.
         If LifeStageCalculator.GetGanzhiName(BaziChart.TrueSolarYear) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.TrueSolarYear
-        If LifeStageCalculator.GetGanzhiName(BaziChart.BaseYear2) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2
-        If LifeStageCalculator.GetGanzhiName(BaziChart.BaseYear2 - 1) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.BaseYear2 - 1
+        If LifeStageCalculator.GetGanzhiName(BaziChart.LunarBirthYear) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.LunarBirthYear
+        If LifeStageCalculator.GetGanzhiName(BaziChart.LunarBirthYear - 1) = BaziChart.PillarNames(1) & BaziChart.PillarNames(2) Then BaseYear = BaziChart.LunarBirthYear - 1
     End Sub
 End Module

@@ -219,7 +219,7 @@ Partial Module BaziChart
     Public Function GetYearStarText() As String
         Dim maleStars() As String = {"罗睺星", "土星", "水星", "金星", "太阳星", "火星", "计都星", "太阴星", "木星"}
         Dim femaleStars() As String = {"计都星", "火星", "木星", "太阴星", "土星", "罗睺星", "太阳星", "金星", "水星"}
-        Dim age As Integer = ColumnCount - BaseYear2 + 1
+        Dim age As Integer = ColumnCount - LunarBirthYear + 1
         Dim slot As Integer = ((age - 1) Mod 9 + 9) Mod 9
         If Gender2 = "男" Then Return ColumnCount & "年虚岁" & age & "岁，" & maleStars(slot) & "值年。"
         If Gender2 = "女" Then Return ColumnCount & "年虚岁" & age & "岁，" & femaleStars(slot) & "值年。"

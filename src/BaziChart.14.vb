@@ -57,7 +57,7 @@ Partial Module BaziChart
     ''' 称骨 tables, in 钱 (4.2 两 gives 42).
     ''' </summary>
     Public Sub PrepareScaleNumber()
-        ListIndexA = (JiaziWeights(GetCycleIndex(PillarNames(1) & PillarNames(2))) + MonthWeights(BaseMonth) + DayWeights(BaseDay) + HourWeights(GetBranchIndex(PillarNames(8)))) * 10
+        ListIndexA = (JiaziWeights(GetCycleIndex(PillarNames(1) & PillarNames(2))) + MonthWeights(LunarBirthMonth) + DayWeights(LunarBirthDay) + HourWeights(GetBranchIndex(PillarNames(8)))) * 10
     End Sub
 
     ''' <summary>

@@ -249,17 +249,17 @@ Partial Module BaziChart
         Else : roundedValue = startHour + Int(hourValue) - 24
             dayValue = dayValue + 1
         End If
-        If BaseDay + Int(dayValue) <= 30 Then
-            roundedValue = BaseDay + Int(dayValue)
-        Else : roundedValue = BaseDay + Int(dayValue) - 30
+        If LunarBirthDay + Int(dayValue) <= 30 Then
+            roundedValue = LunarBirthDay + Int(dayValue)
+        Else : roundedValue = LunarBirthDay + Int(dayValue) - 30
             monthValue = monthValue + 1
         End If
-        If BaseMonth + Int(monthValue) <= 12 Then
-            roundedValue = BaseMonth + Int(monthValue)
-        Else : roundedValue = BaseMonth + Int(monthValue) - 12
+        If LunarBirthMonth + Int(monthValue) <= 12 Then
+            roundedValue = LunarBirthMonth + Int(monthValue)
+        Else : roundedValue = LunarBirthMonth + Int(monthValue) - 12
             yearValue = yearValue + 1.0
         End If
-        BirthHour = BaseYear2 + Int(yearValue)
+        BirthHour = LunarBirthYear + Int(yearValue)
         ' Restores the start values, which the borrows and year changes above may have altered.
         startYear = savedYear
         startMonth = savedMonth
@@ -284,8 +284,8 @@ Partial Module BaziChart
             noteCount = noteCount + 1
         Loop
         Dim age, branchIndex, startAge As Short
-        ' startAge is BirthYear, plus one while the current date is before BaseMonth/BaseDay.
-        If (CurrentMonth < BaseMonth) Or (CurrentMonth = BaseMonth And CurrentDay < BaseDay) Then
+        ' startAge is BirthYear, plus one while the current date is before LunarBirthMonth/LunarBirthDay.
+        If (CurrentMonth < LunarBirthMonth) Or (CurrentMonth = LunarBirthMonth And CurrentDay < LunarBirthDay) Then
             startAge = BirthYear + 1
         Else
             startAge = BirthYear

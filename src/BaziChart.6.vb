@@ -2,7 +2,7 @@ Partial Module BaziChart
 
     ''' <summary>
     ''' Rebuilds DayNameText from the heading on every call, so any earlier list is replaced rather
-    ''' than extended. Reads PillarNames(1), PillarNames(2), PillarNames(8) and BaseMonth.
+    ''' than extended. Reads PillarNames(1), PillarNames(2), PillarNames(8) and LunarBirthMonth.
     ''' PillarNames needs an index of at least 8, or the first test throws. Each matching gate is
     ''' appended with a trailing "、", so a non-empty list ends with that separator. A chart with no
     ''' match leaves only the heading. Gates appear in the order of the If blocks below, several can
@@ -60,12 +60,12 @@ Partial Module BaziChart
         Or (PillarNames(1) = "壬" Or PillarNames(1) = "癸") And (PillarNames(8) = "寅" Or PillarNames(8) = "午" Or PillarNames(8) = "戌") Then
             DayNameText = DayNameText & "铁蛇关、"
         End If
-        ' Months are taken in quarters 1–3, 4–6, 7–9 and 10–12. A BaseMonth outside 1 to 12
+        ' Months are taken in quarters 1–3, 4–6, 7–9 and 10–12. A LunarBirthMonth outside 1 to 12
         ' matches no month-based gate in this routine.
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "子" Or PillarNames(8) = "亥") _
-        Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "未" Or PillarNames(8) = "卯") _
-        Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And (PillarNames(8) = "戌" Or PillarNames(8) = "寅") _
-        Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And (PillarNames(8) = "丑" Or PillarNames(8) = "辰") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "子" Or PillarNames(8) = "亥") _
+        Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "未" Or PillarNames(8) = "卯") _
+        Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And (PillarNames(8) = "戌" Or PillarNames(8) = "寅") _
+        Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And (PillarNames(8) = "丑" Or PillarNames(8) = "辰") Then
             DayNameText = DayNameText & "急脚关、"
         End If
         If PillarNames(2) = "子" And PillarNames(8) = "酉" Or PillarNames(2) = "丑" And PillarNames(8) = "午" Or PillarNames(2) = "寅" And PillarNames(8) = "未" Or PillarNames(2) = "卯" And PillarNames(8) = "申" Or PillarNames(2) = "辰" And PillarNames(8) = "亥" _
@@ -113,65 +113,65 @@ Partial Module BaziChart
         End If
         ' Only months 1–6, 8 and 10 appear, so charts from months 7, 9, 11 and 12 never receive
         ' this gate.
-        If BaseMonth = 1 And (PillarNames(8) = "申" Or PillarNames(8) = "酉") Or BaseMonth = 2 And (PillarNames(8) = "申" Or PillarNames(8) = "酉") Or BaseMonth = 3 And (PillarNames(8) = "子" Or PillarNames(8) = "戌") Or BaseMonth = 4 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or BaseMonth = 5 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or BaseMonth = 6 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or BaseMonth = 8 And PillarNames(8) = "卯" Or BaseMonth = 10 And PillarNames(8) = "卯" Then
+        If LunarBirthMonth = 1 And (PillarNames(8) = "申" Or PillarNames(8) = "酉") Or LunarBirthMonth = 2 And (PillarNames(8) = "申" Or PillarNames(8) = "酉") Or LunarBirthMonth = 3 And (PillarNames(8) = "子" Or PillarNames(8) = "戌") Or LunarBirthMonth = 4 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or LunarBirthMonth = 5 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or LunarBirthMonth = 6 And (PillarNames(8) = "卯" Or PillarNames(8) = "丑") Or LunarBirthMonth = 8 And PillarNames(8) = "卯" Or LunarBirthMonth = 10 And PillarNames(8) = "卯" Then
             DayNameText = DayNameText & "白虎关、"
         End If
         ' Each month maps to exactly one hour branch, and no two months share one.
-        If BaseMonth = 1 And PillarNames(8) = "寅" Or BaseMonth = 2 And PillarNames(8) = "卯" Or BaseMonth = 3 And PillarNames(8) = "申" Or BaseMonth = 4 And PillarNames(8) = "丑" Or BaseMonth = 5 And PillarNames(8) = "戌" Or BaseMonth = 6 And PillarNames(8) = "酉" Or BaseMonth = 7 And PillarNames(8) = "辰" Or BaseMonth = 8 And PillarNames(8) = "巳" Or BaseMonth = 9 And PillarNames(8) = "午" Or BaseMonth = 10 And PillarNames(8) = "未" Or BaseMonth = 11 And PillarNames(8) = "亥" Or BaseMonth = 12 And PillarNames(8) = "子" Then
+        If LunarBirthMonth = 1 And PillarNames(8) = "寅" Or LunarBirthMonth = 2 And PillarNames(8) = "卯" Or LunarBirthMonth = 3 And PillarNames(8) = "申" Or LunarBirthMonth = 4 And PillarNames(8) = "丑" Or LunarBirthMonth = 5 And PillarNames(8) = "戌" Or LunarBirthMonth = 6 And PillarNames(8) = "酉" Or LunarBirthMonth = 7 And PillarNames(8) = "辰" Or LunarBirthMonth = 8 And PillarNames(8) = "巳" Or LunarBirthMonth = 9 And PillarNames(8) = "午" Or LunarBirthMonth = 10 And PillarNames(8) = "未" Or LunarBirthMonth = 11 And PillarNames(8) = "亥" Or LunarBirthMonth = 12 And PillarNames(8) = "子" Then
             DayNameText = DayNameText & "断桥关、"
         End If
-        If BaseMonth = 1 And PillarNames(8) = "午" Or BaseMonth = 2 And PillarNames(8) = "午" Or BaseMonth = 3 And PillarNames(8) = "午" Or BaseMonth = 4 And PillarNames(8) = "酉" Or BaseMonth = 5 And PillarNames(8) = "酉" Or BaseMonth = 6 And PillarNames(8) = "酉" Or BaseMonth = 7 And PillarNames(8) = "子" Or BaseMonth = 8 And PillarNames(8) = "子" Or BaseMonth = 9 And PillarNames(8) = "子" Or BaseMonth = 10 And PillarNames(8) = "卯" Or BaseMonth = 11 And PillarNames(8) = "卯" Or BaseMonth = 12 And PillarNames(8) = "卯" Then
+        If LunarBirthMonth = 1 And PillarNames(8) = "午" Or LunarBirthMonth = 2 And PillarNames(8) = "午" Or LunarBirthMonth = 3 And PillarNames(8) = "午" Or LunarBirthMonth = 4 And PillarNames(8) = "酉" Or LunarBirthMonth = 5 And PillarNames(8) = "酉" Or LunarBirthMonth = 6 And PillarNames(8) = "酉" Or LunarBirthMonth = 7 And PillarNames(8) = "子" Or LunarBirthMonth = 8 And PillarNames(8) = "子" Or LunarBirthMonth = 9 And PillarNames(8) = "子" Or LunarBirthMonth = 10 And PillarNames(8) = "卯" Or LunarBirthMonth = 11 And PillarNames(8) = "卯" Or LunarBirthMonth = 12 And PillarNames(8) = "卯" Then
             DayNameText = DayNameText & "夜啼关、"
         End If
         ' Months six apart share a pair of hours, and each pair is two branches six places apart.
         ' For example, month 1 pairs with 巳 (6) and 亥 (12).
-        If (BaseMonth = 1 Or BaseMonth = 7) And (PillarNames(8) = "巳" Or PillarNames(8) = "亥") Or (BaseMonth = 2 Or BaseMonth = 8) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or (BaseMonth = 3 Or BaseMonth = 9) And (PillarNames(8) = "酉" Or PillarNames(8) = "卯") Or (BaseMonth = 4 Or BaseMonth = 10) And (PillarNames(8) = "寅" Or PillarNames(8) = "申") Or (BaseMonth = 5 Or BaseMonth = 11) And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or (BaseMonth = 6 Or BaseMonth = 12) And (PillarNames(8) = "子" Or PillarNames(8) = "午") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 7) And (PillarNames(8) = "巳" Or PillarNames(8) = "亥") Or (LunarBirthMonth = 2 Or LunarBirthMonth = 8) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or (LunarBirthMonth = 3 Or LunarBirthMonth = 9) And (PillarNames(8) = "酉" Or PillarNames(8) = "卯") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 10) And (PillarNames(8) = "寅" Or PillarNames(8) = "申") Or (LunarBirthMonth = 5 Or LunarBirthMonth = 11) And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or (LunarBirthMonth = 6 Or LunarBirthMonth = 12) And (PillarNames(8) = "子" Or PillarNames(8) = "午") Then
             DayNameText = DayNameText & "四柱关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "巳" Or PillarNames(8) = "丑") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "申") Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And (PillarNames(8) = "未" Or PillarNames(8) = "亥") Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And (PillarNames(8) = "寅" Or PillarNames(8) = "戌") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "巳" Or PillarNames(8) = "丑") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "申") Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And (PillarNames(8) = "未" Or PillarNames(8) = "亥") Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And (PillarNames(8) = "寅" Or PillarNames(8) = "戌") Then
             DayNameText = DayNameText & "四季关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "戌" Or PillarNames(8) = "未") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "丑") Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And PillarNames(8) = "酉" Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And PillarNames(8) = "丑" Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "戌" Or PillarNames(8) = "未") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "丑") Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And PillarNames(8) = "酉" Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And PillarNames(8) = "丑" Then
             DayNameText = DayNameText & "水火关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "申" Or PillarNames(8) = "寅") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And PillarNames(8) = "未" Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And PillarNames(8) = "酉" Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And PillarNames(8) = "丑" Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "申" Or PillarNames(8) = "寅") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And PillarNames(8) = "未" Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And PillarNames(8) = "酉" Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And PillarNames(8) = "丑" Then
             DayNameText = DayNameText & "深水关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "子" Or PillarNames(8) = "酉" Or PillarNames(8) = "寅") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "巳" Or PillarNames(8) = "亥" Or PillarNames(8) = "戌") Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And (PillarNames(8) = "丑" Or PillarNames(8) = "申") Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And (PillarNames(8) = "午" Or PillarNames(8) = "子") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "子" Or PillarNames(8) = "酉" Or PillarNames(8) = "寅") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "巳" Or PillarNames(8) = "亥" Or PillarNames(8) = "戌") Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And (PillarNames(8) = "丑" Or PillarNames(8) = "申") Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And (PillarNames(8) = "午" Or PillarNames(8) = "子") Then
             DayNameText = DayNameText & "无情关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And PillarNames(8) = "辰" Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And PillarNames(8) = "未" Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And PillarNames(8) = "戌" Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And PillarNames(8) = "丑" Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And PillarNames(8) = "辰" Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And PillarNames(8) = "未" Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And PillarNames(8) = "戌" Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And PillarNames(8) = "丑" Then
             DayNameText = DayNameText & "浴盆关、"
         End If
         ' Months within each quarter share the same two hours, so only the quarter decides the
         ' match.
-        If BaseMonth = 1 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or BaseMonth = 2 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or BaseMonth = 3 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or BaseMonth = 4 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or BaseMonth = 5 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or BaseMonth = 6 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or BaseMonth = 7 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or BaseMonth = 8 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or BaseMonth = 9 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or BaseMonth = 10 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Or BaseMonth = 11 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Or BaseMonth = 12 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Then
+        If LunarBirthMonth = 1 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or LunarBirthMonth = 2 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or LunarBirthMonth = 3 And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or LunarBirthMonth = 4 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or LunarBirthMonth = 5 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or LunarBirthMonth = 6 And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or LunarBirthMonth = 7 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or LunarBirthMonth = 8 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or LunarBirthMonth = 9 And (PillarNames(8) = "戌" Or PillarNames(8) = "亥") Or LunarBirthMonth = 10 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Or LunarBirthMonth = 11 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Or LunarBirthMonth = 12 And (PillarNames(8) = "丑" Or PillarNames(8) = "寅") Then
             DayNameText = DayNameText & "血盆关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And (PillarNames(8) = "子" Or PillarNames(8) = "午") Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And (PillarNames(8) = "寅" Or PillarNames(8) = "卯") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "丑" Or PillarNames(8) = "未") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌") Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And (PillarNames(8) = "子" Or PillarNames(8) = "午") Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And (PillarNames(8) = "寅" Or PillarNames(8) = "卯") Then
             DayNameText = DayNameText & "阎王关、"
         End If
-        If (BaseMonth = 1 Or BaseMonth = 2 Or BaseMonth = 3) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌" Or PillarNames(8) = "酉") Or (BaseMonth = 4 Or BaseMonth = 5 Or BaseMonth = 6) And (PillarNames(8) = "子" Or PillarNames(8) = "卯" Or PillarNames(8) = "未") Or (BaseMonth = 7 Or BaseMonth = 8 Or BaseMonth = 9) And (PillarNames(8) = "丑" Or PillarNames(8) = "寅" Or PillarNames(8) = "午") Or (BaseMonth = 10 Or BaseMonth = 11 Or BaseMonth = 12) And (PillarNames(8) = "巳" Or PillarNames(8) = "申" Or PillarNames(8) = "亥") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 2 Or LunarBirthMonth = 3) And (PillarNames(8) = "辰" Or PillarNames(8) = "戌" Or PillarNames(8) = "酉") Or (LunarBirthMonth = 4 Or LunarBirthMonth = 5 Or LunarBirthMonth = 6) And (PillarNames(8) = "子" Or PillarNames(8) = "卯" Or PillarNames(8) = "未") Or (LunarBirthMonth = 7 Or LunarBirthMonth = 8 Or LunarBirthMonth = 9) And (PillarNames(8) = "丑" Or PillarNames(8) = "寅" Or PillarNames(8) = "午") Or (LunarBirthMonth = 10 Or LunarBirthMonth = 11 Or LunarBirthMonth = 12) And (PillarNames(8) = "巳" Or PillarNames(8) = "申" Or PillarNames(8) = "亥") Then
             DayNameText = DayNameText & "将军箭、"
         End If
         ' Only months 1–3 and 7–9 appear, so charts from months 4–6 and 10–12 never receive this
         ' gate.
-        If BaseMonth = 1 And PillarNames(8) = "丑" Or BaseMonth = 2 And PillarNames(8) = "丑" Or BaseMonth = 3 And PillarNames(8) = "丑" Or BaseMonth = 7 And PillarNames(8) = "未" Or BaseMonth = 8 And PillarNames(8) = "未" Or BaseMonth = 9 And PillarNames(8) = "未" Then
+        If LunarBirthMonth = 1 And PillarNames(8) = "丑" Or LunarBirthMonth = 2 And PillarNames(8) = "丑" Or LunarBirthMonth = 3 And PillarNames(8) = "丑" Or LunarBirthMonth = 7 And PillarNames(8) = "未" Or LunarBirthMonth = 8 And PillarNames(8) = "未" Or LunarBirthMonth = 9 And PillarNames(8) = "未" Then
             DayNameText = DayNameText & "三丘关、"
         End If
         ' The month quarters map in order to 酉, 子, 卯 and 午, one hour per quarter.
-        If BaseMonth = 1 And PillarNames(8) = "酉" Or BaseMonth = 2 And PillarNames(8) = "酉" Or BaseMonth = 3 And PillarNames(8) = "酉" Or BaseMonth = 4 And PillarNames(8) = "子" Or BaseMonth = 5 And PillarNames(8) = "子" Or BaseMonth = 6 And PillarNames(8) = "子" Or BaseMonth = 7 And PillarNames(8) = "卯" Or BaseMonth = 8 And PillarNames(8) = "卯" Or BaseMonth = 9 And PillarNames(8) = "卯" Or BaseMonth = 10 And PillarNames(8) = "午" Or BaseMonth = 11 And PillarNames(8) = "午" Or BaseMonth = 12 And PillarNames(8) = "午" Then
+        If LunarBirthMonth = 1 And PillarNames(8) = "酉" Or LunarBirthMonth = 2 And PillarNames(8) = "酉" Or LunarBirthMonth = 3 And PillarNames(8) = "酉" Or LunarBirthMonth = 4 And PillarNames(8) = "子" Or LunarBirthMonth = 5 And PillarNames(8) = "子" Or LunarBirthMonth = 6 And PillarNames(8) = "子" Or LunarBirthMonth = 7 And PillarNames(8) = "卯" Or LunarBirthMonth = 8 And PillarNames(8) = "卯" Or LunarBirthMonth = 9 And PillarNames(8) = "卯" Or LunarBirthMonth = 10 And PillarNames(8) = "午" Or LunarBirthMonth = 11 And PillarNames(8) = "午" Or LunarBirthMonth = 12 And PillarNames(8) = "午" Then
             DayNameText = DayNameText & "坐命关、"
         End If
         ' The hour repeats every six months: months 1 and 7 both give 申, and months 6 and 12 both
         ' give 丑.
-        If BaseMonth = 1 And PillarNames(8) = "申" Or BaseMonth = 2 And PillarNames(8) = "酉" Or BaseMonth = 3 And PillarNames(8) = "戌" Or BaseMonth = 4 And PillarNames(8) = "亥" Or BaseMonth = 5 And PillarNames(8) = "子" Or BaseMonth = 6 And PillarNames(8) = "丑" Or BaseMonth = 7 And PillarNames(8) = "申" Or BaseMonth = 8 And PillarNames(8) = "酉" Or BaseMonth = 9 And PillarNames(8) = "戌" Or BaseMonth = 10 And PillarNames(8) = "亥" Or BaseMonth = 11 And PillarNames(8) = "子" Or BaseMonth = 12 And PillarNames(8) = "丑" Then
+        If LunarBirthMonth = 1 And PillarNames(8) = "申" Or LunarBirthMonth = 2 And PillarNames(8) = "酉" Or LunarBirthMonth = 3 And PillarNames(8) = "戌" Or LunarBirthMonth = 4 And PillarNames(8) = "亥" Or LunarBirthMonth = 5 And PillarNames(8) = "子" Or LunarBirthMonth = 6 And PillarNames(8) = "丑" Or LunarBirthMonth = 7 And PillarNames(8) = "申" Or LunarBirthMonth = 8 And PillarNames(8) = "酉" Or LunarBirthMonth = 9 And PillarNames(8) = "戌" Or LunarBirthMonth = 10 And PillarNames(8) = "亥" Or LunarBirthMonth = 11 And PillarNames(8) = "子" Or LunarBirthMonth = 12 And PillarNames(8) = "丑" Then
             DayNameText = DayNameText & "金锁关、"
         End If
         ' Months are grouped by their remainder when divided by 3 (1, 4, 7, 10 / 2, 5, 8, 11 / 3,
         ' 6, 9, 12). Each group takes four hour branches, so for any month from 1 to 12, four of
         ' the twelve hours match.
-        If (BaseMonth = 1 Or BaseMonth = 4 Or BaseMonth = 7 Or BaseMonth = 10) And (PillarNames(8) = "丑" Or PillarNames(8) = "辰" Or PillarNames(8) = "未" Or PillarNames(8) = "戌") Or (BaseMonth = 2 Or BaseMonth = 5 Or BaseMonth = 8 Or BaseMonth = 11) And (PillarNames(8) = "巳" Or PillarNames(8) = "寅" Or PillarNames(8) = "亥" Or PillarNames(8) = "申") Or (BaseMonth = 3 Or BaseMonth = 6 Or BaseMonth = 9 Or BaseMonth = 12) And (PillarNames(8) = "子" Or PillarNames(8) = "午" Or PillarNames(8) = "卯" Or PillarNames(8) = "酉") Then
+        If (LunarBirthMonth = 1 Or LunarBirthMonth = 4 Or LunarBirthMonth = 7 Or LunarBirthMonth = 10) And (PillarNames(8) = "丑" Or PillarNames(8) = "辰" Or PillarNames(8) = "未" Or PillarNames(8) = "戌") Or (LunarBirthMonth = 2 Or LunarBirthMonth = 5 Or LunarBirthMonth = 8 Or LunarBirthMonth = 11) And (PillarNames(8) = "巳" Or PillarNames(8) = "寅" Or PillarNames(8) = "亥" Or PillarNames(8) = "申") Or (LunarBirthMonth = 3 Or LunarBirthMonth = 6 Or LunarBirthMonth = 9 Or LunarBirthMonth = 12) And (PillarNames(8) = "子" Or PillarNames(8) = "午" Or PillarNames(8) = "卯" Or PillarNames(8) = "酉") Then
             DayNameText = DayNameText & "百日关、"
         End If
     End Sub

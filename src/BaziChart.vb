@@ -200,9 +200,9 @@ Partial Module BaziChart
     ''' </summary>
     Public TrueSolarHour As Short
     Public TrueSolarMinute As Short
-    Public BaseYear2 As Short
-    Public BaseMonth As Short
-    Public BaseDay As Short
+    Public LunarBirthYear As Short
+    Public LunarBirthMonth As Short
+    Public LunarBirthDay As Short
     Public LabelWidth As Short
     Public LabelHeight As Short
     Public IconSize As Short

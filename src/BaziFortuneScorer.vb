@@ -24,7 +24,7 @@ Module BaziFortuneScorer
         Dim startAge, age As Short
         ' The start moves one year later when the current month and day fall before the base month
         ' and day.
-        If BaziChart.CurrentMonth < BaziChart.BaseMonth Or (BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay) Then
+        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.BirthYear + 1
         Else
             startAge = BaziChart.BirthYear

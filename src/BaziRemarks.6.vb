@@ -15,11 +15,11 @@ Partial Module BaziRemarks
             End If
             ' Adding 12 keeps the value non-negative before Mod. For example, with A=3 and month
             ' 5: (3-5+1+12) Mod 12 = 11.
-            array(2) = CShort(((array(1) - BaziChart.BaseMonth) + 1 + 12) Mod 12)   '生日月支的排盘顺序数  (A-生月+1+12)Mod 12)=B
+            array(2) = CShort(((array(1) - BaziChart.LunarBirthMonth) + 1 + 12) Mod 12)   '生日月支的排盘顺序数  (A-生月+1+12)Mod 12)=B
             If array(2) = 0 Then
                 array(2) = 12
             End If
-            array(3) = CShort(((array(2) + BaziChart.BaseDay) - 1) Mod 12)    '生辰时支的排盘顺序数   (B+生时-1)Mod 12)=C
+            array(3) = CShort(((array(2) + BaziChart.LunarBirthDay) - 1) Mod 12)    '生辰时支的排盘顺序数   (B+生时-1)Mod 12)=C
             If array(3) = 0 Then
                 array(3) = 12
             End If
@@ -34,11 +34,11 @@ Partial Module BaziRemarks
             If array(1) = 0 Then
                 array(1) = 12
             End If
-            array(2) = CShort(((array(1) + BaziChart.BaseMonth) - 1) Mod 12)   '生日月支的排盘顺序数   ((A+生月-1)Mod 12)=B
+            array(2) = CShort(((array(1) + BaziChart.LunarBirthMonth) - 1) Mod 12)   '生日月支的排盘顺序数   ((A+生月-1)Mod 12)=B
             If array(2) = 0 Then
                 array(2) = 12
             End If
-            array(3) = CShort(((array(2) - BaziChart.BaseDay) + 1 + 60) Mod 12)   '生辰时支的排盘顺序数   ((B-生时+1+60)Mod 12)=C
+            array(3) = CShort(((array(2) - BaziChart.LunarBirthDay) + 1 + 60) Mod 12)   '生辰时支的排盘顺序数   ((B-生时+1+60)Mod 12)=C
             If array(3) = 0 Then
                 array(3) = 12
             End If

@@ -63,34 +63,34 @@ Module FengShuiInfo
         LiteraryStarText = "文昌位在"
         ' Only the last digit of the year counts, e.g. 1984 gives "4" and 东南. Digits 6 and 8 share
         ' 西南, and 7 and 9 share 西方.
-        If Right(CStr(BaziChart.BaseYear2), 1) = "4" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "4" Then
             LiteraryStarText = LiteraryStarText & "东南"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "5" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "5" Then
             LiteraryStarText = LiteraryStarText & "南方"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "6" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "6" Then
             LiteraryStarText = LiteraryStarText & "西南"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "8" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "8" Then
             LiteraryStarText = LiteraryStarText & "西南"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "7" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "7" Then
             LiteraryStarText = LiteraryStarText & "西方"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "9" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "9" Then
             LiteraryStarText = LiteraryStarText & "西方"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "0" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "0" Then
             LiteraryStarText = LiteraryStarText & "西北"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "1" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "1" Then
             LiteraryStarText = LiteraryStarText & "北方"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "2" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "2" Then
             LiteraryStarText = LiteraryStarText & "东北"
         End If
-        If Right(CStr(BaziChart.BaseYear2), 1) = "3" Then
+        If Right(CStr(BaziChart.LunarBirthYear), 1) = "3" Then
             LiteraryStarText = LiteraryStarText & "东方"
         End If
     End Sub
@@ -188,7 +188,7 @@ Module FengShuiInfo
         ' on old text.
         YearlyGuaText = ""
         ' Reads the birth year from AlmanacNotes.BaseYear, while the 文昌 direction uses
-        ' BaziChart.BaseYear2.
+        ' BaziChart.LunarBirthYear.
         Dim guaNumber As Short = GetGuaNumber(BaziChart.Gender2, AlmanacNotes.BaseYear)
         If guaNumber = 1 Then
             YearlyGuaText = YearlyGuaText & "游年卦：北方伏位，东北五鬼，东方天医，东南生气，" & vbCrLf &

@@ -16,7 +16,7 @@ Dim loop1 As Short
 Dim A3 As Short
 ' And binds tighter than Or, so this reads "earlier month, or same month and earlier day". When
 ' the current month and day fall before the base month and day, A3 is one more than BirthYear.
-If BaziChart.CurrentMonth < BaziChart.BaseMonth Or BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay Then
+If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay Then
 A3 = BaziChart.BirthYear + 1
 Else
 A3 = BaziChart.BirthYear

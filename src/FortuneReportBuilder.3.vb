@@ -26,9 +26,9 @@ Partial Module FortuneReportBuilder
         IsInitialized = False
         Dim 推算流年始点 As Short
         ' This is the offset where luck periods begin. When CurrentMonth and CurrentDay fall
-        ' before BaseMonth and BaseDay, it moves one offset later. The loop at 45 writes index 79
+        ' before LunarBirthMonth and LunarBirthDay, it moves one offset later. The loop at 45 writes index 79
         ' plus this value into arrays that end at 100, so it must not exceed 21.
-        If BaziChart.CurrentMonth < BaziChart.BaseMonth Or (BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay) Then
+        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
             推算流年始点 = BaziChart.BirthYear + 1
         Else
             推算流年始点 = BaziChart.BirthYear

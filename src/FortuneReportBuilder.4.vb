@@ -23,10 +23,10 @@ Partial Module FortuneReportBuilder
         Dim yearBranchGods As String() = New String(100) {}
         Dim startAge As Short
         ' startAge is the age after which LuckPillars(0) takes over. It is BirthYear, plus one
-        ' when the current month and day fall before BaseMonth and BaseDay. Example: BirthYear 3
-        ' with CurrentMonth 2 and BaseMonth 5 gives 4. BirthYear 3 with CurrentMonth equal to
-        ' BaseMonth, CurrentDay 20 and BaseDay 10 stays 3.
-        If BaziChart.CurrentMonth < BaziChart.BaseMonth Or (BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay) Then
+        ' when the current month and day fall before LunarBirthMonth and LunarBirthDay. Example: BirthYear 3
+        ' with CurrentMonth 2 and LunarBirthMonth 5 gives 4. BirthYear 3 with CurrentMonth equal to
+        ' LunarBirthMonth, CurrentDay 20 and LunarBirthDay 10 stays 3.
+        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.BirthYear + 1S
         Else
             startAge = BaziChart.BirthYear

@@ -27,10 +27,10 @@ Partial Module FortuneReportBuilder
         Dim index As Int16
         Dim branchIndex As Int16
         Dim stemIndex As Int16
-        ' startAge is BirthYear, plus one when CurrentMonth and CurrentDay fall before BaseMonth
-        ' and BaseDay. Example: with BaseMonth 5 and BaseDay 10, a current date of month 5 day 9
+        ' startAge is BirthYear, plus one when CurrentMonth and CurrentDay fall before LunarBirthMonth
+        ' and LunarBirthDay. Example: with LunarBirthMonth 5 and LunarBirthDay 10, a current date of month 5 day 9
         ' adds one; month 5 day 10 does not.
-        If BaziChart.CurrentMonth < BaziChart.BaseMonth Or (BaziChart.CurrentMonth = BaziChart.BaseMonth And BaziChart.CurrentDay < BaziChart.BaseDay) Then
+        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.BirthYear + 1
         Else
             startAge = BaziChart.BirthYear

@@ -23,8 +23,8 @@ Module HexagramChart
         "地天泰", "地泽临", "地火明夷", "地雷复", "地风升", "地水师", "地山谦", "坤为地"}
 
     Public Sub ComputeYearHexagram()
-        BranchSum = BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) + BaziChart.BaseMonth + BaziChart.BaseDay
-        StemSum = BaziChart.GetStemIndex(BaziChart.PillarNames(1)) + BaziChart.BaseMonth + BaziChart.BaseDay
+        BranchSum = BaziChart.GetBranchIndex(BaziChart.PillarNames(2)) + BaziChart.LunarBirthMonth + BaziChart.LunarBirthDay
+        StemSum = BaziChart.GetStemIndex(BaziChart.PillarNames(1)) + BaziChart.LunarBirthMonth + BaziChart.LunarBirthDay
         HourNumber = BaziChart.GetBranchIndex(BaziChart.PillarNames(8))
     End Sub
 

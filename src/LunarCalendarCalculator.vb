@@ -301,7 +301,7 @@ Module LunarCalendarCalculator
             ' Worked example for a birth after the February jieqi in 2000: 2000 - 1882 + 19 = 137,
             ' and 137 Mod 60 = 17.
             cycleIndex = birthYear - 1882 + 19
-            BaziChart.BaseYear2 = birthYear
+            BaziChart.LunarBirthYear = birthYear
             afterYearStart = 1
         End If
 
@@ -310,7 +310,7 @@ Module LunarCalendarCalculator
         (birthMonth = 2 And birthDay = jieqiDays(1) And birthHour < jieqiHours(1)) Or _
         (birthMonth = 2 And birthDay = jieqiDays(1) And birthHour = jieqiHours(1) And birthMinute < jieqiMinutes(1)) Then
             cycleIndex = birthYear - 1882 + 19 - 1
-            BaziChart.BaseYear2 = birthYear - 1
+            BaziChart.LunarBirthYear = birthYear - 1
             beforeYearStart = 1
         End If
 
@@ -370,73 +370,73 @@ Module LunarCalendarCalculator
         ' The lunar day counts on from the lunar day on which this month's jieqi falls. For
         ' example, a jieqi on solar day 5 that is lunar day 14, with a birth on the 20th, gives 14
         ' + 15 = 29.
-        BaziChart.BaseDay = jieqiLunarDay + dayOffset
+        BaziChart.LunarBirthDay = jieqiLunarDay + dayOffset
         ' An hour of 23 already counts toward the next day, unless the chart is marked as a leap
         ' month.
         If birthHour = 23 And Not BaziChart.IsLeapMonth Then
-            BaziChart.BaseDay = BaziChart.BaseDay + 1
+            BaziChart.LunarBirthDay = BaziChart.LunarBirthDay + 1
         End If
 
         ' A day at or below zero belongs to the previous lunar month. Its length comes from LdaysA
         ' when that value is non-zero, and otherwise from the previous row's Ldays. monthAdjusted
         ' then stops the forward checks below.
-        If BaziChart.BaseDay <= 0 And leapMonthDays <> 0 And leapFlags(0) <> "True" And leapFlags(0) <> "Yes" And leapFlags(0) <> "On" Then
-            BaziChart.BaseMonth = lunarMonth - 1
-            BaziChart.BaseDay = leapMonthDays + BaziChart.BaseDay
+        If BaziChart.LunarBirthDay <= 0 And leapMonthDays <> 0 And leapFlags(0) <> "True" And leapFlags(0) <> "Yes" And leapFlags(0) <> "On" Then
+            BaziChart.LunarBirthMonth = lunarMonth - 1
+            BaziChart.LunarBirthDay = leapMonthDays + BaziChart.LunarBirthDay
             monthAdjusted = 1
         End If
 
-        If BaziChart.BaseDay <= 0 And leapMonthDays <> 0 And (leapFlags(0) = "True" Or leapFlags(0) = "Yes" Or leapFlags(0) = "On") Then
-            BaziChart.BaseMonth = lunarMonth - 1
-            BaziChart.BaseDay = leapMonthDays + BaziChart.BaseDay
+        If BaziChart.LunarBirthDay <= 0 And leapMonthDays <> 0 And (leapFlags(0) = "True" Or leapFlags(0) = "Yes" Or leapFlags(0) = "On") Then
+            BaziChart.LunarBirthMonth = lunarMonth - 1
+            BaziChart.LunarBirthDay = leapMonthDays + BaziChart.LunarBirthDay
             monthAdjusted = 1
         End If
 
-        If BaziChart.BaseDay <= 0 And leapMonthDays = 0 And leapFlags(0) <> "True" And leapFlags(0) <> "Yes" And leapFlags(0) <> "On" Then
-            BaziChart.BaseMonth = lunarMonth - 1
-            BaziChart.BaseDay = previousMonthDays + BaziChart.BaseDay
+        If BaziChart.LunarBirthDay <= 0 And leapMonthDays = 0 And leapFlags(0) <> "True" And leapFlags(0) <> "Yes" And leapFlags(0) <> "On" Then
+            BaziChart.LunarBirthMonth = lunarMonth - 1
+            BaziChart.LunarBirthDay = previousMonthDays + BaziChart.LunarBirthDay
             monthAdjusted = 1
         End If
 
-        If BaziChart.BaseDay <= 0 And leapMonthDays = 0 And (leapFlags(0) = "True" Or leapFlags(0) = "Yes" Or leapFlags(0) = "On") Then
-            BaziChart.BaseMonth = lunarMonth - 1
-            BaziChart.BaseDay = previousMonthDays + BaziChart.BaseDay
+        If BaziChart.LunarBirthDay <= 0 And leapMonthDays = 0 And (leapFlags(0) = "True" Or leapFlags(0) = "Yes" Or leapFlags(0) = "On") Then
+            BaziChart.LunarBirthMonth = lunarMonth - 1
+            BaziChart.LunarBirthDay = previousMonthDays + BaziChart.LunarBirthDay
             monthAdjusted = 1
         End If
-        If BaziChart.BaseMonth = 0 Then
-            BaziChart.BaseMonth = 12
+        If BaziChart.LunarBirthMonth = 0 Then
+            BaziChart.LunarBirthMonth = 12
         End If
 
         ' These forward checks run only when no backward adjustment happened. A birth-month row
         ' flagged leap marks the result as a leap month ("是").
-        If BaziChart.BaseDay > 0 And BaziChart.BaseDay <= lunarMonthDays And monthAdjusted = 0 And leapFlags(1) <> "True" And leapFlags(1) <> "Yes" And leapFlags(1) <> "On" Then
-            BaziChart.BaseMonth = lunarMonth
+        If BaziChart.LunarBirthDay > 0 And BaziChart.LunarBirthDay <= lunarMonthDays And monthAdjusted = 0 And leapFlags(1) <> "True" And leapFlags(1) <> "Yes" And leapFlags(1) <> "On" Then
+            BaziChart.LunarBirthMonth = lunarMonth
         End If
-        If BaziChart.BaseDay > 0 And BaziChart.BaseDay <= lunarMonthDays And monthAdjusted = 0 And (leapFlags(1) = "True" Or leapFlags(1) = "Yes" Or leapFlags(1) = "On") Then
-            BaziChart.BaseMonth = lunarMonth
+        If BaziChart.LunarBirthDay > 0 And BaziChart.LunarBirthDay <= lunarMonthDays And monthAdjusted = 0 And (leapFlags(1) = "True" Or leapFlags(1) = "Yes" Or leapFlags(1) = "On") Then
+            BaziChart.LunarBirthMonth = lunarMonth
             BaziChart.LeapMonthText = "是"
         End If
         ' A day past this lunar month's length spills into the next lunar month. If the next row
         ' is flagged leap, the month number stays the same, because the following month repeats it
         ' as the leap month.
-        If BaziChart.BaseDay > 0 And BaziChart.BaseDay > lunarMonthDays And monthAdjusted = 0 And leapFlags(2) <> "True" And leapFlags(2) <> "Yes" And leapFlags(2) <> "On" Then
-            BaziChart.BaseMonth = lunarMonth + 1
-            BaziChart.BaseDay = BaziChart.BaseDay - lunarMonthDays
+        If BaziChart.LunarBirthDay > 0 And BaziChart.LunarBirthDay > lunarMonthDays And monthAdjusted = 0 And leapFlags(2) <> "True" And leapFlags(2) <> "Yes" And leapFlags(2) <> "On" Then
+            BaziChart.LunarBirthMonth = lunarMonth + 1
+            BaziChart.LunarBirthDay = BaziChart.LunarBirthDay - lunarMonthDays
         End If
-        If BaziChart.BaseDay > 0 And BaziChart.BaseDay > lunarMonthDays And monthAdjusted = 0 And (leapFlags(2) = "True" Or leapFlags(2) = "Yes" Or leapFlags(2) = "On") Then
-            BaziChart.BaseMonth = lunarMonth
-            BaziChart.BaseDay = BaziChart.BaseDay - lunarMonthDays
+        If BaziChart.LunarBirthDay > 0 And BaziChart.LunarBirthDay > lunarMonthDays And monthAdjusted = 0 And (leapFlags(2) = "True" Or leapFlags(2) = "Yes" Or leapFlags(2) = "On") Then
+            BaziChart.LunarBirthMonth = lunarMonth
+            BaziChart.LunarBirthDay = BaziChart.LunarBirthDay - lunarMonthDays
             BaziChart.LeapMonthText = "是"
         End If
 
-        If BaziChart.BaseMonth > 12 Then
-            BaziChart.BaseMonth = BaziChart.BaseMonth - 12
+        If BaziChart.LunarBirthMonth > 12 Then
+            BaziChart.LunarBirthMonth = BaziChart.LunarBirthMonth - 12
         End If
 
         ' After the February jieqi the solar year has already changed. If the lunar date is still
         ' in month 12, though, the lunar year is the previous one.
-        If afterYearStart = 1 And BaziChart.BaseMonth = 12 And birthMonth = 2 Then
-            BaziChart.BaseYear2 = birthYear - 1
+        If afterYearStart = 1 And BaziChart.LunarBirthMonth = 12 And birthMonth = 2 Then
+            BaziChart.LunarBirthYear = birthYear - 1
         End If
 
 
@@ -487,8 +487,8 @@ Module LunarCalendarCalculator
             BaziChart.IconPadding = jieqiMinutes(0)
         End If
         '---end 判断顺排逆排
-        If beforeYearStart = 1 And BaziChart.BaseMonth = 1 Then
-            BaziChart.BaseYear2 = BaziChart.BaseYear2 + 1
+        If beforeYearStart = 1 And BaziChart.LunarBirthMonth = 1 Then
+            BaziChart.LunarBirthYear = BaziChart.LunarBirthYear + 1
         End If
     End Sub
 
@@ -677,7 +677,7 @@ Module LunarCalendarCalculator
 
     ''' <summary>
     ''' Sums the year, month, day and hour weights into a number of tenths and looks up the matching
-    ''' Chenggu text. Pillars 1, 2 and 8, BaseMonth and BaseDay must already be set.
+    ''' Chenggu text. Pillars 1, 2 and 8, LunarBirthMonth and LunarBirthDay must already be set.
     ''' </summary>
     Sub CalculateBoneWeightFortune()
 
@@ -689,8 +689,8 @@ Module LunarCalendarCalculator
         Dim totalWeight As Single
         Dim weightCode As Short
         yearWeight = BaziChart.JiaziWeights(BaziChart.GetCycleIndex(BaziChart.PillarNames(1) & BaziChart.PillarNames(2)))
-        monthWeight = BaziChart.MonthWeights(BaziChart.BaseMonth)
-        dayWeight = BaziChart.DayWeights(BaziChart.BaseDay)
+        monthWeight = BaziChart.MonthWeights(BaziChart.LunarBirthMonth)
+        dayWeight = BaziChart.DayWeights(BaziChart.LunarBirthDay)
         hourWeight = BaziChart.HourWeights(BaziChart.GetBranchIndex(BaziChart.PillarNames(8)))
 
         totalWeight = yearWeight + monthWeight + dayWeight + hourWeight

@@ -126,8 +126,8 @@ Partial Module MarriageFortune
         If BaziChart.PillarNames(2) = "亥" Then Report3 += "猴的。"
         Report3 += vbCrLf & "　　您的配偶所在的方向(以您原籍住址为中心点)："
         ' The result is 0 to 11, and index and index + 6 always print the same pair of opposite
-        ' directions. For example, 午 gives 5, and with BaseDay 3 the sum 8 gives 东北方对西南方.
-        index = (GetBranchNumber(BaziChart.PillarNames(4)) + BaziChart.BaseDay) Mod 12
+        ' directions. For example, 午 gives 5, and with LunarBirthDay 3 the sum 8 gives 东北方对西南方.
+        index = (GetBranchNumber(BaziChart.PillarNames(4)) + BaziChart.LunarBirthDay) Mod 12
         If index = 0 Or index = 6 Then Report3 += "北方对南方。"
         If index = 1 Or index = 2 Or index = 7 Or index = 8 Then Report3 += "东北方对西南方。"
         If index = 3 Or index = 9 Then Report3 += "东方对西方。"

@@ -141,30 +141,30 @@ Partial Friend Class frmMain
             BaziChart.CurrentDay = 0
             BaziChart.CurrentMonth = 0
             ' This works out the date in each change year when the luck cycle changes. It adds the
-            ' day offset to BaseDay, treating every month as 30 days. Day 30 Mod 30 gives 0, so
+            ' day offset to LunarBirthDay, treating every month as 30 days. Day 30 Mod 30 gives 0, so
             ' that case maps back to 30 to keep the day in 1..30 for ChineseDayNames. Example:
-            ' BirthDay 15 and BaseDay 20 give 35, so the day is 5 and one month carries. BirthDay
-            ' 10 and BaseDay 20 give exactly 30, so the day is 30 with no carry.
-            BaziChart.CurrentDay = CShort((BaziChart.BirthDay + BaziChart.BaseDay) Mod 30)
+            ' BirthDay 15 and LunarBirthDay 20 give 35, so the day is 5 and one month carries. BirthDay
+            ' 10 and LunarBirthDay 20 give exactly 30, so the day is 30 with no carry.
+            BaziChart.CurrentDay = CShort((BaziChart.BirthDay + BaziChart.LunarBirthDay) Mod 30)
             If BaziChart.CurrentDay = 0 Then BaziChart.CurrentDay = 30
-            If BaziChart.BirthDay + BaziChart.BaseDay > 30 Then BaziChart.CurrentMonth = 1
-            ' The month is the carry plus BirthMonth plus BaseMonth, wrapped into 1..12 so it can
-            ' index ChineseMonthNames. Example: carry 1, BirthMonth 8 and BaseMonth 6 give 15 Mod
+            If BaziChart.BirthDay + BaziChart.LunarBirthDay > 30 Then BaziChart.CurrentMonth = 1
+            ' The month is the carry plus BirthMonth plus LunarBirthMonth, wrapped into 1..12 so it can
+            ' index ChineseMonthNames. Example: carry 1, BirthMonth 8 and LunarBirthMonth 6 give 15 Mod
             ' 12 = 3.
-            BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.BirthMonth + BaziChart.BaseMonth) Mod 12)
+            BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.BirthMonth + BaziChart.LunarBirthMonth) Mod 12)
             If BaziChart.CurrentMonth = 0 Then BaziChart.CurrentMonth = 12
             ' Gender receives the first luck age printed under the luck pillars. It is BirthYear,
-            ' plus one when BirthMonth + BaseMonth passes 12. Example: BirthYear 3, BirthMonth 8
-            ' and BaseMonth 6 give 14 > 12, so Gender is 4 and the ages shown are 4, 14, 24 and so
-            ' on. This test uses BirthMonth + BaseMonth only, without the day carry.
-            If BaziChart.BirthMonth + BaziChart.BaseMonth > 12 Then BaziChart.Gender = CShort(BaziChart.BirthYear + 1) Else BaziChart.Gender = BaziChart.BirthYear
+            ' plus one when BirthMonth + LunarBirthMonth passes 12. Example: BirthYear 3, BirthMonth 8
+            ' and LunarBirthMonth 6 give 14 > 12, so Gender is 4 and the ages shown are 4, 14, 24 and so
+            ' on. This test uses BirthMonth + LunarBirthMonth only, without the day carry.
+            If BaziChart.BirthMonth + BaziChart.LunarBirthMonth > 12 Then BaziChart.Gender = CShort(BaziChart.BirthYear + 1) Else BaziChart.Gender = BaziChart.BirthYear
             AlmanacNotes.UpdateChosenDay()
             StarRules.PrepareStars()
             StarRules.ApplyYearStars()
             StarRules.ApplyMonthStars()
             StarRules.ApplyDayStars()
             BaziChart.BuildYearlyNotes()
-            BaziChart.FillLuckPillars(BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.BaseYear2, BaziChart.PillarNames(7), BaziChart.PillarNames(8))
+            BaziChart.FillLuckPillars(BaziChart.GetGenderCode(BaziChart.Gender2), BaziChart.LunarBirthYear, BaziChart.PillarNames(7), BaziChart.PillarNames(8))
 
             ' ResetState comes before the scoring calls that follow, and InitializeTables sits
             ' between them. The scores these calls produce (StemRowScores, BranchRowScores) are
@@ -223,15 +223,15 @@ Partial Friend Class frmMain
 
             ' PengZuText is assigned rather than appended here, so it starts with the same header
             ' as the main report.
-            BaziChart.PengZuText = _headerText & "　　　　　" & BaziChart.ToChineseYearDigits(BaziChart.BaseYear2) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.BaseMonth)
+            BaziChart.PengZuText = _headerText & "　　　　　" & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
             ' Months above 10 get one fewer full-width space. The day column stays aligned only if
             ' the names for 11 and 12 take one character more than the others.
-            If BaziChart.BaseMonth <= 10 Then
+            If BaziChart.LunarBirthMonth <= 10 Then
                 BaziChart.PengZuText = BaziChart.PengZuText & "月　　　　　"
             Else
                 BaziChart.PengZuText = BaziChart.PengZuText & "月　　　　"
             End If
-            BaziChart.PengZuText = BaziChart.PengZuText & BaziChart.ChineseDayNames(BaziChart.BaseDay) & "日　　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
+            BaziChart.PengZuText = BaziChart.PengZuText & BaziChart.ChineseDayNames(BaziChart.LunarBirthDay) & "日　　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　　　　" & LifeStageCalculator.ColumnLabels(0) & "　　　　　　" & LifeStageCalculator.ColumnLabels(1) & "　　　　　　日　　　　　　" & LifeStageCalculator.ColumnLabels(2) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "八字：　　　" & BaziChart.PillarNames(1) & BaziChart.PillarNames(2) & "　　　　　" & BaziChart.PillarNames(3) & BaziChart.PillarNames(4) & "　　　　　" & BaziChart.PillarNames(5) & BaziChart.PillarNames(6) & "　　　　　" & BaziChart.PillarNames(7) & BaziChart.PillarNames(8) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　　　　" &
@@ -280,13 +280,13 @@ Partial Friend Class frmMain
             ' of the method and the report opens with the star summary, without the header.
             If BaziChart.UseAltRule115 Then
                 BaziChart.FirstLineText = ""
-                BaziChart.FirstLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.BaseYear2) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.BaseMonth)
-                If BaziChart.BaseMonth <= 10 Then
+                BaziChart.FirstLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
+                If BaziChart.LunarBirthMonth <= 10 Then
                     BaziChart.FirstLineText = BaziChart.FirstLineText & "月　　　　"
                 Else
                     BaziChart.FirstLineText = BaziChart.FirstLineText & "月　　　"
                 End If
-                BaziChart.FirstLineText = BaziChart.FirstLineText & BaziChart.ChineseDayNames(BaziChart.BaseDay) & "日　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
+                BaziChart.FirstLineText = BaziChart.FirstLineText & BaziChart.ChineseDayNames(BaziChart.LunarBirthDay) & "日　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　　" & LifeStageCalculator.ColumnLabels(0) & "　　　　　" & LifeStageCalculator.ColumnLabels(1) & "　　　　　日　　　　　" & LifeStageCalculator.ColumnLabels(2) & vbCrLf
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "八字：　　　" & BaziChart.PillarNames(1) & "　　　　　" & BaziChart.PillarNames(3) & "　　　　　" & BaziChart.PillarNames(5) & "　　　　　" & BaziChart.PillarNames(7) & vbCrLf &
                     "　　　　　　" & BaziChart.PillarNames(2) & "　　　　　" & BaziChart.PillarNames(4) & "　　　　　" & BaziChart.PillarNames(6) & "　　　　　" & BaziChart.PillarNames(8) & "　　[" & StarRules.GetXunKong(BaziChart.PillarNames(5) & BaziChart.PillarNames(6)) & "空]" & vbCrLf
@@ -393,14 +393,14 @@ Partial Friend Class frmMain
                 ' This layout runs right to left: hour, day, month, then year. Every row below
                 ' reverses its index order to match. Month padding follows the same 10/11 split as
                 ' the other layouts, with narrower gaps.
-                BaziChart.SecondLineText = "　　　　　　" & BaziChart.PillarNames(8) & "时　　　" & BaziChart.ChineseDayNames(BaziChart.BaseDay) & "日　　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.BaseMonth)
-                If BaziChart.BaseMonth <= 10 Then
+                BaziChart.SecondLineText = "　　　　　　" & BaziChart.PillarNames(8) & "时　　　" & BaziChart.ChineseDayNames(BaziChart.LunarBirthDay) & "日　　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
+                If BaziChart.LunarBirthMonth <= 10 Then
                     BaziChart.SecondLineText = BaziChart.SecondLineText & "月　　"
                 Else
                     BaziChart.SecondLineText = BaziChart.SecondLineText & "月　"
                 End If
 
-                BaziChart.SecondLineText = BaziChart.SecondLineText & BaziChart.ToChineseYearDigits(BaziChart.BaseYear2) & "年" & vbCrLf & vbCrLf
+                BaziChart.SecondLineText = BaziChart.SecondLineText & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年" & vbCrLf & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　　" & LifeStageCalculator.ColumnLabels(2) & "　　　　　日　　　　　" & LifeStageCalculator.ColumnLabels(1) & "　　　　　" & LifeStageCalculator.ColumnLabels(0) & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "八字：　　　" & BaziChart.PillarNames(7) & "　　　　　" & BaziChart.PillarNames(5) & "　　　　　" & BaziChart.PillarNames(3) & "　　　　　" & BaziChart.PillarNames(1) & vbCrLf &
                     "　　　　　　" & BaziChart.PillarNames(8) & "　　　　　" & BaziChart.PillarNames(6) & "　　　　　" & BaziChart.PillarNames(4) & "　　　　　" & BaziChart.PillarNames(2) & "　　[" & StarRules.GetXunKong(BaziChart.PillarNames(5) & BaziChart.PillarNames(6)) & "空]" & vbCrLf
@@ -486,13 +486,13 @@ Partial Friend Class frmMain
             End If
             If BaziChart.UseAltRule117 Then
                 BaziChart.ThirdLineText = ""
-                BaziChart.ThirdLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.BaseYear2) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.BaseMonth)
-                If BaziChart.BaseMonth <= 10 Then
+                BaziChart.ThirdLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
+                If BaziChart.LunarBirthMonth <= 10 Then
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & "月　　　　"
                 Else
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & "月　　　"
                 End If
-                BaziChart.ThirdLineText = BaziChart.ThirdLineText & BaziChart.ChineseDayNames(BaziChart.BaseDay) & "日　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
+                BaziChart.ThirdLineText = BaziChart.ThirdLineText & BaziChart.ChineseDayNames(BaziChart.LunarBirthDay) & "日　　　" & BaziChart.PillarNames(8) & "时" & vbCrLf & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　　" & LifeStageCalculator.ColumnLabels(0) & "　　　　　" & LifeStageCalculator.ColumnLabels(1) & "　　　　　日　　　　　" & LifeStageCalculator.ColumnLabels(2) & vbCrLf
                 ' Stems and branches print as joined pairs on one row here, and the luck pillars
                 ' below print whole instead of split into two rows.

@@ -36,20 +36,20 @@ Partial Friend Class frmMain
 
             '判断是不是阴立春
             If BaziChart.CalendarTypeText = "阴" And Not BaziChart.TrueSolarHour = 23 Then
-                GetComboBox6().Text = BaziChart.BaseYear2
-                GetComboBox5().Text = BaziChart.BaseMonth
-                GetComboBox4().Text = BaziChart.BaseDay
+                GetComboBox6().Text = BaziChart.LunarBirthYear
+                GetComboBox5().Text = BaziChart.LunarBirthMonth
+                GetComboBox4().Text = BaziChart.LunarBirthDay
             End If
 
-            If BaziChart.CalendarTypeText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.BaseDay >= 2 And BaziChart.BaseDay <= 30 Then
-                GetComboBox6().Text = BaziChart.BaseYear2
-                GetComboBox5().Text = BaziChart.BaseMonth
+            If BaziChart.CalendarTypeText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.LunarBirthDay >= 2 And BaziChart.LunarBirthDay <= 30 Then
+                GetComboBox6().Text = BaziChart.LunarBirthYear
+                GetComboBox5().Text = BaziChart.LunarBirthMonth
                 If BaziChart.IsLeapMonth Then
-                    GetComboBox4().Text = BaziChart.BaseDay
+                    GetComboBox4().Text = BaziChart.LunarBirthDay
                 Else
-                    ' With the "阴" marker, TrueSolarHour 23 and BaseDay from 2 to 30, a non-leap
-                    ' month shows the previous day, so 15 becomes 14; leap months keep BaseDay.
-                    GetComboBox4().Text = BaziChart.BaseDay - 1
+                    ' With the "阴" marker, TrueSolarHour 23 and LunarBirthDay from 2 to 30, a non-leap
+                    ' month shows the previous day, so 15 becomes 14; leap months keep LunarBirthDay.
+                    GetComboBox4().Text = BaziChart.LunarBirthDay - 1
                 End If
             End If
 

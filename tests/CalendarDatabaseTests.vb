@@ -26,19 +26,19 @@ Public Class CalendarDatabaseTests
         BaziChart.LeapMonthText = "否"
         LunarCalendarCalculator.BuildSolarTermInfo(2000, 2, 4, 20, 39)
         Assert.AreEqual("己卯丁丑", String.Join("", BaziChart.PillarNames, 1, 4))
-        Assert.AreEqual(12, BaziChart.BaseMonth)
-        Assert.AreEqual(29, BaziChart.BaseDay)
+        Assert.AreEqual(12, BaziChart.LunarBirthMonth)
+        Assert.AreEqual(29, BaziChart.LunarBirthDay)
         LunarCalendarCalculator.BuildSolarTermInfo(2000, 2, 4, 20, 41)
         Assert.AreEqual("庚辰戊寅", String.Join("", BaziChart.PillarNames, 1, 4))
         ' 2019-04-02 lies before 清明 in lunar month 2, which holds no jieqi: its length comes from
         ' LdaysA, giving 二月廿七.
         LunarCalendarCalculator.BuildSolarTermInfo(2019, 4, 2, 12, 0)
-        Assert.AreEqual(2, BaziChart.BaseMonth)
-        Assert.AreEqual(27, BaziChart.BaseDay)
+        Assert.AreEqual(2, BaziChart.LunarBirthMonth)
+        Assert.AreEqual(27, BaziChart.LunarBirthDay)
         ' 2020-06-10 is 闰四月十九.
         LunarCalendarCalculator.BuildSolarTermInfo(2020, 6, 10, 12, 0)
-        Assert.AreEqual(4, BaziChart.BaseMonth)
-        Assert.AreEqual(19, BaziChart.BaseDay)
+        Assert.AreEqual(4, BaziChart.LunarBirthMonth)
+        Assert.AreEqual(19, BaziChart.LunarBirthDay)
         Assert.AreEqual("是", BaziChart.LeapMonthText)
     End Sub
 

@@ -39,8 +39,8 @@ Public Class ReadingsTests
     <Test>
     Public Sub PalmStarsCountForwardForAManAndBackForAWoman()
         SetChart("甲寅丙寅丙寅辛卯")
-        BaziChart.BaseMonth = 3
-        BaziChart.BaseDay = 5
+        BaziChart.LunarBirthMonth = 3
+        BaziChart.LunarBirthDay = 5
         BaziChart.Gender2 = "男"
         CareerReportBuilder.BuildMeaningText()
         StringAssert.Contains("年上天权星", CareerReportBuilder.SecondaryText)

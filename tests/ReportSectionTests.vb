@@ -56,7 +56,7 @@ Public Class ReportSectionTests
 
     <Test>
     Public Sub NineStarsRuleTheYearByAgeAndSex()
-        BaziChart.BaseYear2 = 1990
+        BaziChart.LunarBirthYear = 1990
         BaziChart.ColumnCount = 1990
         BaziChart.Gender2 = "男"
         Assert.AreEqual("1990年虚岁1岁，罗睺星值年。", BaziChart.GetYearStarText())
@@ -123,7 +123,7 @@ Public Class ReportSectionTests
         BaziChart.BuildYinYangText()
         StringAssert.Contains("阴阳相当", BaziChart.TextI)
         SetChart("甲子丙寅戊辰甲子")
-        BaziChart.BaseMonth = 1 : BaziChart.BaseDay = 1
+        BaziChart.LunarBirthMonth = 1 : BaziChart.LunarBirthDay = 1
         BaziChart.PrepareScaleNumber()
         Assert.AreEqual(39, BaziChart.ListIndexA)
     End Sub
@@ -178,7 +178,7 @@ Public Class ReportSectionTests
     <Test>
     Public Sub LifelongHexagramFromYearBranchAndYearStem()
         SetChart("丙子戊寅甲申丙子")
-        BaziChart.BaseMonth = 1 : BaziChart.BaseDay = 1
+        BaziChart.LunarBirthMonth = 1 : BaziChart.LunarBirthDay = 1
         HexagramChart.ComputeYearHexagram()
         HexagramChart.BuildYearHexagramText()
         Assert.AreEqual("终身卦（以年支数起）：本卦火雷噬嗑，四爻动，变卦山雷颐。", HexagramChart.LegacyNote)
