@@ -220,7 +220,7 @@ Partial Module BaziChart
         End If
         ' Example: 1 day 12 hours is 2160 minutes, about 0.499998 years, giving 0 years, 5 months,
         ' 29 days and an hour value near 23.98. That hour rounds to 24 and carries into the day,
-        ' which then rounds to 31. BirthDay becomes 1 and BirthMonth 6.
+        ' which then rounds to 31. DaysToLuckStart becomes 1 and MonthsToLuckStart 6.
         Dim totalDays As Single = (dayDiff + ((minuteDiff / 60) + hourDiff) / 24)
         Dim totalHours As Single = (totalDays * 24.0)
         Dim totalMinutes As Single = (totalHours * 60.0)
@@ -236,14 +236,14 @@ Partial Module BaziChart
         End If
         If Int(dayValue + 0.5) = 31 Then
             dayValue = 1
-            BirthDay = 1
+            DaysToLuckStart = 1
             monthValue = monthValue + 1
-        Else : BirthDay = Int(dayValue)
+        Else : DaysToLuckStart = Int(dayValue)
         End If
-        ' BirthMonth and BirthYear are read here, before the carries below. Only BirthHour
+        ' MonthsToLuckStart and YearsToLuckStart are read here, before the carries below. Only LuckStartYear
         ' reflects a month that overflows into a year.
-        BirthMonth = Int(monthValue)
-        BirthYear = Int(yearValue)
+        MonthsToLuckStart = Int(monthValue)
+        YearsToLuckStart = Int(yearValue)
         If TrueSolarHour + Int(hourValue + 0.5) < 24 Then
             roundedValue = startHour + Int(hourValue + 0.5)
         Else : roundedValue = startHour + Int(hourValue) - 24
@@ -259,7 +259,7 @@ Partial Module BaziChart
         Else : roundedValue = LunarBirthMonth + Int(monthValue) - 12
             yearValue = yearValue + 1.0
         End If
-        BirthHour = LunarBirthYear + Int(yearValue)
+        LuckStartYear = LunarBirthYear + Int(yearValue)
         ' Restores the start values, which the borrows and year changes above may have altered.
         startYear = savedYear
         startMonth = savedMonth
@@ -284,11 +284,11 @@ Partial Module BaziChart
             noteCount = noteCount + 1
         Loop
         Dim age, branchIndex, startAge As Short
-        ' startAge is BirthYear, plus one while the current date is before LunarBirthMonth/LunarBirthDay.
+        ' startAge is YearsToLuckStart, plus one while the current date is before LunarBirthMonth/LunarBirthDay.
         If (CurrentMonth < LunarBirthMonth) Or (CurrentMonth = LunarBirthMonth And CurrentDay < LunarBirthDay) Then
-            startAge = BirthYear + 1
+            startAge = YearsToLuckStart + 1
         Else
-            startAge = BirthYear
+            startAge = YearsToLuckStart
         End If
         age = 0
         Dim yearNumber, luckIndex As Short
@@ -356,7 +356,7 @@ Partial Module BaziChart
             Dim sameAsNext As Boolean = (age - startAge) Mod 10 = 0 And luckStems(age + 1) = yearStems(age) And luckBranches(age + 1) = yearBranches(age)
             ' By the same division, (age − startAge) / 10 * 10 amounts to age − startAge itself,
             ' not a whole decade.
-            yearNumber = BirthHour + (age - startAge) / 10 * 10
+            yearNumber = LuckStartYear + (age - startAge) / 10 * 10
             If sameAsYear Or (sameAsNext And LifeStageCalculator.GetGanzhiName(yearNumber) = LuckPillars(luckIndex)) Then
                 ElementNames(noteCount) = AlmanacNotes.BaseYear + age & "年" & age & "岁时岁运并临。 "
                 noteCount = noteCount + 1

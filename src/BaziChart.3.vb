@@ -11,9 +11,9 @@ Partial Module BaziChart
         ' Starts at 0 and is never reset between cycles. Each post-loop age label relies on the
         ' value the previous For loop left behind.
         Dim age As Short
-        ' Offset of the first cycle from TrueSolarYear, e.g. BirthHour 1997 and TrueSolarYear 1990 give 7,
+        ' Offset of the first cycle from TrueSolarYear, e.g. LuckStartYear 1997 and TrueSolarYear 1990 give 7,
         ' so the first cycle runs 1997 to 2007.
-        Dim startAge As Short = BirthHour - TrueSolarYear
+        Dim startAge As Short = LuckStartYear - TrueSolarYear
         Dim yearLine As String = ""
         Dim ganzhiLine As String = ""
         Dim tenGodLine As String = ""

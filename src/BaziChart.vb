@@ -216,10 +216,10 @@ Partial Module BaziChart
     Public FetalPillars(1) As String
     Public LifePalacePillars(1) As String
     Public LuckPillars(9) As String
-    Public BirthYear As Short
-    Public BirthMonth As Short
-    Public BirthDay As Short
-    Public BirthHour As Short
+    Public YearsToLuckStart As Short
+    Public MonthsToLuckStart As Short
+    Public DaysToLuckStart As Short
+    Public LuckStartYear As Short
     Public ElementNames(3) As String
     Public StemValueA As Short
     Public StemValueB As Short

@@ -25,9 +25,9 @@ Module BaziFortuneScorer
         ' The start moves one year later when the current month and day fall before the base month
         ' and day.
         If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
-            startAge = BaziChart.BirthYear + 1
+            startAge = BaziChart.YearsToLuckStart + 1
         Else
-            startAge = BaziChart.BirthYear
+            startAge = BaziChart.YearsToLuckStart
         End If
         ' The totals are module-level and built with +=, so they are zeroed first; otherwise a
         ' second report would add onto the last one. Column 0 is never used.

@@ -15,11 +15,11 @@ Dim date3(100) As String
 Dim loop1 As Short
 Dim A3 As Short
 ' And binds tighter than Or, so this reads "earlier month, or same month and earlier day". When
-' the current month and day fall before the base month and day, A3 is one more than BirthYear.
+' the current month and day fall before the base month and day, A3 is one more than YearsToLuckStart.
 If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay Then
-A3 = BaziChart.BirthYear + 1
+A3 = BaziChart.YearsToLuckStart + 1
 Else
-A3 = BaziChart.BirthYear
+A3 = BaziChart.YearsToLuckStart
 End If
 ' These arrays must be cleared first because SecondaryValues and TertiaryValues are later built
 ' with &, and leftover text would end up in front of the new text. PrimaryValues and

@@ -29,9 +29,9 @@ Partial Module FortuneReportBuilder
         ' before LunarBirthMonth and LunarBirthDay, it moves one offset later. The loop at 45 writes index 79
         ' plus this value into arrays that end at 100, so it must not exceed 21.
         If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
-            推算流年始点 = BaziChart.BirthYear + 1
+            推算流年始点 = BaziChart.YearsToLuckStart + 1
         Else
-            推算流年始点 = BaziChart.BirthYear
+            推算流年始点 = BaziChart.YearsToLuckStart
         End If
         Dim 临时计数 As Short
         Dim i As Short
@@ -306,10 +306,10 @@ Partial Module FortuneReportBuilder
 
             ' Heading numbered from 1: offset 0 shows as item 1 with year BaseYear.
             PrimaryValues(临时计数) = (临时计数 + 1) & "、" & (AlmanacNotes.BaseYear + 临时计数) & "(" & 岁运模糊干(临时计数) & 岁运模糊综(临时计数) & ")：" & vbCrLf
-            ' A luck-period heading is inserted at the offset whose last digit equals BirthHour −
+            ' A luck-period heading is inserted at the offset whose last digit equals LuckStartYear −
             ' TrueSolarYear. Int(临时计数 / 10) picks both the period and the age span. Example: offset 23
             ' uses LuckPillars(2) with ages 20 + Gender to 30 + Gender.
-            If 临时计数 Mod 10 = BaziChart.BirthHour - BaziChart.TrueSolarYear Then
+            If 临时计数 Mod 10 = BaziChart.LuckStartYear - BaziChart.TrueSolarYear Then
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10)) & "运(" & 10 * Int(临时计数 / 10) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 2, 1))
@@ -318,11 +318,11 @@ Partial Module FortuneReportBuilder
                 ' of this line.
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & "　　" & TertiaryLabel & vbCrLf & "　　" & QuaternaryLabel & vbCrLf & vbCrLf
             End If
-            ' Mod 10 never yields 10, so the case BirthHour − TrueSolarYear = 10 is handled here. The
+            ' Mod 10 never yields 10, so the case LuckStartYear − TrueSolarYear = 10 is handled here. The
             ' heading goes at offsets 10, 20 and so on, and shows the period before. 临时计数 > 0
             ' keeps the index from becoming −1. Example: offset 30 shows LuckPillars(2) with ages
             ' 20 + Gender to 30 + Gender.
-            If 临时计数 Mod 10 = 0 And BaziChart.BirthHour - BaziChart.TrueSolarYear = 10 And 临时计数 > 0 Then
+            If 临时计数 Mod 10 = 0 And BaziChart.LuckStartYear - BaziChart.TrueSolarYear = 10 And 临时计数 > 0 Then
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10 - 1)) & "运(" & 10 * Int(临时计数 / 10 - 1) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10 - 1) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10 - 1)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 2, 1))
@@ -859,7 +859,7 @@ Partial Module FortuneReportBuilder
             End If
             ' 地支统计 must show 3 against 1 for a clashing pair (slots 1–7, 3–9, 4–10 or 6–12). No
             ' branch may reach 3 in the chart alone, so the luck and annual branches must supply
-            ' part of the three. Offsets are compared with BirthYear + 1, the same base used for
+            ' part of the three. Offsets are compared with YearsToLuckStart + 1, the same base used for
             ' start.
             If ((地支统计(1) = 3 And 地支统计(7) = 1) Or (地支统计(3) = 3 And 地支统计(9) = 1) Or (地支统计(4) = 3 And 地支统计(10) = 1) Or
                 (地支统计(6) = 3 And 地支统计(12) = 1) Or (地支统计(7) = 3 And 地支统计(1) = 1) Or (地支统计(9) = 3 And 地支统计(3) = 1) Or
@@ -867,7 +867,7 @@ Partial Module FortuneReportBuilder
                 FourPillarsChart.TwelveStageCounts(1) < 3 And FourPillarsChart.TwelveStageCounts(2) < 3 And FourPillarsChart.TwelveStageCounts(3) < 3 And
                 FourPillarsChart.TwelveStageCounts(4) < 3 And FourPillarsChart.TwelveStageCounts(5) < 3 And FourPillarsChart.TwelveStageCounts(6) < 3 And
                 FourPillarsChart.TwelveStageCounts(7) < 3 And FourPillarsChart.TwelveStageCounts(8) < 3 And FourPillarsChart.TwelveStageCounts(9) < 3 And
-                FourPillarsChart.TwelveStageCounts(10) < 3 And FourPillarsChart.TwelveStageCounts(11) < 3 And FourPillarsChart.TwelveStageCounts(12) < 3 And 临时计数 > BaziChart.BirthYear + 1 Then
+                FourPillarsChart.TwelveStageCounts(10) < 3 And FourPillarsChart.TwelveStageCounts(11) < 3 And FourPillarsChart.TwelveStageCounts(12) < 3 And 临时计数 > BaziChart.YearsToLuckStart + 1 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局组成一支冲三支，恐有伤灾或其他意外之灾。" & vbCrLf
             End If
             ' The chart alone holds three of a branch and the annual branch clashes it; 745 is the
@@ -893,7 +893,7 @@ Partial Module FortuneReportBuilder
                 FourPillarsChart.TwelveStageCounts(1) < 3 And FourPillarsChart.TwelveStageCounts(2) < 3 And FourPillarsChart.TwelveStageCounts(3) < 3 And
                 FourPillarsChart.TwelveStageCounts(4) < 3 And FourPillarsChart.TwelveStageCounts(5) < 3 And FourPillarsChart.TwelveStageCounts(6) < 3 And
                 FourPillarsChart.TwelveStageCounts(7) < 3 And FourPillarsChart.TwelveStageCounts(8) < 3 And FourPillarsChart.TwelveStageCounts(9) < 3 And
-                FourPillarsChart.TwelveStageCounts(10) < 3 And FourPillarsChart.TwelveStageCounts(11) < 3 And FourPillarsChart.TwelveStageCounts(12) < 3 And 临时计数 > BaziChart.BirthYear + 1 Then
+                FourPillarsChart.TwelveStageCounts(10) < 3 And FourPillarsChart.TwelveStageCounts(11) < 3 And FourPillarsChart.TwelveStageCounts(12) < 3 And 临时计数 > BaziChart.YearsToLuckStart + 1 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局组成一支刑三支，恐有伤灾或其他意外之灾，或有小人搞鬼，严防自己行为言语有失。" & vbCrLf
             End If
 
@@ -912,7 +912,7 @@ Partial Module FortuneReportBuilder
                 (天干统计(7) = 4 And 天干统计(2) = 1) Or (天干统计(8) = 4 And 天干统计(3) = 1) Or (天干统计(9) = 4 And 天干统计(4) = 1) Or
                 (天干统计(10) = 4 And 天干统计(5) = 1)) And
                 FourPillarsChart.TenGodCounts(1) < 4 And FourPillarsChart.TenGodCounts(2) < 4 And FourPillarsChart.TenGodCounts(3) < 4 And FourPillarsChart.TenGodCounts(4) < 4 And FourPillarsChart.TenGodCounts(5) < 4 And
-                FourPillarsChart.TenGodCounts(6) < 4 And FourPillarsChart.TenGodCounts(7) < 4 And FourPillarsChart.TenGodCounts(8) < 4 And FourPillarsChart.TenGodCounts(9) < 4 And FourPillarsChart.TenGodCounts(10) < 4 And 临时计数 > BaziChart.BirthYear + 1 Then
+                FourPillarsChart.TenGodCounts(6) < 4 And FourPillarsChart.TenGodCounts(7) < 4 And FourPillarsChart.TenGodCounts(8) < 4 And FourPillarsChart.TenGodCounts(9) < 4 And FourPillarsChart.TenGodCounts(10) < 4 And 临时计数 > BaziChart.YearsToLuckStart + 1 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局组成一干合四干，主有感情风波，疾病或败财之苦。" & vbCrLf
             End If
 
@@ -924,7 +924,7 @@ Partial Module FortuneReportBuilder
                 FourPillarsChart.TwelveStageCounts(1) < 4 And FourPillarsChart.TwelveStageCounts(2) < 4 And FourPillarsChart.TwelveStageCounts(3) < 4 And
                 FourPillarsChart.TwelveStageCounts(4) < 4 And FourPillarsChart.TwelveStageCounts(5) < 4 And FourPillarsChart.TwelveStageCounts(6) < 4 And
                 FourPillarsChart.TwelveStageCounts(7) < 4 And FourPillarsChart.TwelveStageCounts(8) < 4 And FourPillarsChart.TwelveStageCounts(9) < 4 And
-                FourPillarsChart.TwelveStageCounts(10) < 4 And FourPillarsChart.TwelveStageCounts(11) < 4 And FourPillarsChart.TwelveStageCounts(12) < 4 And 临时计数 > BaziChart.BirthYear + 1 Then
+                FourPillarsChart.TwelveStageCounts(10) < 4 And FourPillarsChart.TwelveStageCounts(11) < 4 And FourPillarsChart.TwelveStageCounts(12) < 4 And 临时计数 > BaziChart.YearsToLuckStart + 1 Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局组成一支合四支，恐有意外之灾。" & vbCrLf
             End If
 
@@ -933,14 +933,14 @@ Partial Module FortuneReportBuilder
             ' tested at every offset.
             If (地支统计(1) = 1 And 地支统计(2) = 1 And 地支统计(12) = 1 And 地支统计(6) = 1 And 地支统计(7) = 1 And 地支统计(8) = 1) Or
                 (地支统计(6) = 1 And 地支统计(7) = 1 And 地支统计(8) = 1 And 地支统计(9) = 1 And 地支统计(10) = 1 And 地支统计(11) = 1) Or
-                (地支统计(9) = 1 And 地支统计(10) = 1 And 地支统计(11) = 1 And 地支统计(3) = 1 And 地支统计(4) = 1 And 地支统计(5) = 1 And 临时计数 > BaziChart.BirthYear + 1) Then
+                (地支统计(9) = 1 And 地支统计(10) = 1 And 地支统计(11) = 1 And 地支统计(3) = 1 And 地支统计(4) = 1 And 地支统计(5) = 1 And 临时计数 > BaziChart.YearsToLuckStart + 1) Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局六个地支组成二组方局又恰好相克，主大祸临头。" & vbCrLf
             End If
             ' Checks 申子辰 with 寅午戌, 巳酉丑 with 寅午戌, and 巳酉丑 with 亥卯未. As in 787, the offset guard
             ' sits in the third alternative only.
             If (地支统计(1) = 1 And 地支统计(5) = 1 And 地支统计(9) = 1 And 地支统计(3) = 1 And 地支统计(7) = 1 And 地支统计(11) = 1) Or
                 (地支统计(2) = 1 And 地支统计(6) = 1 And 地支统计(10) = 1 And 地支统计(3) = 1 And 地支统计(7) = 1 And 地支统计(11) = 1) Or
-                (地支统计(2) = 1 And 地支统计(6) = 1 And 地支统计(10) = 1 And 地支统计(4) = 1 And 地支统计(8) = 1 And 地支统计(12) = 1 And 临时计数 > BaziChart.BirthYear + 1) Then
+                (地支统计(2) = 1 And 地支统计(6) = 1 And 地支统计(10) = 1 And 地支统计(4) = 1 And 地支统计(8) = 1 And 地支统计(12) = 1 And 临时计数 > BaziChart.YearsToLuckStart + 1) Then
                 QuaternaryValues(临时计数) = QuaternaryValues(临时计数) & "　　大运、流年、命局六个地支组成二组局又恰好相克，主大祸临头。" & vbCrLf
             End If
 

@@ -22,14 +22,14 @@ Partial Module FortuneReportBuilder
         Dim yearStemGods As String() = New String(100) {}
         Dim yearBranchGods As String() = New String(100) {}
         Dim startAge As Short
-        ' startAge is the age after which LuckPillars(0) takes over. It is BirthYear, plus one
-        ' when the current month and day fall before LunarBirthMonth and LunarBirthDay. Example: BirthYear 3
-        ' with CurrentMonth 2 and LunarBirthMonth 5 gives 4. BirthYear 3 with CurrentMonth equal to
+        ' startAge is the age after which LuckPillars(0) takes over. It is YearsToLuckStart, plus one
+        ' when the current month and day fall before LunarBirthMonth and LunarBirthDay. Example: YearsToLuckStart 3
+        ' with CurrentMonth 2 and LunarBirthMonth 5 gives 4. YearsToLuckStart 3 with CurrentMonth equal to
         ' LunarBirthMonth, CurrentDay 20 and LunarBirthDay 10 stays 3.
         If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
-            startAge = BaziChart.BirthYear + 1S
+            startAge = BaziChart.YearsToLuckStart + 1S
         Else
-            startAge = BaziChart.BirthYear
+            startAge = BaziChart.YearsToLuckStart
         End If
         Dim index As Short = 0S
         Do

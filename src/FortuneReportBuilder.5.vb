@@ -27,13 +27,13 @@ Partial Module FortuneReportBuilder
         Dim index As Int16
         Dim branchIndex As Int16
         Dim stemIndex As Int16
-        ' startAge is BirthYear, plus one when CurrentMonth and CurrentDay fall before LunarBirthMonth
+        ' startAge is YearsToLuckStart, plus one when CurrentMonth and CurrentDay fall before LunarBirthMonth
         ' and LunarBirthDay. Example: with LunarBirthMonth 5 and LunarBirthDay 10, a current date of month 5 day 9
         ' adds one; month 5 day 10 does not.
         If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
-            startAge = BaziChart.BirthYear + 1
+            startAge = BaziChart.YearsToLuckStart + 1
         Else
-            startAge = BaziChart.BirthYear
+            startAge = BaziChart.YearsToLuckStart
         End If
         ' Every age 0 to 100 starts as an empty string because only boundary years get a real
         ' value below. The officer-triad test reads pillarStartBranches for every age 0 to 79.

@@ -120,12 +120,12 @@ Partial Module LifeStageCalculator
         CurrentElement = vbCrLf & vbCrLf & vbCrLf
         CurrentElement &= "流年与大运、四柱天克地冲、天合地合：" & vbCrLf
         For yearOffset = 0 To 89
-            ' The offset BirthHour - TrueSolarYear marks where luck periods change. When it is below
+            ' The offset LuckStartYear - TrueSolarYear marks where luck periods change. When it is below
             ' 10, a period starts every ten years from that offset, and Int(yearOffset / 10) picks
             ' the pillar.
-            If (yearOffset - (BaziChart.BirthHour - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 Then
+            If (yearOffset - (BaziChart.LuckStartYear - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) < 10 Then
                 CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int(yearOffset / 10))) & " 大运): "
-            ElseIf ((yearOffset - (BaziChart.BirthHour - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10) And yearOffset > 0 Then
+            ElseIf ((yearOffset - (BaziChart.LuckStartYear - BaziChart.TrueSolarYear)) Mod 10 = 0 And (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) >= 10) And yearOffset > 0 Then
                 CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & " 交 " & BaziChart.LuckPillars(CInt(Int((yearOffset - 10) / 10))) & " 大运): "
             Else
                 CurrentElement = CurrentElement & (BaziChart.TrueSolarYear + yearOffset) & "(" & GetGanzhiName(BaziChart.TrueSolarYear + yearOffset) & "): "
@@ -157,7 +157,7 @@ And IsBranchClash(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart.TrueSola
 
             ' Only years at or after the start of the current decade's period are compared with
             ' that decade's luck pillar. The period number printed is the pillar index plus 1.
-            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear + 10 _
+            If (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.LuckStartYear - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.LuckStartYear - BaziChart.TrueSolarYear + 10 _
 And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
 And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
 And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
@@ -165,7 +165,7 @@ And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), 
             End If
             ' Years 0..9 are skipped because no shifted period exists yet. With yearOffset >= 10
             ' the index Int((yearOffset - 10) / 10) is never negative.
-            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
+            If (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
 And (IsStemControlling(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemControlling(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
 And GetStemPolarity(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1)) = GetStemPolarity(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) _
 And IsBranchClash(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
@@ -191,12 +191,12 @@ And IsBranchSixCombination(BaziChart.PillarNames(8), Mid(GetGanzhiName(BaziChart
                 CurrentElement &= "（此年与时柱天合地合） "
             End If
 
-            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.BirthHour - BaziChart.TrueSolarYear + 10 _
+            If (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) < 10 And yearOffset >= Int(yearOffset / 10) * 10 + BaziChart.LuckStartYear - BaziChart.TrueSolarYear And yearOffset <= Int(yearOffset / 10) * 10 + BaziChart.LuckStartYear - BaziChart.TrueSolarYear + 10 _
 And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 1, 1))) _
 And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Int(yearOffset / 10))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int(yearOffset / 10) + 1) & "步大运天合地合）"
             End If
-            If (BaziChart.BirthHour - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
+            If (BaziChart.LuckStartYear - BaziChart.TrueSolarYear) >= 10 And yearOffset >= 10 _
 And (IsStemCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1)) Or IsStemCombination(Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 1, 1), Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 1, 1))) _
 And IsBranchSixCombination(Mid(BaziChart.LuckPillars(CInt(Math.Abs(Int((yearOffset - 10) / 10)))), 2, 1), Mid(GetGanzhiName(BaziChart.TrueSolarYear + yearOffset), 2, 1)) Then
                 CurrentElement = CurrentElement & "（此年与第" & (Int((yearOffset - 10) / 10) + 1) & "步大运天合地合）"

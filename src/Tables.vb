@@ -22,10 +22,10 @@ Module Tables
             HeaderCells(index) = ""
         Next
         ' offset is the number of years before the first period, listed at the start of row 1.
-        ' Example: TrueSolarYear 1990 and BirthHour 1994 give offset 4. Row 1 then holds 1990–1993 and
+        ' Example: TrueSolarYear 1990 and LuckStartYear 1994 give offset 4. Row 1 then holds 1990–1993 and
         ' six blanks, row 2 holds 1994–2003, and row 9 holds 2064–2073. An offset below -1 or
         ' above 11 makes the row 1 loops index outside the array and throw.
-        Dim offset As Integer = BaziChart.BirthHour - BaziChart.TrueSolarYear
+        Dim offset As Integer = BaziChart.LuckStartYear - BaziChart.TrueSolarYear
         index = 0
         If BaziChart.Gender = 0 Then
             For index = 0 To 9

@@ -143,21 +143,21 @@ Partial Friend Class frmMain
             ' This works out the date in each change year when the luck cycle changes. It adds the
             ' day offset to LunarBirthDay, treating every month as 30 days. Day 30 Mod 30 gives 0, so
             ' that case maps back to 30 to keep the day in 1..30 for ChineseDayNames. Example:
-            ' BirthDay 15 and LunarBirthDay 20 give 35, so the day is 5 and one month carries. BirthDay
+            ' DaysToLuckStart 15 and LunarBirthDay 20 give 35, so the day is 5 and one month carries. DaysToLuckStart
             ' 10 and LunarBirthDay 20 give exactly 30, so the day is 30 with no carry.
-            BaziChart.CurrentDay = CShort((BaziChart.BirthDay + BaziChart.LunarBirthDay) Mod 30)
+            BaziChart.CurrentDay = CShort((BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay) Mod 30)
             If BaziChart.CurrentDay = 0 Then BaziChart.CurrentDay = 30
-            If BaziChart.BirthDay + BaziChart.LunarBirthDay > 30 Then BaziChart.CurrentMonth = 1
-            ' The month is the carry plus BirthMonth plus LunarBirthMonth, wrapped into 1..12 so it can
-            ' index ChineseMonthNames. Example: carry 1, BirthMonth 8 and LunarBirthMonth 6 give 15 Mod
+            If BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay > 30 Then BaziChart.CurrentMonth = 1
+            ' The month is the carry plus MonthsToLuckStart plus LunarBirthMonth, wrapped into 1..12 so it can
+            ' index ChineseMonthNames. Example: carry 1, MonthsToLuckStart 8 and LunarBirthMonth 6 give 15 Mod
             ' 12 = 3.
-            BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.BirthMonth + BaziChart.LunarBirthMonth) Mod 12)
+            BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth) Mod 12)
             If BaziChart.CurrentMonth = 0 Then BaziChart.CurrentMonth = 12
-            ' Gender receives the first luck age printed under the luck pillars. It is BirthYear,
-            ' plus one when BirthMonth + LunarBirthMonth passes 12. Example: BirthYear 3, BirthMonth 8
+            ' Gender receives the first luck age printed under the luck pillars. It is YearsToLuckStart,
+            ' plus one when MonthsToLuckStart + LunarBirthMonth passes 12. Example: YearsToLuckStart 3, MonthsToLuckStart 8
             ' and LunarBirthMonth 6 give 14 > 12, so Gender is 4 and the ages shown are 4, 14, 24 and so
-            ' on. This test uses BirthMonth + LunarBirthMonth only, without the day carry.
-            If BaziChart.BirthMonth + BaziChart.LunarBirthMonth > 12 Then BaziChart.Gender = CShort(BaziChart.BirthYear + 1) Else BaziChart.Gender = BaziChart.BirthYear
+            ' on. This test uses MonthsToLuckStart + LunarBirthMonth only, without the day carry.
+            If BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth > 12 Then BaziChart.Gender = CShort(BaziChart.YearsToLuckStart + 1) Else BaziChart.Gender = BaziChart.YearsToLuckStart
             AlmanacNotes.UpdateChosenDay()
             StarRules.PrepareStars()
             StarRules.ApplyYearStars()
@@ -244,10 +244,10 @@ Partial Friend Class frmMain
                 LifeStageCalculator.PillarStems(1, 0) & LifeStageCalculator.PillarStems(1, 1) & LifeStageCalculator.PillarStems(1, 2) & "　　　　" &
                 LifeStageCalculator.PillarStems(2, 0) & LifeStageCalculator.PillarStems(2, 1) & LifeStageCalculator.PillarStems(2, 2) & "　　　　" &
                 LifeStageCalculator.PillarStems(3, 0) & LifeStageCalculator.PillarStems(3, 1) & LifeStageCalculator.PillarStems(3, 2) & vbCrLf
-            ' The start of luck is printed as years, months and days after birth (BirthYear,
-            ' BirthMonth, BirthDay). The change date inside each change year comes from
+            ' The start of luck is printed as years, months and days after birth (YearsToLuckStart,
+            ' MonthsToLuckStart, DaysToLuckStart). The change date inside each change year comes from
             ' CurrentMonth and CurrentDay computed above.
-            BaziChart.PengZuText = BaziChart.PengZuText & vbCrLf & "命主从" & BaziChart.BirthYear & "岁" & BaziChart.BirthMonth & "月" & BaziChart.BirthDay & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+            BaziChart.PengZuText = BaziChart.PengZuText & vbCrLf & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & LifeStageCalculator.CycleStemMarks(0) & "　　　" & LifeStageCalculator.CycleStemMarks(1) & "　　　" & LifeStageCalculator.CycleStemMarks(2) & "　　　" & LifeStageCalculator.CycleStemMarks(3) & "　　　" & LifeStageCalculator.CycleStemMarks(4) & "　　　" & LifeStageCalculator.CycleStemMarks(5) & "　　　" & LifeStageCalculator.CycleStemMarks(6) & "　　　" & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "大运：" & BaziChart.LuckPillars(0) & "　　" & BaziChart.LuckPillars(1) & "　　" & BaziChart.LuckPillars(2) & "　　" & BaziChart.LuckPillars(3) & "　　" & BaziChart.LuckPillars(4) & "　　" & BaziChart.LuckPillars(5) & "　　" & BaziChart.LuckPillars(6) & "　　" & BaziChart.LuckPillars(7) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.Gender
@@ -259,21 +259,21 @@ Partial Friend Class frmMain
                 BaziChart.PengZuText = BaziChart.PengZuText & "　　　"
             End If
             BaziChart.PengZuText = BaziChart.PengZuText & (BaziChart.Gender + 10) & "　　　" & (BaziChart.Gender + 20) & "　　　" & (BaziChart.Gender + 30) & "　　　" & (BaziChart.Gender + 40) & "　　　" & (BaziChart.Gender + 50) & "　　　" & (BaziChart.Gender + 60) & "　　　" & (BaziChart.Gender + 70) & vbCrLf
-            ' Each of the eight ColumnHeaders covers one ten-year luck period. BirthHour is used
+            ' Each of the eight ColumnHeaders covers one ten-year luck period. LuckStartYear is used
             ' here as the calendar year of the first change, and every period starts and ends on
-            ' the same month and day. Example: BirthHour 1994 gives 1994 to 2004 for the first
+            ' the same month and day. Example: LuckStartYear 1994 gives 1994 to 2004 for the first
             ' header and 2064 to 2074 for the eighth, 80 years in all. These headers must be
             ' filled before the fortune report built further down.
-            FortuneReportBuilder.ColumnHeaders(0) = BaziChart.BirthHour & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(1) = (BaziChart.BirthHour + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(2) = (BaziChart.BirthHour + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(3) = (BaziChart.BirthHour + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(4) = (BaziChart.BirthHour + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(5) = (BaziChart.BirthHour + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(6) = (BaziChart.BirthHour + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(7) = (BaziChart.BirthHour + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.BirthHour + 80) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(0) = BaziChart.LuckStartYear & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(1) = (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(2) = (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(3) = (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(4) = (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(5) = (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(6) = (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(7) = (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 80) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
 
-            BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.BirthHour & "　　" & (BaziChart.BirthHour + 10) & "　　" & (BaziChart.BirthHour + 20) & "　　" & (BaziChart.BirthHour + 30) & "　　" & (BaziChart.BirthHour + 40) & "　　" & (BaziChart.BirthHour + 50) & "　　" & (BaziChart.BirthHour + 60) & "　　" & (BaziChart.BirthHour + 70) & vbCrLf
+            BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.LuckStartYear & "　　" & (BaziChart.LuckStartYear + 10) & "　　" & (BaziChart.LuckStartYear + 20) & "　　" & (BaziChart.LuckStartYear + 30) & "　　" & (BaziChart.LuckStartYear + 40) & "　　" & (BaziChart.LuckStartYear + 50) & "　　" & (BaziChart.LuckStartYear + 60) & "　　" & (BaziChart.LuckStartYear + 70) & vbCrLf
             ' Three layout options follow (UseAltRule115, UseAltRule116 and UseAltRule117). Each
             ' replaces WarningText with the header plus its own chart text, so when several are
             ' set the last one wins. When none is set, WarningText is still empty from the start
@@ -315,7 +315,7 @@ Partial Friend Class frmMain
                     BaziChart.FirstLineText = BaziChart.FirstLineText & vbCrLf
                 End If
                 BaziChart.FirstLineText = BaziChart.FirstLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.FirstLineText = BaziChart.FirstLineText & "命主从" & BaziChart.BirthYear & "岁" & BaziChart.BirthMonth & "月" & BaziChart.BirthDay & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.FirstLineText = BaziChart.FirstLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(0) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
                 ' Each luck pillar is a two-character string. Mid$ takes the stem as character 1
                 ' and the branch as character 2 so they print on separate rows. A shorter string
@@ -346,7 +346,7 @@ Partial Friend Class frmMain
                     BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.Gender & "　　　 "
                 End If
                 BaziChart.FirstLineText = BaziChart.FirstLineText & (BaziChart.Gender + 10) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 70) & vbCrLf
-                BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.BirthHour & "　　 " & (BaziChart.BirthHour + 10) & "　　 " & (BaziChart.BirthHour + 20) & "　　 " & (BaziChart.BirthHour + 30) & "　　 " & (BaziChart.BirthHour + 40) & "　　 " & (BaziChart.BirthHour + 50) & "　　 " & (BaziChart.BirthHour + 60) & "　 　" & (BaziChart.BirthHour + 70) & vbCrLf
+                BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.LuckStartYear & "　　 " & (BaziChart.LuckStartYear + 10) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 60) & "　 　" & (BaziChart.LuckStartYear + 70) & vbCrLf
                 ' The rating uses the same day stem as the natal rows, applied to the branch of
                 ' each of the eight luck pillars.
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "运支旺衰：" & " " &
@@ -424,7 +424,7 @@ Partial Friend Class frmMain
                     BaziChart.SecondLineText = BaziChart.SecondLineText & vbCrLf
                 End If
                 BaziChart.SecondLineText = BaziChart.SecondLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.SecondLineText = BaziChart.SecondLineText & "命主从" & BaziChart.BirthYear & "岁" & BaziChart.BirthMonth & "月" & BaziChart.BirthDay & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.SecondLineText = BaziChart.SecondLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(7) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(0) & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "大运：　　 " & Mid$(BaziChart.LuckPillars(7), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(6), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(5), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(4), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(3), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(2), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(1), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(0), 1, 1) & vbCrLf &
                     "　　　　　 " & Mid$(BaziChart.LuckPillars(7), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(6), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(5), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(4), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(3), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(2), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(1), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(0), 2, 1) & vbCrLf
@@ -449,7 +449,7 @@ Partial Friend Class frmMain
                 ' This layout prints the ages without the one-digit padding that the other two
                 ' layouts use.
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.Gender + 70) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 10) & "　　　 " & BaziChart.Gender & vbCrLf
-                BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.BirthHour + 70) & "　　 " & (BaziChart.BirthHour + 60) & "　　 " & (BaziChart.BirthHour + 50) & "　　 " & (BaziChart.BirthHour + 40) & "　　 " & (BaziChart.BirthHour + 30) & "　　 " & (BaziChart.BirthHour + 20) & "　　 " & (BaziChart.BirthHour + 10) & "　 　" & BaziChart.BirthHour & vbCrLf
+                BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.LuckStartYear + 70) & "　　 " & (BaziChart.LuckStartYear + 60) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 10) & "　 　" & BaziChart.LuckStartYear & vbCrLf
 
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "运支旺衰：" & " " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(7), 2, 1)) & "　　　 " &
@@ -517,7 +517,7 @@ Partial Friend Class frmMain
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & vbCrLf
                 End If
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "命主从" & BaziChart.BirthYear & "岁" & BaziChart.BirthMonth & "月" & BaziChart.BirthDay & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(0) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "大运：　　 " & BaziChart.LuckPillars(0) & "　　 " & BaziChart.LuckPillars(1) & "　　 " & BaziChart.LuckPillars(2) & "　　 " & BaziChart.LuckPillars(3) & "　　 " & BaziChart.LuckPillars(4) & "　　 " & BaziChart.LuckPillars(5) & "　　 " & BaziChart.LuckPillars(6) & "　　 " & BaziChart.LuckPillars(7) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " &
@@ -545,7 +545,7 @@ Partial Friend Class frmMain
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.Gender & "　　　 "
                 End If
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & (BaziChart.Gender + 10) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 70) & vbCrLf
-                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.BirthHour & "　　 " & (BaziChart.BirthHour + 10) & "　　 " & (BaziChart.BirthHour + 20) & "　　 " & (BaziChart.BirthHour + 30) & "　　 " & (BaziChart.BirthHour + 40) & "　　 " & (BaziChart.BirthHour + 50) & "　　 " & (BaziChart.BirthHour + 60) & "　 　" & (BaziChart.BirthHour + 70) & vbCrLf
+                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.LuckStartYear & "　　 " & (BaziChart.LuckStartYear + 10) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 60) & "　 　" & (BaziChart.LuckStartYear + 70) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "运支旺衰：" & " " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(0), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(1), 2, 1)) & "　　　 " &
