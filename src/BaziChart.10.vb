@@ -29,15 +29,15 @@ Partial Module BaziChart
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(3)) & " " & PillarNames(3) & PillarNames(4) & " " & GetSpiritName(yearBranch, PillarNames(4)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "命宫：" & GetSpiritName2(yearBranch, LifePalacePillars(0)) & " " & LifePalacePillars(0) & LifePalacePillars(1) & " " & GetSpiritName(yearBranch, LifePalacePillars(1)) & vbCrLf
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(5)) & " " & PillarNames(5) & PillarNames(6) & " " & GetSpiritName(yearBranch, PillarNames(6)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "身宫：" & GetSpiritName2(yearBranch, bodyStem) & " " & bodyStem & bodyBranch & " " & GetSpiritName(yearBranch, bodyBranch) & vbCrLf
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(7)) & " " & PillarNames(7) & PillarNames(8) & " " & GetSpiritName(yearBranch, PillarNames(8)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "流年：" & GetSpiritName2(yearBranch, yearStem) & " " & yearStem & yearBranch & " " & GetSpiritName(yearBranch, yearBranch) & vbCrLf
-        If (ColumnCount = LuckStartYear And Gender = 0S) Then
+        If (ColumnCount = LuckStartYear And FirstLuckAge = 0S) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(0), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(0), 2, 1)
         End If
 
-        ' With Gender above 0, the pillar from PillarNames(3) and PillarNames(4) runs up to the
+        ' With FirstLuckAge above 0, the pillar from PillarNames(3) and PillarNames(4) runs up to the
         ' start year and overlaps LuckPillars(0) on that year.
-        If (ColumnCount = LuckStartYear And Gender > 0S) Then
+        If (ColumnCount = LuckStartYear And FirstLuckAge > 0S) Then
             luckCount = 2
             activeLuck(0, 0) = PillarNames(3)
             activeLuck(0, 1) = PillarNames(4)
@@ -45,9 +45,9 @@ Partial Module BaziChart
             activeLuck(1, 1) = Mid(LuckPillars(0), 2, 1)
         End If
 
-        ' Before the start year with Gender 0, no block matches, luckCount stays 0 and no luck
+        ' Before the start year with FirstLuckAge 0, no block matches, luckCount stays 0 and no luck
         ' line is written.
-        If (ColumnCount < LuckStartYear And Gender > 0S) Then
+        If (ColumnCount < LuckStartYear And FirstLuckAge > 0S) Then
             luckCount = 1
             activeLuck(0, 0) = PillarNames(3)
             activeLuck(0, 1) = PillarNames(4)

@@ -21,9 +21,9 @@ Partial Module BaziChart
         ' Replaces any earlier TextH content rather than appending to it.
         TextH = "大运流年小运：" & vbCrLf & vbCrLf
 
-        ' Gender is 0 inside this branch, so every "Gender + k" here equals k and the cycle ranges
+        ' FirstLuckAge is 0 inside this branch, so every "FirstLuckAge + k" here equals k and the cycle ranges
         ' read 0-10, 10-20 and so on up to 70-80.
-        If Gender = 0 And startAge = 0 Then
+        If FirstLuckAge = 0 And startAge = 0 Then
             ' age has not been assigned yet, so this single-column row is year TrueSolarYear with age
             ' label 01.
             yearLine = yearLine & (TrueSolarYear + age) & "/" & CurrentMonth & " "
@@ -40,27 +40,27 @@ Partial Module BaziChart
 
             ' Each cycle row starts and ends with a boundary year marked "/month". A boundary year
             ' therefore appears at the end of one row and again at the start of the next.
-            TextH = TextH & LuckPillars(0) & "运(" & Gender & "-" & (Gender + 10) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender) & Space(2 + Len(CStr(CurrentMonth)))
+            TextH = TextH & LuckPillars(0) & "运(" & FirstLuckAge & "-" & (FirstLuckAge + 10) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge) & Space(2 + Len(CStr(CurrentMonth)))
             ' This first cycle adds no code or age cell before the loop, so the loop writes index
             ' age rather than age + 1. Two extra cells are appended after it so every line still
             ' has 11 columns.
-            For age = Gender + 1 To Gender + 9
+            For age = FirstLuckAge + 1 To FirstLuckAge + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age) & LongTextB(age) & "   "
                 ageLine = ageLine & Format(age, "0#") & "岁   "
             Next
             ' Closing column has no trailing spaces, so the year and name lines end flush.
-            yearLine = yearLine & (TrueSolarYear + Gender + 10) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 10)
-            ' These two cells fill columns 10 and 11 (indices Gender + 10 and Gender + 11),
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 10) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 10)
+            ' These two cells fill columns 10 and 11 (indices FirstLuckAge + 10 and FirstLuckAge + 11),
             ' matching the 11 year columns.
-            tenGodLine = tenGodLine & LongTextA(Gender + 10) & LongTextB(Gender + 10) & "   "
-            tenGodLine = tenGodLine & LongTextA(Gender + 10 + 1) & LongTextB(Gender + 10 + 1) & "   "
-            ' A finished For loop leaves age one past its upper bound, so this prints Gender + 10
-            ' and the next line prints Gender + 11.
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 10) & LongTextB(FirstLuckAge + 10) & "   "
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 10 + 1) & LongTextB(FirstLuckAge + 10 + 1) & "   "
+            ' A finished For loop leaves age one past its upper bound, so this prints FirstLuckAge + 10
+            ' and the next line prints FirstLuckAge + 11.
             ageLine = ageLine & Format(age, "0#") & "岁   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
@@ -71,24 +71,24 @@ Partial Module BaziChart
 
             ' From here each cycle has the same shape: one leading cell, nine loop cells and one
             ' closing cell, each using index age + 1.
-            TextH = TextH & LuckPillars(1) & "运(" & (Gender + 10) & "-" & (Gender + 20) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 10) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 10) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 10 + 1) & LongTextB(Gender + 10 + 1) & "   "
-            ' age is still Gender + 10 from the previous loop, so this label is 11 for the column
+            TextH = TextH & LuckPillars(1) & "运(" & (FirstLuckAge + 10) & "-" & (FirstLuckAge + 20) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 10) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 10) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 10 + 1) & LongTextB(FirstLuckAge + 10 + 1) & "   "
+            ' age is still FirstLuckAge + 10 from the previous loop, so this label is 11 for the column
             ' of year TrueSolarYear + 10.
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            ' After this loop age is Gender + 20. The labels after it and at the start of the next
+            ' After this loop age is FirstLuckAge + 20. The labels after it and at the start of the next
             ' cycle both print age + 1 = 21.
-            For age = Gender + 10 + 1 To Gender + 10 + 9
+            For age = FirstLuckAge + 10 + 1 To FirstLuckAge + 10 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 20) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 20)
-            tenGodLine = tenGodLine & LongTextA(Gender + 20 + 1) & LongTextB(Gender + 20 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 20) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 20)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 20 + 1) & LongTextB(FirstLuckAge + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -96,20 +96,20 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(2) & "运(" & (Gender + 20) & "-" & (Gender + 30) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 20) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 20) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 20 + 1) & LongTextB(Gender + 20 + 1) & "   "
+            TextH = TextH & LuckPillars(2) & "运(" & (FirstLuckAge + 20) & "-" & (FirstLuckAge + 30) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 20) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 20) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 20 + 1) & LongTextB(FirstLuckAge + 20 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 20 + 1 To Gender + 20 + 9
+            For age = FirstLuckAge + 20 + 1 To FirstLuckAge + 20 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 30) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 30)
-            tenGodLine = tenGodLine & LongTextA(Gender + 30 + 1) & LongTextB(Gender + 30 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 30) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 30)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 30 + 1) & LongTextB(FirstLuckAge + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -117,20 +117,20 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(3) & "运(" & (Gender + 30) & "-" & (Gender + 40) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 30) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 30) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 30 + 1) & LongTextB(Gender + 30 + 1) & "   "
+            TextH = TextH & LuckPillars(3) & "运(" & (FirstLuckAge + 30) & "-" & (FirstLuckAge + 40) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 30) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 30) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 30 + 1) & LongTextB(FirstLuckAge + 30 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 30 + 1 To Gender + 30 + 9
+            For age = FirstLuckAge + 30 + 1 To FirstLuckAge + 30 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 40) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 40)
-            tenGodLine = tenGodLine & LongTextA(Gender + 40 + 1) & LongTextB(Gender + 40 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 40) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 40)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 40 + 1) & LongTextB(FirstLuckAge + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -138,20 +138,20 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(4) & "运(" & (Gender + 40) & "-" & (Gender + 50) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 40) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 40) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 40 + 1) & LongTextB(Gender + 40 + 1) & "   "
+            TextH = TextH & LuckPillars(4) & "运(" & (FirstLuckAge + 40) & "-" & (FirstLuckAge + 50) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 40) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 40) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 40 + 1) & LongTextB(FirstLuckAge + 40 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 40 + 1 To Gender + 40 + 9
+            For age = FirstLuckAge + 40 + 1 To FirstLuckAge + 40 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 50) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 50)
-            tenGodLine = tenGodLine & LongTextA(Gender + 50 + 1) & LongTextB(Gender + 50 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 50) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 50)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 50 + 1) & LongTextB(FirstLuckAge + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -159,20 +159,20 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(5) & "运(" & (Gender + 50) & "-" & (Gender + 60) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 50) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 50) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 50 + 1) & LongTextB(Gender + 50 + 1) & "   "
+            TextH = TextH & LuckPillars(5) & "运(" & (FirstLuckAge + 50) & "-" & (FirstLuckAge + 60) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 50) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 50) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 50 + 1) & LongTextB(FirstLuckAge + 50 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 50 + 1 To Gender + 50 + 9
+            For age = FirstLuckAge + 50 + 1 To FirstLuckAge + 50 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 60) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 60)
-            tenGodLine = tenGodLine & LongTextA(Gender + 60 + 1) & LongTextB(Gender + 60 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 60) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 60)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 60 + 1) & LongTextB(FirstLuckAge + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -180,20 +180,20 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(6) & "运(" & (Gender + 60) & "-" & (Gender + 70) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 60) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 60) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 60 + 1) & LongTextB(Gender + 60 + 1) & "   "
+            TextH = TextH & LuckPillars(6) & "运(" & (FirstLuckAge + 60) & "-" & (FirstLuckAge + 70) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 60) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 60) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 60 + 1) & LongTextB(FirstLuckAge + 60 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 60 + 1 To Gender + 60 + 9
+            For age = FirstLuckAge + 60 + 1 To FirstLuckAge + 60 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 70) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 70)
-            tenGodLine = tenGodLine & LongTextA(Gender + 70 + 1) & LongTextB(Gender + 70 + 1) & "   "
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 70) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 70)
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 70 + 1) & LongTextB(FirstLuckAge + 70 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -201,22 +201,22 @@ Partial Module BaziChart
             tenGodLine = ""
             ageLine = ""
 
-            TextH = TextH & LuckPillars(7) & "运(" & (Gender + 70) & "-" & (Gender + 80) & ")：" & vbCrLf
-            yearLine = yearLine & (TrueSolarYear + Gender + 70) & "/" & CurrentMonth & " "
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 70) & Space(2 + Len(CStr(CurrentMonth)))
-            tenGodLine = tenGodLine & LongTextA(Gender + 70 + 1) & LongTextB(Gender + 70 + 1) & "   "
+            TextH = TextH & LuckPillars(7) & "运(" & (FirstLuckAge + 70) & "-" & (FirstLuckAge + 80) & ")：" & vbCrLf
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 70) & "/" & CurrentMonth & " "
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 70) & Space(2 + Len(CStr(CurrentMonth)))
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 70 + 1) & LongTextB(FirstLuckAge + 70 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
-            For age = Gender + 70 + 1 To Gender + 70 + 9
+            For age = FirstLuckAge + 70 + 1 To FirstLuckAge + 70 + 9
                 yearLine = yearLine & (TrueSolarYear + age) & "   "
                 ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + age) & "   "
                 tenGodLine = tenGodLine & LongTextA(age + 1) & LongTextB(age + 1) & "   "
                 ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             Next
-            yearLine = yearLine & (TrueSolarYear + Gender + 80) & "/" & CurrentMonth
-            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + Gender + 80)
-            ' The highest code index read in this layout is Gender + 81. LongTextA and LongTextB
+            yearLine = yearLine & (TrueSolarYear + FirstLuckAge + 80) & "/" & CurrentMonth
+            ganzhiLine = ganzhiLine & LifeStageCalculator.GetGanzhiName(TrueSolarYear + FirstLuckAge + 80)
+            ' The highest code index read in this layout is FirstLuckAge + 81. LongTextA and LongTextB
             ' must reach that index.
-            tenGodLine = tenGodLine & LongTextA(Gender + 80 + 1) & LongTextB(Gender + 80 + 1) & "   "
+            tenGodLine = tenGodLine & LongTextA(FirstLuckAge + 80 + 1) & LongTextB(FirstLuckAge + 80 + 1) & "   "
             ageLine = ageLine & Format(age + 1, "0#") & "岁   "
             TextH = TextH & yearLine & vbCrLf & ganzhiLine & vbCrLf & tenGodLine & vbCrLf & ageLine & vbCrLf & vbCrLf
             yearLine = ""
@@ -226,9 +226,9 @@ Partial Module BaziChart
         End If
 
         ' And binds tighter than Or, so this runs when startAge is nonzero, or when startAge is 0
-        ' and Gender is nonzero. When Gender is 0 and startAge is nonzero, only this layout is
+        ' and FirstLuckAge is nonzero. When FirstLuckAge is 0 and startAge is nonzero, only this layout is
         ' appended to TextH.
-        If startAge <> 0 Or startAge = 0 And Gender <> 0 Then
+        If startAge <> 0 Or startAge = 0 And FirstLuckAge <> 0 Then
             ' Pre-cycle row covering the years before the first cycle. If startAge is 0 or
             ' negative, the loop runs no times and leaves age at 0. Otherwise it leaves age at
             ' startAge.

@@ -37,7 +37,7 @@ Partial Module BaziChart
     Public UseSolarTerms As Boolean
     Public BirthInputText As String
     Public ShowLunarDate As Boolean
-    Public Gender As Short
+    Public FirstLuckAge As Short
     Public ChongText As String
     Public ShaText As String
     Public TabooText As String

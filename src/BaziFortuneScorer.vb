@@ -143,17 +143,17 @@ Module BaziFortuneScorer
                 sameCount = ElementCounts(age, 5) + ElementCounts(age, 4)
                 diffCount = ElementCounts(age, 1) + ElementCounts(age, 2) + ElementCounts(age, 3)
             End If
-            ' Headings use Gender as the offset within each decade. With Gender 3, age 23 opens
+            ' Headings use FirstLuckAge as the offset within each decade. With FirstLuckAge 3, age 23 opens
             ' LuckPillars(2) labelled 23-33. Arithmetic binds tighter than &, so each bound is
             ' summed before being joined.
-            If age Mod 10 = BaziChart.Gender Then
-                ReportText += vbCrLf & BaziChart.LuckPillars(Int(age / 10)) & "运(" & 10 * Int(age / 10) + BaziChart.Gender & "-" & 10 * Int(age / 10) + 10 + BaziChart.Gender & ")：" & vbCrLf
+            If age Mod 10 = BaziChart.FirstLuckAge Then
+                ReportText += vbCrLf & BaziChart.LuckPillars(Int(age / 10)) & "运(" & 10 * Int(age / 10) + BaziChart.FirstLuckAge & "-" & 10 * Int(age / 10) + 10 + BaziChart.FirstLuckAge & ")：" & vbCrLf
             End If
-            ' When Gender is 10, age Mod 10 never equals it, so this branch writes the heading
+            ' When FirstLuckAge is 10, age Mod 10 never equals it, so this branch writes the heading
             ' instead. It fires at each multiple of ten after zero and names the block before: age
             ' 20 heads LuckPillars(1) as 20-30.
-            If age Mod 10 = 0 And BaziChart.Gender = 10 And age > 0 Then
-                ReportText += vbCrLf & BaziChart.LuckPillars(Int(age / 10 - 1)) & "运(" & 10 * Int(age / 10 - 1) + BaziChart.Gender & "-" & 10 * Int(age / 10 - 1) + 10 + BaziChart.Gender & ")：" & vbCrLf
+            If age Mod 10 = 0 And BaziChart.FirstLuckAge = 10 And age > 0 Then
+                ReportText += vbCrLf & BaziChart.LuckPillars(Int(age / 10 - 1)) & "运(" & 10 * Int(age / 10 - 1) + BaziChart.FirstLuckAge & "-" & 10 * Int(age / 10 - 1) + 10 + BaziChart.FirstLuckAge & ")：" & vbCrLf
             End If
             ' The year shown is AlmanacNotes.BaseYear plus the age offset, summed before joining.
             ' Each number is padded to a four-character column. A wider value would give Space a

@@ -111,27 +111,27 @@ End If
 ' concatenation. Entry 4 is numbered 5 and labelled BaseYear + 4.
 PrimaryValues(loop1) = loop1 + 1 & "、" & AlmanacNotes.BaseYear + loop1 & "(" & date21(loop1) & date22(loop1) & ")：" & vbCrLf
 ' A luck-period heading goes on the entry whose position within its decade equals
-' BaziChart.Gender. With Gender = 3 and loop1 = 23, the heading uses LuckPillars(2) and the span
+' BaziChart.FirstLuckAge. With FirstLuckAge = 3 and loop1 = 23, the heading uses LuckPillars(2) and the span
 ' 23-33. Values 0 to 9 are handled here. The value 10 never matches Mod 10 and is handled by the
 ' next block. Any other value produces no headings.
-If loop1 Mod 10 = BaziChart.Gender Then
+If loop1 Mod 10 = BaziChart.FirstLuckAge Then
 ' loop1 / 10 is floating-point division and Int floors it, so entries 0 to 79 map to
 ' LuckPillars(0) to LuckPillars(7) and to ColumnHeaders with the same index.
-SecondaryValues(loop1) = SecondaryValues(loop1) & BaziChart.LuckPillars(Int(loop1 / 10)) & "运(" & 10 * Int(loop1 / 10) + BaziChart.Gender & "-" & 10 * Int(loop1 / 10) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(loop1 / 10)) & vbCrLf
+SecondaryValues(loop1) = SecondaryValues(loop1) & BaziChart.LuckPillars(Int(loop1 / 10)) & "运(" & 10 * Int(loop1 / 10) + BaziChart.FirstLuckAge & "-" & 10 * Int(loop1 / 10) + 10 + BaziChart.FirstLuckAge & ")：" & ColumnHeaders(Int(loop1 / 10)) & vbCrLf
 ' Keep these two calls ahead of the append below, which reads TertiaryLabel and QuaternaryLabel.
 ' Mid position 1 passes the luck pillar's stem character and position 2 its branch character.
 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(loop1 / 10)), 1, 1))
 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(loop1 / 10)), 2, 1))
 SecondaryValues(loop1) = SecondaryValues(loop1) & "　　" & TertiaryLabel & vbCrLf & "　　" & QuaternaryLabel & vbCrLf & vbCrLf
 End If
-' With Gender = 10, the heading for luck period k lands on entry 10(k + 1) and names the decade
+' With FirstLuckAge = 10, the heading for luck period k lands on entry 10(k + 1) and names the decade
 ' just ended, so loop1 = 30 gives LuckPillars(2) and the span 30-40. Entry 0 is excluded because
 ' it would need LuckPillars(-1). Within 80 entries, only LuckPillars(0) to LuckPillars(6) get
 ' headings this way.
-If loop1 Mod 10 = 0 And BaziChart.Gender = 10 And loop1 > 0 Then
+If loop1 Mod 10 = 0 And BaziChart.FirstLuckAge = 10 And loop1 > 0 Then
 ' Int(loop1 / 10 - 1) here and Int(loop1 / 10) - 1 in the calls below agree, because loop1 is a
 ' multiple of ten in this block.
-SecondaryValues(loop1) = SecondaryValues(loop1) & BaziChart.LuckPillars(Int(loop1 / 10 - 1)) & "运(" & 10 * Int(loop1 / 10 - 1) + BaziChart.Gender & "-" & 10 * Int(loop1 / 10 - 1) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(loop1 / 10 - 1)) & vbCrLf
+SecondaryValues(loop1) = SecondaryValues(loop1) & BaziChart.LuckPillars(Int(loop1 / 10 - 1)) & "运(" & 10 * Int(loop1 / 10 - 1) + BaziChart.FirstLuckAge & "-" & 10 * Int(loop1 / 10 - 1) + 10 + BaziChart.FirstLuckAge & ")：" & ColumnHeaders(Int(loop1 / 10 - 1)) & vbCrLf
 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(loop1 / 10) - 1), 1, 1))
 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(loop1 / 10) - 1), 2, 1))
 SecondaryValues(loop1) = SecondaryValues(loop1) & "　　" & TertiaryLabel & vbCrLf & "　　" & QuaternaryLabel & vbCrLf & vbCrLf

@@ -308,9 +308,9 @@ Partial Module FortuneReportBuilder
             PrimaryValues(临时计数) = (临时计数 + 1) & "、" & (AlmanacNotes.BaseYear + 临时计数) & "(" & 岁运模糊干(临时计数) & 岁运模糊综(临时计数) & ")：" & vbCrLf
             ' A luck-period heading is inserted at the offset whose last digit equals LuckStartYear −
             ' TrueSolarYear. Int(临时计数 / 10) picks both the period and the age span. Example: offset 23
-            ' uses LuckPillars(2) with ages 20 + Gender to 30 + Gender.
+            ' uses LuckPillars(2) with ages 20 + FirstLuckAge to 30 + FirstLuckAge.
             If 临时计数 Mod 10 = BaziChart.LuckStartYear - BaziChart.TrueSolarYear Then
-                SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10)) & "运(" & 10 * Int(临时计数 / 10) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10)) & vbCrLf
+                SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10)) & "运(" & 10 * Int(临时计数 / 10) + BaziChart.FirstLuckAge & "-" & 10 * Int(临时计数 / 10) + 10 + BaziChart.FirstLuckAge & ")：" & ColumnHeaders(Int(临时计数 / 10)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10)), 2, 1))
                 ' TertiaryLabel and QuaternaryLabel are read after DescribeLuckStem and
@@ -321,9 +321,9 @@ Partial Module FortuneReportBuilder
             ' Mod 10 never yields 10, so the case LuckStartYear − TrueSolarYear = 10 is handled here. The
             ' heading goes at offsets 10, 20 and so on, and shows the period before. 临时计数 > 0
             ' keeps the index from becoming −1. Example: offset 30 shows LuckPillars(2) with ages
-            ' 20 + Gender to 30 + Gender.
+            ' 20 + FirstLuckAge to 30 + FirstLuckAge.
             If 临时计数 Mod 10 = 0 And BaziChart.LuckStartYear - BaziChart.TrueSolarYear = 10 And 临时计数 > 0 Then
-                SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10 - 1)) & "运(" & 10 * Int(临时计数 / 10 - 1) + BaziChart.Gender & "-" & 10 * Int(临时计数 / 10 - 1) + 10 + BaziChart.Gender & ")：" & ColumnHeaders(Int(临时计数 / 10 - 1)) & vbCrLf
+                SecondaryValues(临时计数) = SecondaryValues(临时计数) & BaziChart.LuckPillars(Int(临时计数 / 10 - 1)) & "运(" & 10 * Int(临时计数 / 10 - 1) + BaziChart.FirstLuckAge & "-" & 10 * Int(临时计数 / 10 - 1) + 10 + BaziChart.FirstLuckAge & ")：" & ColumnHeaders(Int(临时计数 / 10 - 1)) & vbCrLf
                 DescribeLuckStem(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 1, 1))
                 DescribeLuckBranch(BaziChart.PillarNames(5), Mid(BaziChart.LuckPillars(Int(临时计数 / 10) - 1), 2, 1))
                 SecondaryValues(临时计数) = SecondaryValues(临时计数) & "　　" & TertiaryLabel & vbCrLf & "　　" & QuaternaryLabel & vbCrLf & vbCrLf

@@ -27,68 +27,68 @@ Module Tables
         ' above 11 makes the row 1 loops index outside the array and throw.
         Dim offset As Integer = BaziChart.LuckStartYear - BaziChart.TrueSolarYear
         index = 0
-        If BaziChart.Gender = 0 Then
+        If BaziChart.FirstLuckAge = 0 Then
             For index = 0 To 9
                 ' Row 1 is all blank here because the first period starts at TrueSolarYear.
                 DisplayNames(1, index + 1) = "　　"
                 CodeValues(1, index + 1) = "　　"
             Next
             col = 1
-            ' Gender is 0 in this branch, so row 2 starts at TrueSolarYear and each later row starts
+            ' FirstLuckAge is 0 in this branch, so row 2 starts at TrueSolarYear and each later row starts
             ' ten years after the one before.
-            For index = BaziChart.Gender To BaziChart.Gender + 9
+            For index = BaziChart.FirstLuckAge To BaziChart.FirstLuckAge + 9
                 DisplayNames(2, col) = CStr(BaziChart.TrueSolarYear + index)
                 ' CShort throws OverflowException once TrueSolarYear + index passes 32767.
                 CodeValues(2, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 10 To BaziChart.Gender + 10 + 9
+            For index = BaziChart.FirstLuckAge + 10 To BaziChart.FirstLuckAge + 10 + 9
                 DisplayNames(3, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(3, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 20 To BaziChart.Gender + 20 + 9
+            For index = BaziChart.FirstLuckAge + 20 To BaziChart.FirstLuckAge + 20 + 9
                 DisplayNames(4, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(4, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 30 To BaziChart.Gender + 30 + 9
+            For index = BaziChart.FirstLuckAge + 30 To BaziChart.FirstLuckAge + 30 + 9
                 DisplayNames(5, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(5, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 40 To BaziChart.Gender + 40 + 9
+            For index = BaziChart.FirstLuckAge + 40 To BaziChart.FirstLuckAge + 40 + 9
                 DisplayNames(6, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(6, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 50 To BaziChart.Gender + 50 + 9
+            For index = BaziChart.FirstLuckAge + 50 To BaziChart.FirstLuckAge + 50 + 9
                 DisplayNames(7, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(7, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 60 To BaziChart.Gender + 60 + 9
+            For index = BaziChart.FirstLuckAge + 60 To BaziChart.FirstLuckAge + 60 + 9
                 DisplayNames(8, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(8, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
             col = 1
-            For index = BaziChart.Gender + 70 To BaziChart.Gender + 70 + 9
+            For index = BaziChart.FirstLuckAge + 70 To BaziChart.FirstLuckAge + 70 + 9
                 DisplayNames(9, col) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(9, col) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))
                 col += 1
             Next
         End If
-        ' By operator precedence this reads (offset <> 0) Or (offset = 0 And Gender <> 0), so it
-        ' is skipped only when both are 0. When Gender is 0 but offset is not, this block
+        ' By operator precedence this reads (offset <> 0) Or (offset = 0 And FirstLuckAge <> 0), so it
+        ' is skipped only when both are 0. When FirstLuckAge is 0 but offset is not, this block
         ' overwrites every row the block above filled.
-        If Not offset = 0 Or offset = 0 And Not BaziChart.Gender = 0 Then
+        If Not offset = 0 Or offset = 0 And Not BaziChart.FirstLuckAge = 0 Then
             For index = 0 To offset - 1
                 DisplayNames(1, index + 1) = CStr(BaziChart.TrueSolarYear + index)
                 CodeValues(1, index + 1) = LifeStageCalculator.GetGanzhiName(CShort(BaziChart.TrueSolarYear + index))

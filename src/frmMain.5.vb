@@ -153,11 +153,11 @@ Partial Friend Class frmMain
             ' 12 = 3.
             BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth) Mod 12)
             If BaziChart.CurrentMonth = 0 Then BaziChart.CurrentMonth = 12
-            ' Gender receives the first luck age printed under the luck pillars. It is YearsToLuckStart,
+            ' FirstLuckAge is the first luck age printed under the luck pillars. It is YearsToLuckStart,
             ' plus one when MonthsToLuckStart + LunarBirthMonth passes 12. Example: YearsToLuckStart 3, MonthsToLuckStart 8
-            ' and LunarBirthMonth 6 give 14 > 12, so Gender is 4 and the ages shown are 4, 14, 24 and so
+            ' and LunarBirthMonth 6 give 14 > 12, so FirstLuckAge is 4 and the ages shown are 4, 14, 24 and so
             ' on. This test uses MonthsToLuckStart + LunarBirthMonth only, without the day carry.
-            If BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth > 12 Then BaziChart.Gender = CShort(BaziChart.YearsToLuckStart + 1) Else BaziChart.Gender = BaziChart.YearsToLuckStart
+            If BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth > 12 Then BaziChart.FirstLuckAge = CShort(BaziChart.YearsToLuckStart + 1) Else BaziChart.FirstLuckAge = BaziChart.YearsToLuckStart
             AlmanacNotes.UpdateChosenDay()
             StarRules.PrepareStars()
             StarRules.ApplyYearStars()
@@ -250,15 +250,15 @@ Partial Friend Class frmMain
             BaziChart.PengZuText = BaziChart.PengZuText & vbCrLf & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & LifeStageCalculator.CycleStemMarks(0) & "　　　" & LifeStageCalculator.CycleStemMarks(1) & "　　　" & LifeStageCalculator.CycleStemMarks(2) & "　　　" & LifeStageCalculator.CycleStemMarks(3) & "　　　" & LifeStageCalculator.CycleStemMarks(4) & "　　　" & LifeStageCalculator.CycleStemMarks(5) & "　　　" & LifeStageCalculator.CycleStemMarks(6) & "　　　" & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "大运：" & BaziChart.LuckPillars(0) & "　　" & BaziChart.LuckPillars(1) & "　　" & BaziChart.LuckPillars(2) & "　　" & BaziChart.LuckPillars(3) & "　　" & BaziChart.LuckPillars(4) & "　　" & BaziChart.LuckPillars(5) & "　　" & BaziChart.LuckPillars(6) & "　　" & BaziChart.LuckPillars(7) & vbCrLf
-            BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.Gender
+            BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.FirstLuckAge
             ' One-digit ages get an extra half-width space so that later columns line up with
             ' two-digit ages.
-            If BaziChart.Gender < 10 Then
+            If BaziChart.FirstLuckAge < 10 Then
                 BaziChart.PengZuText = BaziChart.PengZuText & "　　　 "
             Else
                 BaziChart.PengZuText = BaziChart.PengZuText & "　　　"
             End If
-            BaziChart.PengZuText = BaziChart.PengZuText & (BaziChart.Gender + 10) & "　　　" & (BaziChart.Gender + 20) & "　　　" & (BaziChart.Gender + 30) & "　　　" & (BaziChart.Gender + 40) & "　　　" & (BaziChart.Gender + 50) & "　　　" & (BaziChart.Gender + 60) & "　　　" & (BaziChart.Gender + 70) & vbCrLf
+            BaziChart.PengZuText = BaziChart.PengZuText & (BaziChart.FirstLuckAge + 10) & "　　　" & (BaziChart.FirstLuckAge + 20) & "　　　" & (BaziChart.FirstLuckAge + 30) & "　　　" & (BaziChart.FirstLuckAge + 40) & "　　　" & (BaziChart.FirstLuckAge + 50) & "　　　" & (BaziChart.FirstLuckAge + 60) & "　　　" & (BaziChart.FirstLuckAge + 70) & vbCrLf
             ' Each of the eight ColumnHeaders covers one ten-year luck period. LuckStartYear is used
             ' here as the calendar year of the first change, and every period starts and ends on
             ' the same month and day. Example: LuckStartYear 1994 gives 1994 to 2004 for the first
@@ -340,12 +340,12 @@ Partial Friend Class frmMain
                     LifeStageCalculator.CycleBranches(5, 0) & LifeStageCalculator.CycleBranches(5, 1) & LifeStageCalculator.CycleBranches(5, 2) & "　 " &
                     LifeStageCalculator.CycleBranches(6, 0) & LifeStageCalculator.CycleBranches(6, 1) & LifeStageCalculator.CycleBranches(6, 2) & "　 " &
                     LifeStageCalculator.CycleBranches(7, 0) & LifeStageCalculator.CycleBranches(7, 1) & LifeStageCalculator.CycleBranches(7, 2) & vbCrLf
-                If BaziChart.Gender < 10 Then
-                    BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.Gender & "　　　　"
+                If BaziChart.FirstLuckAge < 10 Then
+                    BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.FirstLuckAge & "　　　　"
                 Else
-                    BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.Gender & "　　　 "
+                    BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.FirstLuckAge & "　　　 "
                 End If
-                BaziChart.FirstLineText = BaziChart.FirstLineText & (BaziChart.Gender + 10) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 70) & vbCrLf
+                BaziChart.FirstLineText = BaziChart.FirstLineText & (BaziChart.FirstLuckAge + 10) & "　　　 " & (BaziChart.FirstLuckAge + 20) & "　　　 " & (BaziChart.FirstLuckAge + 30) & "　　　 " & (BaziChart.FirstLuckAge + 40) & "　　　 " & (BaziChart.FirstLuckAge + 50) & "　　　 " & (BaziChart.FirstLuckAge + 60) & "　　　 " & (BaziChart.FirstLuckAge + 70) & vbCrLf
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & BaziChart.LuckStartYear & "　　 " & (BaziChart.LuckStartYear + 10) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 60) & "　 　" & (BaziChart.LuckStartYear + 70) & vbCrLf
                 ' The rating uses the same day stem as the natal rows, applied to the branch of
                 ' each of the eight luck pillars.
@@ -448,7 +448,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.CycleBranches(0, 0) & LifeStageCalculator.CycleBranches(0, 1) & LifeStageCalculator.CycleBranches(0, 2) & vbCrLf
                 ' This layout prints the ages without the one-digit padding that the other two
                 ' layouts use.
-                BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.Gender + 70) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 10) & "　　　 " & BaziChart.Gender & vbCrLf
+                BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.FirstLuckAge + 70) & "　　　 " & (BaziChart.FirstLuckAge + 60) & "　　　 " & (BaziChart.FirstLuckAge + 50) & "　　　 " & (BaziChart.FirstLuckAge + 40) & "　　　 " & (BaziChart.FirstLuckAge + 30) & "　　　 " & (BaziChart.FirstLuckAge + 20) & "　　　 " & (BaziChart.FirstLuckAge + 10) & "　　　 " & BaziChart.FirstLuckAge & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & (BaziChart.LuckStartYear + 70) & "　　 " & (BaziChart.LuckStartYear + 60) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 10) & "　 　" & BaziChart.LuckStartYear & vbCrLf
 
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "运支旺衰：" & " " &
@@ -539,12 +539,12 @@ Partial Friend Class frmMain
                     LifeStageCalculator.CycleBranches(6, 0) & LifeStageCalculator.CycleBranches(6, 1) & LifeStageCalculator.CycleBranches(6, 2) & "　 " &
                     LifeStageCalculator.CycleBranches(7, 0) & LifeStageCalculator.CycleBranches(7, 1) & LifeStageCalculator.CycleBranches(7, 2) & vbCrLf
 
-                If BaziChart.Gender < 10 Then
-                    BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.Gender & "　　　　"
+                If BaziChart.FirstLuckAge < 10 Then
+                    BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.FirstLuckAge & "　　　　"
                 Else
-                    BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.Gender & "　　　 "
+                    BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.FirstLuckAge & "　　　 "
                 End If
-                BaziChart.ThirdLineText = BaziChart.ThirdLineText & (BaziChart.Gender + 10) & "　　　 " & (BaziChart.Gender + 20) & "　　　 " & (BaziChart.Gender + 30) & "　　　 " & (BaziChart.Gender + 40) & "　　　 " & (BaziChart.Gender + 50) & "　　　 " & (BaziChart.Gender + 60) & "　　　 " & (BaziChart.Gender + 70) & vbCrLf
+                BaziChart.ThirdLineText = BaziChart.ThirdLineText & (BaziChart.FirstLuckAge + 10) & "　　　 " & (BaziChart.FirstLuckAge + 20) & "　　　 " & (BaziChart.FirstLuckAge + 30) & "　　　 " & (BaziChart.FirstLuckAge + 40) & "　　　 " & (BaziChart.FirstLuckAge + 50) & "　　　 " & (BaziChart.FirstLuckAge + 60) & "　　　 " & (BaziChart.FirstLuckAge + 70) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & BaziChart.LuckStartYear & "　　 " & (BaziChart.LuckStartYear + 10) & "　　 " & (BaziChart.LuckStartYear + 20) & "　　 " & (BaziChart.LuckStartYear + 30) & "　　 " & (BaziChart.LuckStartYear + 40) & "　　 " & (BaziChart.LuckStartYear + 50) & "　　 " & (BaziChart.LuckStartYear + 60) & "　 　" & (BaziChart.LuckStartYear + 70) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "运支旺衰：" & " " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(0), 2, 1)) & "　　　 " &
