@@ -30,7 +30,7 @@ Partial Module AlmanacNotes
         PendingText = ""
         PendingText = PendingText & "一生重大关口：   （君子问祸不问福，不走正道丢衣禄；损德毁誉事莫做，诚信仁义子孙足！）" & vbCrLf
         '是否超过命主生日
-        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
+        If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or (BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.YearsToLuckStart + 1
         Else
             startAge = BaziChart.YearsToLuckStart

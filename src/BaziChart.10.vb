@@ -11,9 +11,9 @@ Partial Module BaziChart
         Dim activeLuck(1, 1) As String
         ' Pillars are two characters, stem first and branch second. Mid splits them the same way
         ' for the luck pillars below.
-        Dim yearPillar As String = LifeStageCalculator.GetGanzhiName(ColumnCount)
+        Dim yearPillar As String = LifeStageCalculator.GetGanzhiName(FlowingYear)
         Dim yearStem As String = Mid(yearPillar, 1, 1)
-        yearPillar = LifeStageCalculator.GetGanzhiName(ColumnCount)
+        yearPillar = LifeStageCalculator.GetGanzhiName(FlowingYear)
         Dim yearBranch As String = Mid(yearPillar, 2, 1)
         ' Both slots start empty so an unused second slot never holds a leftover value.
         activeLuck(0, 0) = ""
@@ -21,7 +21,7 @@ Partial Module BaziChart
         activeLuck(1, 0) = ""
         activeLuck(1, 1) = ""
         ' Assignment, not append, so each call replaces any earlier text.
-        ChartText = "串宫压运： (" & CStr(ColumnCount) & "年)" & vbCrLf
+        ChartText = "串宫压运： (" & CStr(FlowingYear) & "年)" & vbCrLf
         ' Each row pairs a birth pillar with a palace. Every label is looked up against the year's
         ' branch, with the stem label before and the branch label after. ChrW(12288) is the
         ' full-width space that keeps the two columns aligned.
@@ -29,7 +29,7 @@ Partial Module BaziChart
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(3)) & " " & PillarNames(3) & PillarNames(4) & " " & GetSpiritName(yearBranch, PillarNames(4)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "命宫：" & GetSpiritName2(yearBranch, LifePalacePillars(0)) & " " & LifePalacePillars(0) & LifePalacePillars(1) & " " & GetSpiritName(yearBranch, LifePalacePillars(1)) & vbCrLf
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(5)) & " " & PillarNames(5) & PillarNames(6) & " " & GetSpiritName(yearBranch, PillarNames(6)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "身宫：" & GetSpiritName2(yearBranch, bodyStem) & " " & bodyStem & bodyBranch & " " & GetSpiritName(yearBranch, bodyBranch) & vbCrLf
         ChartText = ChartText & GetSpiritName2(yearBranch, PillarNames(7)) & " " & PillarNames(7) & PillarNames(8) & " " & GetSpiritName(yearBranch, PillarNames(8)) & ChrW(12288) & ChrW(12288) & ChrW(12288) & ChrW(12288) & "流年：" & GetSpiritName2(yearBranch, yearStem) & " " & yearStem & yearBranch & " " & GetSpiritName(yearBranch, yearBranch) & vbCrLf
-        If (ColumnCount = LuckStartYear And FirstLuckAge = 0S) Then
+        If (FlowingYear = LuckStartYear And FirstLuckAge = 0S) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(0), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(0), 2, 1)
@@ -37,7 +37,7 @@ Partial Module BaziChart
 
         ' With FirstLuckAge above 0, the pillar from PillarNames(3) and PillarNames(4) runs up to the
         ' start year and overlaps LuckPillars(0) on that year.
-        If (ColumnCount = LuckStartYear And FirstLuckAge > 0S) Then
+        If (FlowingYear = LuckStartYear And FirstLuckAge > 0S) Then
             luckCount = 2
             activeLuck(0, 0) = PillarNames(3)
             activeLuck(0, 1) = PillarNames(4)
@@ -47,56 +47,56 @@ Partial Module BaziChart
 
         ' Before the start year with FirstLuckAge 0, no block matches, luckCount stays 0 and no luck
         ' line is written.
-        If (ColumnCount < LuckStartYear And FirstLuckAge > 0S) Then
+        If (FlowingYear < LuckStartYear And FirstLuckAge > 0S) Then
             luckCount = 1
             activeLuck(0, 0) = PillarNames(3)
             activeLuck(0, 1) = PillarNames(4)
         End If
         ' On a boundary year the outgoing and incoming pillars are both shown. For example, with
-        ' LuckStartYear 1994 and ColumnCount 2004, LuckPillars(0) and LuckPillars(1) are shown.
-        If (ColumnCount = (LuckStartYear + 10)) Then
+        ' LuckStartYear 1994 and FlowingYear 2004, LuckPillars(0) and LuckPillars(1) are shown.
+        If (FlowingYear = (LuckStartYear + 10)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(0), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(0), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(1), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(1), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 20)) Then
+        If (FlowingYear = (LuckStartYear + 20)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(1), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(1), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(2), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(2), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 30)) Then
+        If (FlowingYear = (LuckStartYear + 30)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(2), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(2), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(3), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(3), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 40)) Then
+        If (FlowingYear = (LuckStartYear + 40)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(3), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(3), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(4), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(4), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 50)) Then
+        If (FlowingYear = (LuckStartYear + 50)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(4), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(4), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(5), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(5), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 60)) Then
+        If (FlowingYear = (LuckStartYear + 60)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(5), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(5), 2, 1)
             activeLuck(1, 0) = Mid(LuckPillars(6), 1, 1)
             activeLuck(1, 1) = Mid(LuckPillars(6), 2, 1)
         End If
-        If (ColumnCount = (LuckStartYear + 70)) Then
+        If (FlowingYear = (LuckStartYear + 70)) Then
             luckCount = 2
             activeLuck(0, 0) = Mid(LuckPillars(6), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(6), 2, 1)
@@ -105,46 +105,46 @@ Partial Module BaziChart
         End If
 
         ' Strictly between two boundaries, only one pillar is active. With LuckStartYear 1994,
-        ' ColumnCount 2008 picks LuckPillars(1). The equality tests above and these ranges never
+        ' FlowingYear 2008 picks LuckPillars(1). The equality tests above and these ranges never
         ' overlap, so the order of the blocks does not change the result.
-        If (ColumnCount > LuckStartYear And ColumnCount < (LuckStartYear + 10)) Then
+        If (FlowingYear > LuckStartYear And FlowingYear < (LuckStartYear + 10)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(0), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(0), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 10) And ColumnCount < (LuckStartYear + 20)) Then
+        If (FlowingYear > (LuckStartYear + 10) And FlowingYear < (LuckStartYear + 20)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(1), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(1), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 20) And ColumnCount < (LuckStartYear + 30)) Then
+        If (FlowingYear > (LuckStartYear + 20) And FlowingYear < (LuckStartYear + 30)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(2), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(2), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 30) And ColumnCount < (LuckStartYear + 40)) Then
+        If (FlowingYear > (LuckStartYear + 30) And FlowingYear < (LuckStartYear + 40)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(3), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(3), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 40) And ColumnCount < (LuckStartYear + 50)) Then
+        If (FlowingYear > (LuckStartYear + 40) And FlowingYear < (LuckStartYear + 50)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(4), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(4), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 50) And ColumnCount < (LuckStartYear + 60)) Then
+        If (FlowingYear > (LuckStartYear + 50) And FlowingYear < (LuckStartYear + 60)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(5), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(5), 2, 1)
         End If
-        If (ColumnCount > (LuckStartYear + 60) And ColumnCount < (LuckStartYear + 70)) Then
+        If (FlowingYear > (LuckStartYear + 60) And FlowingYear < (LuckStartYear + 70)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(6), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(6), 2, 1)
         End If
         ' Past the last boundary, LuckPillars(7) stays active, so LuckPillars needs at least eight
         ' entries.
-        If (ColumnCount > (LuckStartYear + 70)) Then
+        If (FlowingYear > (LuckStartYear + 70)) Then
             luckCount = 1
             activeLuck(0, 0) = Mid(LuckPillars(7), 1, 1)
             activeLuck(0, 1) = Mid(LuckPillars(7), 2, 1)

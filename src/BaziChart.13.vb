@@ -213,32 +213,32 @@ Partial Module BaziChart
     End Function
 
     ''' <summary>
-    ''' 九曜值年: the star of the 虚岁 reached in the flowing year ColumnCount. Men count from 罗睺,
+    ''' 九曜值年: the star of the 虚岁 reached in FlowingYear. Men count from 罗睺,
     ''' women from 计都, nine years to a round; "" when Gender2 is neither.
     ''' </summary>
     Public Function GetYearStarText() As String
         Dim maleStars() As String = {"罗睺星", "土星", "水星", "金星", "太阳星", "火星", "计都星", "太阴星", "木星"}
         Dim femaleStars() As String = {"计都星", "火星", "木星", "太阴星", "土星", "罗睺星", "太阳星", "金星", "水星"}
-        Dim age As Integer = ColumnCount - LunarBirthYear + 1
+        Dim age As Integer = FlowingYear - LunarBirthYear + 1
         Dim slot As Integer = ((age - 1) Mod 9 + 9) Mod 9
-        If Gender2 = "男" Then Return ColumnCount & "年虚岁" & age & "岁，" & maleStars(slot) & "值年。"
-        If Gender2 = "女" Then Return ColumnCount & "年虚岁" & age & "岁，" & femaleStars(slot) & "值年。"
+        If Gender2 = "男" Then Return FlowingYear & "年虚岁" & age & "岁，" & maleStars(slot) & "值年。"
+        If Gender2 = "女" Then Return FlowingYear & "年虚岁" & age & "岁，" & femaleStars(slot) & "值年。"
         Return ""
     End Function
 
     ''' <summary>
     ''' 五行用事 of the birth: the season's element, and 土 in the last eighteen days of 辰, 未, 戌 and
     ''' 丑. The days are counted from the month's 节, whose day in the solar month TrueSolarMonth is
-    ''' YearStemIndex; a month that began in the previous solar month counts from the same day
+    ''' JieDay; a month that began in the previous solar month counts from the same day
     ''' there, which puts a birth before this month's 节 among the last eighteen days either way.
     ''' </summary>
     Public Function GetElementInCharge() As String
         Dim daysIn As Integer
         Dim element As String = ""
         If PillarNames(4) = EarthlyBranches((TrueSolarMonth Mod 12) + 1) Then
-            daysIn = TrueSolarDay - YearStemIndex
+            daysIn = TrueSolarDay - JieDay
         Else
-            daysIn = TrueSolarDay + DaysInMonth(((TrueSolarMonth + 10) Mod 12) + 1) - YearStemIndex
+            daysIn = TrueSolarDay + DaysInMonth(((TrueSolarMonth + 10) Mod 12) + 1) - JieDay
         End If
         Select Case PillarNames(4)
             Case "寅", "卯" : element = "木"
@@ -266,13 +266,13 @@ Partial Module BaziChart
     End Function
 
     ''' <summary>
-    ''' The twelve palaces laid backwards through the branches from the 命宫, and the palace the
-    ''' flowing year ColumnCount's branch enters.
+    ''' The twelve palaces laid backwards through the branches from the 命宫, and the palace
+    ''' FlowingYear's branch enters.
     ''' </summary>
     Public Sub BuildLifePalaceTrend()
         Dim palaces() As String = {"命宫", "财帛宫", "兄弟宫", "田宅宫", "男女宫", "奴仆宫", "妻妾宫", "疾厄宫", "迁移宫", "官禄宫", "福德宫", "相貌宫"}
         Dim palaceIndex As Short = GetBranchIndex(LifePalacePillars(1))
-        Dim yearPillar As String = LifeStageCalculator.GetGanzhiName(ColumnCount)
+        Dim yearPillar As String = LifeStageCalculator.GetGanzhiName(FlowingYear)
         Dim branch As String
         Dim entered As String = ""
         TextC = ""
@@ -282,7 +282,7 @@ Partial Module BaziChart
             If index < 11 Then TextC = TextC & "　"
             If branch = Mid(yearPillar, 2, 1) Then entered = palaces(index)
         Next
-        TextC = TextC & vbCrLf & ColumnCount & "年" & yearPillar & "，流年太岁入" & entered & "。" & vbCrLf & vbCrLf
+        TextC = TextC & vbCrLf & FlowingYear & "年" & yearPillar & "，流年太岁入" & entered & "。" & vbCrLf & vbCrLf
     End Sub
 
     ''' <summary>

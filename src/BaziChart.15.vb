@@ -4,11 +4,11 @@ Partial Module BaziChart
 
     ''' <summary>
     ''' Runs first in every build. It fills the hidden-stem table that the relation tables read and
-    ''' sets DayIndex to the current year, the year whose dates the almanac notes list.
+    ''' sets CurrentYear to Year(Now), the year whose dates the almanac notes list.
     ''' </summary>
     Public Sub InitializeChart()
         InitHiddenStems()
-        DayIndex = Year(Now)
+        CurrentYear = Year(Now)
     End Sub
 
     ''' <summary>

@@ -284,8 +284,8 @@ Partial Module BaziChart
             noteCount = noteCount + 1
         Loop
         Dim age, branchIndex, startAge As Short
-        ' startAge is YearsToLuckStart, plus one while the current date is before LunarBirthMonth/LunarBirthDay.
-        If (CurrentMonth < LunarBirthMonth) Or (CurrentMonth = LunarBirthMonth And CurrentDay < LunarBirthDay) Then
+        ' startAge is YearsToLuckStart, plus one while the luck-change date is before LunarBirthMonth/LunarBirthDay.
+        If (LuckChangeMonth < LunarBirthMonth) Or (LuckChangeMonth = LunarBirthMonth And LuckChangeDay < LunarBirthDay) Then
             startAge = YearsToLuckStart + 1
         Else
             startAge = YearsToLuckStart

@@ -22,13 +22,13 @@ Partial Module BaziChart
     Public RowCount As Integer
     Public CaptionText As String
     Public BlankText As String = ""
-    Public YearStemIndex As Short
+    Public JieDay As Short
     Public YearBranchText As String
     Public HiddenStemCounts(10) As Short
     Public HiddenStemSummary As String
     Public DayNameText As String
     Public ChartText As String
-    Public ColumnCount As Integer
+    Public FlowingYear As Integer
     Public IsCalendarLoaded As Boolean
     Public ZodiacText As String
     Public ElementText As String
@@ -43,7 +43,7 @@ Partial Module BaziChart
     Public TabooText As String
     Public ShowZodiac As Boolean
     Public PengZuText As String
-    Public DayIndex As Short
+    Public CurrentYear As Short
     Public NayinText As String
     Public XunKongText As String
     Public LifeStageText As String
@@ -229,8 +229,8 @@ Partial Module BaziChart
     Public TextOffset As Short
     Public ConstantTable(31) As String
     Public MaxLineLength As Short
-    Public CurrentDay As Short
-    Public CurrentMonth As Short
+    Public LuckChangeDay As Short
+    Public LuckChangeMonth As Short
     Public UseAltRule126 As Boolean
     Public PrimaryLabel As String
     Public SecondaryLabel As String

@@ -22,9 +22,9 @@ Module BaziFortuneScorer
         Dim yearBranches(90) As String
         Dim sameCount, diffCount As Short
         Dim startAge, age As Short
-        ' The start moves one year later when the current month and day fall before the base month
+        ' The start moves one year later when the luck-change month and day fall before the base month
         ' and day.
-        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
+        If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or (BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.YearsToLuckStart + 1
         Else
             startAge = BaziChart.YearsToLuckStart

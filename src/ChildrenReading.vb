@@ -699,9 +699,9 @@ Module ChildrenReading
 
         End If
 
-        ' For integer values this holds when DayIndex - TrueSolarYear is from 24 to 44; both bounds
+        ' For integer values this holds when CurrentYear - TrueSolarYear is from 24 to 44; both bounds
         ' are exclusive as written.
-        If BaziChart.Gender2 = "女" And BaziChart.DayIndex - BaziChart.TrueSolarYear > 23 And BaziChart.DayIndex - BaziChart.TrueSolarYear < 45 Then
+        If BaziChart.Gender2 = "女" And BaziChart.CurrentYear - BaziChart.TrueSolarYear > 23 And BaziChart.CurrentYear - BaziChart.TrueSolarYear < 45 Then
             itemNumber = itemNumber + 1
             Report = Report & "　　" & itemNumber & "、如果怀孕，预产之年如与丈夫四柱时支相冲，要预防流产。" & vbCrLf
 

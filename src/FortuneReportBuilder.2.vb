@@ -15,8 +15,8 @@ Dim date3(100) As String
 Dim loop1 As Short
 Dim A3 As Short
 ' And binds tighter than Or, so this reads "earlier month, or same month and earlier day". When
-' the current month and day fall before the base month and day, A3 is one more than YearsToLuckStart.
-If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay Then
+' the luck-change month and day fall before the base month and day, A3 is one more than YearsToLuckStart.
+If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay Then
 A3 = BaziChart.YearsToLuckStart + 1
 Else
 A3 = BaziChart.YearsToLuckStart

@@ -25,10 +25,10 @@ Partial Module FortuneReportBuilder
         ' remark at 536 stays off for that year and for every later year of the report.
         IsInitialized = False
         Dim 推算流年始点 As Short
-        ' This is the offset where luck periods begin. When CurrentMonth and CurrentDay fall
+        ' This is the offset where luck periods begin. When LuckChangeMonth and LuckChangeDay fall
         ' before LunarBirthMonth and LunarBirthDay, it moves one offset later. The loop at 45 writes index 79
         ' plus this value into arrays that end at 100, so it must not exceed 21.
-        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
+        If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or (BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay) Then
             推算流年始点 = BaziChart.YearsToLuckStart + 1
         Else
             推算流年始点 = BaziChart.YearsToLuckStart

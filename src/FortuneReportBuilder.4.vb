@@ -23,10 +23,10 @@ Partial Module FortuneReportBuilder
         Dim yearBranchGods As String() = New String(100) {}
         Dim startAge As Short
         ' startAge is the age after which LuckPillars(0) takes over. It is YearsToLuckStart, plus one
-        ' when the current month and day fall before LunarBirthMonth and LunarBirthDay. Example: YearsToLuckStart 3
-        ' with CurrentMonth 2 and LunarBirthMonth 5 gives 4. YearsToLuckStart 3 with CurrentMonth equal to
-        ' LunarBirthMonth, CurrentDay 20 and LunarBirthDay 10 stays 3.
-        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
+        ' when the luck-change month and day fall before LunarBirthMonth and LunarBirthDay. Example: YearsToLuckStart 3
+        ' with LuckChangeMonth 2 and LunarBirthMonth 5 gives 4. YearsToLuckStart 3 with LuckChangeMonth equal to
+        ' LunarBirthMonth, LuckChangeDay 20 and LunarBirthDay 10 stays 3.
+        If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or (BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.YearsToLuckStart + 1S
         Else
             startAge = BaziChart.YearsToLuckStart

@@ -27,10 +27,10 @@ Partial Module FortuneReportBuilder
         Dim index As Int16
         Dim branchIndex As Int16
         Dim stemIndex As Int16
-        ' startAge is YearsToLuckStart, plus one when CurrentMonth and CurrentDay fall before LunarBirthMonth
-        ' and LunarBirthDay. Example: with LunarBirthMonth 5 and LunarBirthDay 10, a current date of month 5 day 9
+        ' startAge is YearsToLuckStart, plus one when LuckChangeMonth and LuckChangeDay fall before LunarBirthMonth
+        ' and LunarBirthDay. Example: with LunarBirthMonth 5 and LunarBirthDay 10, a luck-change date of month 5 day 9
         ' adds one; month 5 day 10 does not.
-        If BaziChart.CurrentMonth < BaziChart.LunarBirthMonth Or (BaziChart.CurrentMonth = BaziChart.LunarBirthMonth And BaziChart.CurrentDay < BaziChart.LunarBirthDay) Then
+        If BaziChart.LuckChangeMonth < BaziChart.LunarBirthMonth Or (BaziChart.LuckChangeMonth = BaziChart.LunarBirthMonth And BaziChart.LuckChangeDay < BaziChart.LunarBirthDay) Then
             startAge = BaziChart.YearsToLuckStart + 1
         Else
             startAge = BaziChart.YearsToLuckStart

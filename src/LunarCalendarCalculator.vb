@@ -131,7 +131,7 @@ Module LunarCalendarCalculator
 
         BaziChart.ElementText = "当月节气：" & BaziChart.SolarTermsFirstHalf(birthMonth) & "（" & jieqiDays(1) & "日" & jieqiHours(1) & "：" & jieqiMinutes(1) & "）；中气：" & BaziChart.SolarTermsSecondHalf(birthMonth) & _
             "（" & zhongqiDay & "日" & zhongqiHour & "：" & zhongqiMinute & "）"
-        BaziChart.YearStemIndex = jieqiDays(1)
+        BaziChart.JieDay = jieqiDays(1)
 
 
         ' Before the birth month's zhongqi the previous branch applies. At or after it, the next

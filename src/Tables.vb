@@ -9,7 +9,7 @@ Module Tables
     ''' period, and column 11 is only ever cleared.
     ''' </summary>
     Public Sub InitializeTables()
-        Dim currentMonthText As String = CStr(BaziChart.CurrentMonth)
+        Dim luckChangeMonthText As String = CStr(BaziChart.LuckChangeMonth)
         Dim index As Integer
         Dim col As Integer
         For index = 1 To 9

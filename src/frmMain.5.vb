@@ -74,7 +74,7 @@ Partial Friend Class frmMain
         ' CInt throws on empty, non-numeric or out-of-range text, and that case sets the abort
         ' flag, warns and returns. A decimal entry is rounded rather than rejected.
         Try
-            BaziChart.ColumnCount = CInt(GetTextBox0().Text)
+            BaziChart.FlowingYear = CInt(GetTextBox0().Text)
         Catch
             BaziChart.UseAltRule126 = True
             MessageBox.Show("串宫压运里输入的流年不对，请改正。")
@@ -86,13 +86,13 @@ Partial Friend Class frmMain
         ' above TrueSolarYear + 90 becomes TrueSolarYear + 60. The corrected value is written back to the
         ' text box. With TrueSolarYear 1990: an entry of 1980 becomes 2000, and an entry of 2090
         ' becomes 2050.
-        If BaziChart.ColumnCount < BaziChart.TrueSolarYear And _isActive = False Then
-            BaziChart.ColumnCount = BaziChart.TrueSolarYear + 10
-            GetTextBox0().Text = CStr(BaziChart.ColumnCount)
+        If BaziChart.FlowingYear < BaziChart.TrueSolarYear And _isActive = False Then
+            BaziChart.FlowingYear = BaziChart.TrueSolarYear + 10
+            GetTextBox0().Text = CStr(BaziChart.FlowingYear)
         End If
-        If BaziChart.ColumnCount > BaziChart.TrueSolarYear + 90 And _isActive = False Then
-            BaziChart.ColumnCount = BaziChart.TrueSolarYear + 60
-            GetTextBox0().Text = CStr(BaziChart.ColumnCount)
+        If BaziChart.FlowingYear > BaziChart.TrueSolarYear + 90 And _isActive = False Then
+            BaziChart.FlowingYear = BaziChart.TrueSolarYear + 60
+            GetTextBox0().Text = CStr(BaziChart.FlowingYear)
         End If
 
         ' The start of the box is given plain black 宋体 at DefaultScale before Text is replaced.
@@ -138,21 +138,21 @@ Partial Friend Class frmMain
             BaziChart.FillPillarCycle(BaziChart.PillarNames(3), BaziChart.PillarNames(4), BaziChart.PillarNames(2), BaziChart.GetGenderCode(BaziChart.Gender2))
             BaziChart.ComputeBirthDateTime(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute, BaziChart.LabelWidth, BaziChart.LabelHeight, BaziChart.IconSize, BaziChart.IconPadding)
 
-            BaziChart.CurrentDay = 0
-            BaziChart.CurrentMonth = 0
+            BaziChart.LuckChangeDay = 0
+            BaziChart.LuckChangeMonth = 0
             ' This works out the date in each change year when the luck cycle changes. It adds the
             ' day offset to LunarBirthDay, treating every month as 30 days. Day 30 Mod 30 gives 0, so
             ' that case maps back to 30 to keep the day in 1..30 for ChineseDayNames. Example:
             ' DaysToLuckStart 15 and LunarBirthDay 20 give 35, so the day is 5 and one month carries. DaysToLuckStart
             ' 10 and LunarBirthDay 20 give exactly 30, so the day is 30 with no carry.
-            BaziChart.CurrentDay = CShort((BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay) Mod 30)
-            If BaziChart.CurrentDay = 0 Then BaziChart.CurrentDay = 30
-            If BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay > 30 Then BaziChart.CurrentMonth = 1
+            BaziChart.LuckChangeDay = CShort((BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay) Mod 30)
+            If BaziChart.LuckChangeDay = 0 Then BaziChart.LuckChangeDay = 30
+            If BaziChart.DaysToLuckStart + BaziChart.LunarBirthDay > 30 Then BaziChart.LuckChangeMonth = 1
             ' The month is the carry plus MonthsToLuckStart plus LunarBirthMonth, wrapped into 1..12 so it can
             ' index ChineseMonthNames. Example: carry 1, MonthsToLuckStart 8 and LunarBirthMonth 6 give 15 Mod
             ' 12 = 3.
-            BaziChart.CurrentMonth = CShort((BaziChart.CurrentMonth + BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth) Mod 12)
-            If BaziChart.CurrentMonth = 0 Then BaziChart.CurrentMonth = 12
+            BaziChart.LuckChangeMonth = CShort((BaziChart.LuckChangeMonth + BaziChart.MonthsToLuckStart + BaziChart.LunarBirthMonth) Mod 12)
+            If BaziChart.LuckChangeMonth = 0 Then BaziChart.LuckChangeMonth = 12
             ' FirstLuckAge is the first luck age printed under the luck pillars. It is YearsToLuckStart,
             ' plus one when MonthsToLuckStart + LunarBirthMonth passes 12. Example: YearsToLuckStart 3, MonthsToLuckStart 8
             ' and LunarBirthMonth 6 give 14 > 12, so FirstLuckAge is 4 and the ages shown are 4, 14, 24 and so
@@ -246,8 +246,8 @@ Partial Friend Class frmMain
                 LifeStageCalculator.PillarStems(3, 0) & LifeStageCalculator.PillarStems(3, 1) & LifeStageCalculator.PillarStems(3, 2) & vbCrLf
             ' The start of luck is printed as years, months and days after birth (YearsToLuckStart,
             ' MonthsToLuckStart, DaysToLuckStart). The change date inside each change year comes from
-            ' CurrentMonth and CurrentDay computed above.
-            BaziChart.PengZuText = BaziChart.PengZuText & vbCrLf & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+            ' LuckChangeMonth and LuckChangeDay computed above.
+            BaziChart.PengZuText = BaziChart.PengZuText & vbCrLf & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日交运。" & vbCrLf & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & LifeStageCalculator.CycleStemMarks(0) & "　　　" & LifeStageCalculator.CycleStemMarks(1) & "　　　" & LifeStageCalculator.CycleStemMarks(2) & "　　　" & LifeStageCalculator.CycleStemMarks(3) & "　　　" & LifeStageCalculator.CycleStemMarks(4) & "　　　" & LifeStageCalculator.CycleStemMarks(5) & "　　　" & LifeStageCalculator.CycleStemMarks(6) & "　　　" & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "大运：" & BaziChart.LuckPillars(0) & "　　" & BaziChart.LuckPillars(1) & "　　" & BaziChart.LuckPillars(2) & "　　" & BaziChart.LuckPillars(3) & "　　" & BaziChart.LuckPillars(4) & "　　" & BaziChart.LuckPillars(5) & "　　" & BaziChart.LuckPillars(6) & "　　" & BaziChart.LuckPillars(7) & vbCrLf
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.FirstLuckAge
@@ -264,14 +264,14 @@ Partial Friend Class frmMain
             ' the same month and day. Example: LuckStartYear 1994 gives 1994 to 2004 for the first
             ' header and 2064 to 2074 for the eighth, 80 years in all. These headers must be
             ' filled before the fortune report built further down.
-            FortuneReportBuilder.ColumnHeaders(0) = BaziChart.LuckStartYear & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(1) = (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(2) = (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(3) = (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(4) = (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(5) = (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(6) = (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
-            FortuneReportBuilder.ColumnHeaders(7) = (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日--" & (BaziChart.LuckStartYear + 80) & "年" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(0) = BaziChart.LuckStartYear & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(1) = (BaziChart.LuckStartYear + 10) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(2) = (BaziChart.LuckStartYear + 20) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(3) = (BaziChart.LuckStartYear + 30) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(4) = (BaziChart.LuckStartYear + 40) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(5) = (BaziChart.LuckStartYear + 50) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(6) = (BaziChart.LuckStartYear + 60) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
+            FortuneReportBuilder.ColumnHeaders(7) = (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 80) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
 
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.LuckStartYear & "　　" & (BaziChart.LuckStartYear + 10) & "　　" & (BaziChart.LuckStartYear + 20) & "　　" & (BaziChart.LuckStartYear + 30) & "　　" & (BaziChart.LuckStartYear + 40) & "　　" & (BaziChart.LuckStartYear + 50) & "　　" & (BaziChart.LuckStartYear + 60) & "　　" & (BaziChart.LuckStartYear + 70) & vbCrLf
             ' Three layout options follow (UseAltRule115, UseAltRule116 and UseAltRule117). Each
@@ -315,7 +315,7 @@ Partial Friend Class frmMain
                     BaziChart.FirstLineText = BaziChart.FirstLineText & vbCrLf
                 End If
                 BaziChart.FirstLineText = BaziChart.FirstLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.FirstLineText = BaziChart.FirstLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.FirstLineText = BaziChart.FirstLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(0) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
                 ' Each luck pillar is a two-character string. Mid$ takes the stem as character 1
                 ' and the branch as character 2 so they print on separate rows. A shorter string
@@ -424,7 +424,7 @@ Partial Friend Class frmMain
                     BaziChart.SecondLineText = BaziChart.SecondLineText & vbCrLf
                 End If
                 BaziChart.SecondLineText = BaziChart.SecondLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.SecondLineText = BaziChart.SecondLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.SecondLineText = BaziChart.SecondLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(7) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(0) & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "大运：　　 " & Mid$(BaziChart.LuckPillars(7), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(6), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(5), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(4), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(3), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(2), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(1), 1, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(0), 1, 1) & vbCrLf &
                     "　　　　　 " & Mid$(BaziChart.LuckPillars(7), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(6), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(5), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(4), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(3), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(2), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(1), 2, 1) & "　　　 " & Mid$(BaziChart.LuckPillars(0), 2, 1) & vbCrLf
@@ -517,7 +517,7 @@ Partial Friend Class frmMain
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & vbCrLf
                 End If
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & BaziChart.ElementText & vbCrLf & vbCrLf
-                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.CurrentMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.CurrentDay) & "日交运。" & vbCrLf & vbCrLf
+                BaziChart.ThirdLineText = BaziChart.ThirdLineText & "命主从" & BaziChart.YearsToLuckStart & "岁" & BaziChart.MonthsToLuckStart & "月" & BaziChart.DaysToLuckStart & "天开始行大运，于每一交运年的" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日交运。" & vbCrLf & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " & LifeStageCalculator.CycleStemMarks(0) & "　　　 " & LifeStageCalculator.CycleStemMarks(1) & "　　　 " & LifeStageCalculator.CycleStemMarks(2) & "　　　 " & LifeStageCalculator.CycleStemMarks(3) & "　　　 " & LifeStageCalculator.CycleStemMarks(4) & "　　　 " & LifeStageCalculator.CycleStemMarks(5) & "　　　 " & LifeStageCalculator.CycleStemMarks(6) & "　　　 " & LifeStageCalculator.CycleStemMarks(7) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "大运：　　 " & BaziChart.LuckPillars(0) & "　　 " & BaziChart.LuckPillars(1) & "　　 " & BaziChart.LuckPillars(2) & "　　 " & BaziChart.LuckPillars(3) & "　　 " & BaziChart.LuckPillars(4) & "　　 " & BaziChart.LuckPillars(5) & "　　 " & BaziChart.LuckPillars(6) & "　　 " & BaziChart.LuckPillars(7) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "　　　　　 " &

@@ -57,10 +57,10 @@ Public Class ReportSectionTests
     <Test>
     Public Sub NineStarsRuleTheYearByAgeAndSex()
         BaziChart.LunarBirthYear = 1990
-        BaziChart.ColumnCount = 1990
+        BaziChart.FlowingYear = 1990
         BaziChart.Gender2 = "男"
         Assert.AreEqual("1990年虚岁1岁，罗睺星值年。", BaziChart.GetYearStarText())
-        BaziChart.ColumnCount = 1999
+        BaziChart.FlowingYear = 1999
         BaziChart.Gender2 = "女"
         StringAssert.Contains("计都星值年", BaziChart.GetYearStarText())
         BaziChart.Gender2 = ""
@@ -71,7 +71,7 @@ Public Class ReportSectionTests
     Public Sub EarthRulesTheLastEighteenDaysOfAFinalMonth()
         BaziChart.PillarNames(4) = "辰"
         BaziChart.TrueSolarMonth = 4
-        BaziChart.YearStemIndex = 5
+        BaziChart.JieDay = 5
         BaziChart.TrueSolarDay = 8
         Assert.AreEqual("辰月木旺用事。", BaziChart.GetElementInCharge())
         BaziChart.TrueSolarDay = 25
@@ -85,7 +85,7 @@ Public Class ReportSectionTests
     Public Sub LifePalaceSignAndTheFlowingYearsPalace()
         Assert.AreEqual("子宫，宝瓶宫，命主土星。", BaziChart.GetLifePalaceText("子"))
         BaziChart.LifePalacePillars(1) = "子"
-        BaziChart.ColumnCount = 2007
+        BaziChart.FlowingYear = 2007
         BaziChart.BuildLifePalaceTrend()
         StringAssert.StartsWith("命宫子　财帛宫亥　兄弟宫戌", BaziChart.TextC)
         StringAssert.Contains("2007年丁亥，流年太岁入财帛宫。", BaziChart.TextC)
