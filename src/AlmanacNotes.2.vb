@@ -12,13 +12,13 @@ Partial Module AlmanacNotes
         ' result. Any other stem leaves every output untouched.
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "寅" Then
             ' Appended before the gate, so this line is added even when the score is out of range
-            ' or ShowLunarDate is True.
+            ' or HasChosenFavouredGods is True.
             AnalysisText += "丙火生于寅月(壬庚)：壬水为用，庚金发水之源为佐。"
             ' Every block repeats this gate: PillarIndex from -20 to 20 inclusive and
-            ' ShowLunarDate False. Outside it only the classic line reaches AnalysisText, with no
+            ' HasChosenFavouredGods False. Outside it only the classic line reaches AnalysisText, with no
             ' flags and no TimeLabel text. VB's And evaluates all three operands, not stopping at
             ' the first False. Changing the range means editing all 24 copies.
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) >= 4 Then
                     ' Across every branch in this method the flags move in pairs that track the
                     ' text. 13/14 come with labels naming water, 15/16 with wood or seal, 19/20
@@ -58,7 +58,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "卯" Then
             AnalysisText += "丙火生于卯月(壬己)：专用壬水，水多用戊制之，身弱用印化之，无壬用己。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Unlike the 寅 block, the threshold here is 3 with no separate case for 4 or more.
                 ' At sum 3 or more, PillarIndex 0 falls into the seal branch (<= 0) rather than
                 ' the earth branch.
@@ -81,7 +81,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "辰" Then
             AnalysisText += "丙火生于辰月(壬甲)：专用壬水，土重以甲为佐。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' This month uses tallies 29 and 27 with threshold 4, not the 23 + 22 pair. The
                 ' first two branches set the same four flags and differ only in label text. The
                 ' third sets just 13/14.
@@ -106,7 +106,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "巳" Then
             AnalysisText += "丙火生于巳月(壬庚癸)：壬水为用，以庚为佐，忌戊制壬，无壬用癸。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Boundary example: PillarIndex -5 takes the seal branch, -4 the water branch.
                 ' Both halves set 13/14; only 21/22 versus 15/16 differ.
                 If BaZiPatternDeterminer.PillarIndex > -5 Then
@@ -126,7 +126,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "午" Then
             AnalysisText += "丙火生于午月(壬庚)：壬庚以通根申宫为妙。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Threshold -10 here and in the 未 block, against -5 for 巳. PillarIndex -10 takes
                 ' the seal branch, -9 the water branch.
                 If BaZiPatternDeterminer.PillarIndex > -10 Then
@@ -146,7 +146,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "未" Then
             AnalysisText += "丙火生于未月(壬庚)：壬水为用，以庚为佐。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > -10 Then
                     FourPillarsChart.SpareFlag22 = True
                     FourPillarsChart.SpareFlag21 = True
@@ -163,7 +163,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "申" Then
             AnalysisText += "丙火生于申月(壬戊)：壬水通根申宫，壬多必取戊制。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' 申 and 酉 run identical tests on the 29 + 27 sum at threshold 3 and set identical
                 ' flags. Only the month name in the label differs.
                 If (StemBranchRules.ElementTally29 + StemBranchRules.ElementTally27) >= 3 Then
@@ -181,7 +181,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "酉" Then
             AnalysisText += "丙火生于酉月(壬癸)：四柱多丙，一壬高透为奇，无壬用癸。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If (StemBranchRules.ElementTally29 + StemBranchRules.ElementTally27) >= 3 Then
                     FourPillarsChart.SpareFlag15 = True
                     FourPillarsChart.SpareFlag16 = True
@@ -197,7 +197,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "戌" Then
             AnalysisText += "丙火生于戌月(甲壬)：忌土晦光，先取甲疏土，次用壬水。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) >= 3 Then
                     FourPillarsChart.SpareFlag15 = True
                     FourPillarsChart.SpareFlag16 = True
@@ -223,7 +223,7 @@ Partial Module AlmanacNotes
             ' 25 + 28 tally, so a chart where both sums reach 3 takes the water branch and never
             ' the fire one. The PillarIndex tests run only when neither sum reaches 3, and between
             ' them <= 0 and > 0 cover every remaining value.
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' A water sum of 3 or more wins even when PillarIndex would pick another branch.
                 If (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) >= 3 Then
                     FourPillarsChart.SpareFlag15 = True
@@ -253,7 +253,7 @@ Partial Module AlmanacNotes
             ' Same chain and order as the 亥 block: water tally first, then the 25 + 28 tally, then
             ' the PillarIndex sign. Only the last two branches differ from 亥, here earth flags
             ' 19/20 instead of wood 15/16 when PillarIndex <= 0.
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If (StemBranchRules.ElementTally23 + StemBranchRules.ElementTally22) >= 3 Then
                     FourPillarsChart.SpareFlag15 = True
                     FourPillarsChart.SpareFlag16 = True
@@ -279,7 +279,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丙" And BaziChart.PillarNames(4) = "丑" Then
             AnalysisText += "丙火生于丑月(壬甲)：喜壬为用，土多不可少甲。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' No water-tally test here, unlike 亥 and 子. A fire sum below 3 goes straight to
                 ' the PillarIndex sign.
                 If (StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28) >= 3 Then
@@ -303,7 +303,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "寅" Then
             AnalysisText += "丁火生于寅月(甲庚)：用庚金劈甲引丁。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Every 丁 block splits on PillarIndex alone and never reads a tally. The threshold
                 ' is 5 for 寅, 卯, 辰 and 未, 0 for 巳, -5 for 午, 申, 酉 and 戌, and -8 for 亥, 子 and 丑.
                 ' Above it the chart gets 13/14/21/22; at or below it, 21/22/15/16. So 21/22 end
@@ -325,7 +325,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "卯" Then
             AnalysisText += "丁火生于卯月(庚甲)：以庚去乙，以甲引丁。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Same threshold 5 as 寅: PillarIndex 5 takes the wood branch, 6 the water branch.
                 If BaZiPatternDeterminer.PillarIndex > 5 Then
                     FourPillarsChart.SpareFlag13 = True
@@ -344,7 +344,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "辰" Then
             AnalysisText += "丁火生于辰月(甲庚)：用甲木引丁、制土，次看庚金，木盛用庚，水盛用戊。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > 5 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True
@@ -362,7 +362,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "巳" Then
             AnalysisText += "丁火生于巳月(甲庚)：取甲引丁，甲多又取庚为先。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Threshold 0 for this month: PillarIndex 0 takes the wood branch and 1 takes the
                 ' water branch.
                 If BaZiPatternDeterminer.PillarIndex > 0 Then
@@ -382,7 +382,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "午" Then
             AnalysisText += "丁火生于午月(壬癸庚)：火多以庚壬两透为贵，无壬用癸，为独杀当权。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Threshold -5: PillarIndex -5 takes the wood branch, -4 the water branch.
                 If BaZiPatternDeterminer.PillarIndex > -5 Then
                     FourPillarsChart.SpareFlag13 = True
@@ -401,7 +401,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "未" Then
             AnalysisText += "丁火生于未月(甲庚壬)：以甲木化壬引丁为用，用甲不能无庚，取庚为佐。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > 5 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True
@@ -419,7 +419,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "申" Then
             AnalysisText += "丁火生于申月(甲庚丙戊)：取庚劈甲，无甲用乙，用丙暖金晒甲，无庚甲而用乙者，见丙为枯草引灯。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Same -5 threshold and flags as 午, 酉 and 戌 months.
                 If BaZiPatternDeterminer.PillarIndex > -5 Then
                     FourPillarsChart.SpareFlag13 = True
@@ -438,7 +438,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "酉" Then
             AnalysisText += "丁火生于酉月(甲庚丙戊)：取庚劈甲，无甲用乙，用丙暖金晒甲，无庚甲而用乙者，见丙为枯草引灯。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > -5 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True
@@ -456,7 +456,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "戌" Then
             AnalysisText += "丁火生于戌月(甲庚戊)：甲为主，庚为佐。一派戊土无甲，为伤官伤尽。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > -5 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True
@@ -474,7 +474,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "亥" Then
             AnalysisText += "丁火生于亥月(甲庚)：庚金劈甲引丁，甲木为尊，庚金为佐，戊癸权宜酌用。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 ' Threshold -8, shared with 子 and 丑: PillarIndex -8 takes the wood branch, -7 the
                 ' water branch.
                 If BaZiPatternDeterminer.PillarIndex > -8 Then
@@ -494,7 +494,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "子" Then
             AnalysisText += "丁火生于子月(甲庚)：庚金劈甲引丁，甲木为尊，庚金为佐，戊癸权宜酌用。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > -8 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True
@@ -512,7 +512,7 @@ Partial Module AlmanacNotes
         End If
         If BaziChart.PillarNames(5) = "丁" And BaziChart.PillarNames(4) = "丑" Then
             AnalysisText += "丁火生于丑月(甲庚)：庚金劈甲引丁，甲木为尊，庚金为佐，戊癸权宜酌用。"
-            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.ShowLunarDate = False Then
+            If BaZiPatternDeterminer.PillarIndex <= 20 And BaZiPatternDeterminer.PillarIndex >= -20 And BaziChart.HasChosenFavouredGods = False Then
                 If BaZiPatternDeterminer.PillarIndex > -8 Then
                     FourPillarsChart.SpareFlag13 = True
                     FourPillarsChart.SpareFlag14 = True

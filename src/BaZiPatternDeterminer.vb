@@ -72,7 +72,7 @@ Partial Module BaZiPatternDeterminer
 
     ''' <summary>
     ''' Works out the pattern (格局) and the favourable gods. Unless they were picked by hand in
-    ''' FavouredGodsForm (BaziChart.ShowLunarDate), the pattern and favourable-god flags start clear
+    ''' FavouredGodsForm (BaziChart.HasChosenFavouredGods), the pattern and favourable-god flags start clear
     ''' and DeterminePattern sets them, with its reasoning in TimeLabel. HourLabel takes the ordinary
     ''' pattern from DetermineStructure, whose flag is raised, then any special pattern from
     ''' DetectPattern and then TimeLabel, after the 《穷通宝鉴》 seasonal rules of the day stem have
@@ -80,7 +80,7 @@ Partial Module BaZiPatternDeterminer
     ''' </summary>
     Public Sub DeterminePatternAndFavouredGods()
         TimeLabel = ""
-        If Not BaziChart.ShowLunarDate Then
+        If Not BaziChart.HasChosenFavouredGods Then
             ResetPatternFlags()
             DeterminePattern()
         End If

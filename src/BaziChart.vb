@@ -36,7 +36,7 @@ Partial Module BaziChart
     Public StarText As String
     Public UseSolarTerms As Boolean
     Public BirthInputText As String
-    Public ShowLunarDate As Boolean
+    Public HasChosenFavouredGods As Boolean
     Public FirstLuckAge As Short
     Public ChongText As String
     Public ShaText As String

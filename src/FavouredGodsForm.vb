@@ -7,7 +7,7 @@ Friend Class FavouredGodsForm
     Inherits System.Windows.Forms.Form
     Private Sub cmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CancelCmd.Click
         ' Cancel leaves the stored flags as they were, so choices saved on an earlier OK remain.
-        BaziChart.ShowLunarDate = False
+        BaziChart.HasChosenFavouredGods = False
         Me.Close()
     End Sub
 
@@ -34,11 +34,11 @@ Friend Class FavouredGodsForm
         If Not FourPillarsChart.SpareFlag13 And Not FourPillarsChart.SpareFlag14 And Not FourPillarsChart.SpareFlag20 And Not FourPillarsChart.SpareFlag19 And Not FourPillarsChart.SpareFlag21 And Not FourPillarsChart.SpareFlag22 And Not FourPillarsChart.SpareFlag15 And Not FourPillarsChart.SpareFlag16 And Not FourPillarsChart.SpareFlag17 And Not FourPillarsChart.SpareFlag18 And Not FourPillarsChart.SpareFlag24 And Not FourPillarsChart.SpareFlag26 And Not FourPillarsChart.SpareFlag27 And Not FourPillarsChart.SpareFlag23 And Not FourPillarsChart.SpareFlag25 Then
             ' The dialog stays open. If it is then closed from the title bar, the value stays
             ' False.
-            BaziChart.ShowLunarDate = False
+            BaziChart.HasChosenFavouredGods = False
             MsgBox("您没有选任何喜用神，如果不想选，点击'取消'按钮。")
             Exit Sub
         End If
-        BaziChart.ShowLunarDate = True
+        BaziChart.HasChosenFavouredGods = True
         Me.Close()
     End Sub
 

@@ -690,8 +690,8 @@ Partial Friend Class frmMain
     Public Sub ShowOptionsDialog3(ByVal sender As Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
         My.Forms.FavouredGodsForm.ShowDialog()
         ' ShowDialog blocks, so this reads the flag as the dialog left it. The chart is rebuilt
-        ' only when ShowLunarDate is on.
-        If BaziChart.ShowLunarDate = True Then
+        ' only when HasChosenFavouredGods is on.
+        If BaziChart.HasChosenFavouredGods = True Then
             Call GetFourthButton.PerformClick()
         End If
     End Sub

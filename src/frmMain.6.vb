@@ -32,7 +32,7 @@ Partial Friend Class frmMain
         ' When this is skipped, the combo boxes keep their values.
         If Not BaziChart.UseAltRule126 AndAlso Not _configShort0 = 1 Then
             Call SaveHighlightedReport()
-            BaziChart.ShowLunarDate = False
+            BaziChart.HasChosenFavouredGods = False
 
             '判断是不是阴立春
             If BaziChart.CalendarTypeText = "阴" And Not BaziChart.TrueSolarHour = 23 Then
