@@ -157,7 +157,7 @@ Partial Module BaziChart
     ''' At hour 23 this decides where the day advances. False makes ComputeGanzhi move the day
     ''' pillar forward. True keeps the day pillar and makes ComputeMonthStem use the next stem.
     ''' </summary>
-    Public IsLeapMonth As Boolean
+    Public UseLateRatHour As Boolean
     Public UseAltRule111 As Boolean
     Public UseAltRule112 As Boolean
     Public UseAltRule113 As Boolean
@@ -231,7 +231,7 @@ Partial Module BaziChart
     Public MaxLineLength As Short
     Public LuckChangeDay As Short
     Public LuckChangeMonth As Short
-    Public UseAltRule126 As Boolean
+    Public IsBuildAborted As Boolean
     Public PrimaryLabel As String
     Public SecondaryLabel As String
     Public UseAltRule127 As Boolean
@@ -471,9 +471,9 @@ Partial Module BaziChart
         ' 0 → 1 子, 1 and 2 → 2 丑, and 21 and 22 → 12 亥.
         If hour < 23 Then PillarNames(8) = EarthlyBranches(Int((hour + 1) / 2 + 1))
         Dim i As Short = GetStemIndex(PillarNames(5))
-        ' For hour 23 with IsLeapMonth True, ComputeGanzhi kept the day pillar, so the next day's
+        ' For hour 23 with UseLateRatHour True, ComputeGanzhi kept the day pillar, so the next day's
         ' stem is used here instead, with 癸 (10) wrapping to 甲 (1).
-        If hour = 23 And IsLeapMonth = True Then
+        If hour = 23 And UseLateRatHour = True Then
             i = i + 1
             If i = 11 Then i = 1
         End If
@@ -575,10 +575,10 @@ Partial Module BaziChart
         Dim daysBefore As Short = 0
         Dim monthCounter As Short = 1
         Dim monthIndex As Short = month
-        ' When the hour is 23 and IsLeapMonth is False, the day pillar comes from the next day.
+        ' When the hour is 23 and UseLateRatHour is False, the day pillar comes from the next day.
         ' day is ByRef, so the caller's value is raised here and lowered again at the end.
         ' Everything in between, including GetCenturyCorrection, sees the raised day.
-        If hour = 23 And IsLeapMonth = False Then
+        If hour = 23 And UseLateRatHour = False Then
             ' The day may reach 32 (December 31 plus one). Nothing checks it against DaysInMonth,
             ' so the count simply runs one day further.
             day = day + 1
@@ -613,7 +613,7 @@ Partial Module BaziChart
         ' this must run before it.
         PillarNames(5) = Mid(ganzhi, 1, 1)
         PillarNames(6) = Mid(ganzhi, 2, 1)
-        If hour = 23 And IsLeapMonth = False Then
+        If hour = 23 And UseLateRatHour = False Then
             day = day - 1
         End If
     End Sub

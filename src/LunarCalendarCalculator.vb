@@ -80,7 +80,7 @@ Module LunarCalendarCalculator
 
             Catch error1 As Exception
                 MsgBox(error1.Message)
-                BaziChart.UseAltRule126 = True
+                BaziChart.IsBuildAborted = True
                 Exit Sub
             End Try
         End Using
@@ -118,7 +118,7 @@ Module LunarCalendarCalculator
 
             Catch error2 As Exception
                 MsgBox(error2.Message)
-                BaziChart.UseAltRule126 = True
+                BaziChart.IsBuildAborted = True
                 Exit Sub
             End Try
 
@@ -282,7 +282,7 @@ Module LunarCalendarCalculator
 
             Catch error3
                 MsgBox(error3.Message)
-                BaziChart.UseAltRule126 = True
+                BaziChart.IsBuildAborted = True
                 Exit Sub
             End Try
 
@@ -371,9 +371,8 @@ Module LunarCalendarCalculator
         ' example, a jieqi on solar day 5 that is lunar day 14, with a birth on the 20th, gives 14
         ' + 15 = 29.
         BaziChart.LunarBirthDay = jieqiLunarDay + dayOffset
-        ' An hour of 23 already counts toward the next day, unless the chart is marked as a leap
-        ' month.
-        If birthHour = 23 And Not BaziChart.IsLeapMonth Then
+        ' An hour of 23 already counts toward the next day, unless UseLateRatHour (夜子时) is set.
+        If birthHour = 23 And Not BaziChart.UseLateRatHour Then
             BaziChart.LunarBirthDay = BaziChart.LunarBirthDay + 1
         End If
 
@@ -592,7 +591,7 @@ Module LunarCalendarCalculator
                     reader.Close()
                 Catch queryError
                     MsgBox(queryError.Message)
-                    BaziChart.UseAltRule126 = True
+                    BaziChart.IsBuildAborted = True
                     Exit Sub
 
                 End Try

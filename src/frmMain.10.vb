@@ -21,9 +21,9 @@ Partial Friend Class frmMain
         ' The input box shows the preset's name, not a typed date.
         GetInputTextBox.Text = "陈果夫"
         Call BuildChart()
-        ' When UseAltRule126 is set, the print control is cleared and the report is neither saved
+        ' When IsBuildAborted is set, the print control is cleared and the report is neither saved
         ' nor copied back into the combo boxes.
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -42,7 +42,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "郭沫若"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -61,7 +61,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "贺龙"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -80,7 +80,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "陈毅"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -99,7 +99,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "陈伯达"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -118,7 +118,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "朱德"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -137,7 +137,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "李连杰"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -156,7 +156,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "李敖"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -175,7 +175,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "李登辉"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -194,7 +194,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "连战"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -213,7 +213,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "李嘉诚"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -232,7 +232,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "里根"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -251,7 +251,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "肯尼迪"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -270,7 +270,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "布什"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -289,7 +289,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "小布什"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -308,7 +308,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "希特勒"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -327,7 +327,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "茅盾"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -346,7 +346,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "瞿秋白"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -370,7 +370,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "乔丹"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -393,7 +393,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "史泰龙"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -413,7 +413,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "玛丽莲·梦露"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()
@@ -434,7 +434,7 @@ Partial Friend Class frmMain
         _isActive = True
         GetInputTextBox.Text = "伊利沙白女王二世"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             Call SaveHighlightedReport()

@@ -12,10 +12,10 @@ Partial Friend Class frmMain
         Dim leapMark As String = ""
         Dim strengthText As String = ""
         _headerText = ""
-        ' UseAltRule126 is the abort signal for this method. It is cleared here and checked after
+        ' IsBuildAborted is the abort signal for this method. It is cleared here and checked after
         ' the lunar conversion and after BuildSolarTermInfo; when True the print control is
         ' emptied and the build stops. It goes back to False at the very end of a successful run.
-        BaziChart.UseAltRule126 = False
+        BaziChart.IsBuildAborted = False
         ' LifeStageText is reset only in the registered case, because only that branch uses it.
         ' The optional sections append to it, so without this reset each build would repeat the
         ' previous run's sections.
@@ -55,7 +55,7 @@ Partial Friend Class frmMain
             End If
             ' The abort flag was False after the reset at the top, so only the calls since then
             ' can have raised it, including any handler fired by unticking the checkbox.
-            If BaziChart.UseAltRule126 = True Then
+            If BaziChart.IsBuildAborted = True Then
                 GetPrintControl().Text = ""
                 Cursor = Cursors.Default
                 Exit Sub
@@ -76,7 +76,7 @@ Partial Friend Class frmMain
         Try
             BaziChart.FlowingYear = CInt(GetTextBox0().Text)
         Catch
-            BaziChart.UseAltRule126 = True
+            BaziChart.IsBuildAborted = True
             MessageBox.Show("串宫压运里输入的流年不对，请改正。")
             Cursor = Cursors.Default
             Exit Sub
@@ -110,7 +110,7 @@ Partial Friend Class frmMain
         ' feed the solar-term and stem-branch steps. BuildSolarTermInfo can raise the abort flag,
         ' so the check after it must stay before ComputeGanzhi.
         LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute)
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl().Text = ""
             Cursor = Cursors.Default
             Exit Sub
@@ -919,7 +919,7 @@ Partial Friend Class frmMain
             GetPrintControl().Text = BaziChart.WarningText
             GetTextBox1().Text = BaziChart.GodText
             _isPrinting = True
-            BaziChart.UseAltRule126 = False
+            BaziChart.IsBuildAborted = False
             Cursor = Cursors.Default
         Else
             GetPrintControl().Text = _unregisteredMessage

@@ -30,7 +30,7 @@ Partial Friend Class frmMain
         _isActive = False
         Call cmdRefreshPaibazi_Click()
         ' When this is skipped, the combo boxes keep their values.
-        If Not BaziChart.UseAltRule126 AndAlso Not _configShort0 = 1 Then
+        If Not BaziChart.IsBuildAborted AndAlso Not _configShort0 = 1 Then
             Call SaveHighlightedReport()
             BaziChart.HasChosenFavouredGods = False
 
@@ -44,11 +44,11 @@ Partial Friend Class frmMain
             If BaziChart.CalendarTypeText = "阴" And BaziChart.TrueSolarHour = 23 And BaziChart.LunarBirthDay >= 2 And BaziChart.LunarBirthDay <= 30 Then
                 GetComboBox6().Text = BaziChart.LunarBirthYear
                 GetComboBox5().Text = BaziChart.LunarBirthMonth
-                If BaziChart.IsLeapMonth Then
+                If BaziChart.UseLateRatHour Then
                     GetComboBox4().Text = BaziChart.LunarBirthDay
                 Else
-                    ' With the "阴" marker, TrueSolarHour 23 and LunarBirthDay from 2 to 30, a non-leap
-                    ' month shows the previous day, so 15 becomes 14; leap months keep LunarBirthDay.
+                    ' With the "阴" marker, TrueSolarHour 23 and LunarBirthDay from 2 to 30, and 夜子时 off, the box
+                    ' shows the previous day, so 15 becomes 14; with UseLateRatHour set it keeps LunarBirthDay.
                     GetComboBox4().Text = BaziChart.LunarBirthDay - 1
                 End If
             End If

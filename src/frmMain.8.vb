@@ -55,7 +55,7 @@ Partial Friend Class frmMain
         BaziChart.UseAltRule107 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaRiganLunm", "1"))
         BaziChart.UseAltRule108 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiafanfuyinSuishu", "1"))
         BaziChart.UseAltRule109 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaJiarukhzl", "0"))
-        BaziChart.IsLeapMonth = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaYezishi", "0"))
+        BaziChart.UseLateRatHour = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaYezishi", "0"))
         BaziChart.UseAltRule111 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaShuzimy", "1"))
         BaziChart.UseAltRule112 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujiaLiunianGZ", "1"))
         BaziChart.UseAltRule113 = CBool(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "FujianyrsLunming", "1"))
@@ -256,9 +256,9 @@ Partial Friend Class frmMain
         ' Set before BuildChart, so the flag is already True while the chart is built.
         _isActive = True
         BuildChart()
-        ' When UseAltRule126 is True the print control is emptied, and the report save and pillar
+        ' When IsBuildAborted is True the print control is emptied, and the report save and pillar
         ' refresh are skipped.
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             GetPrintControl.Text = ""
         Else
             SaveHighlightedReport()

@@ -531,7 +531,7 @@ Friend Partial Class frmMain
         My.Forms.frmPersonalInfo.ShowDialog()
     End Sub
     ''' <summary>
-    ''' Turns off every Show flag and the UseAltRule38 through UseAltRule72 flags. UseAltRule126,
+    ''' Turns off every Show flag and the UseAltRule38 through UseAltRule72 flags. IsBuildAborted,
     ''' which the preset loaders branch on, is not touched here.
     ''' </summary>
     Private Sub ResetFlags()
@@ -647,9 +647,9 @@ Friend Partial Class frmMain
         ' The name goes into the input box before the build, in the same order in every preset.
         Me.GetInputTextBox().Text = "姜昆"
         Call BuildChart()
-        ' UseAltRule126 is read only after BuildChart has run. When it is True, the report is
+        ' IsBuildAborted is read only after BuildChart has run. When it is True, the report is
         ' emptied, and the highlighted save and the pillar refresh are skipped.
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             ' SaveHighlightedReport runs before RefreshPillarTextBoxes in every preset.
@@ -670,7 +670,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "范志毅"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -690,7 +690,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "聂耳"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -713,13 +713,13 @@ Friend Partial Class frmMain
         ' preset.
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
             ' IsPresetMode is restored from _cachedHintText only on this branch. When the
-            ' UseAltRule126 branch runs, IsPresetMode stays True after this preset.
+            ' IsBuildAborted branch runs, IsPresetMode stays True after this preset.
             CalendarOptions.IsPresetMode = _cachedHintText
         End If
     End Sub
@@ -739,12 +739,12 @@ Friend Partial Class frmMain
         ' Same as LoadPresetMaoZedong: IsPresetMode is True during the build.
         CalendarOptions.IsPresetMode = True
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
             Call RefreshPillarTextBoxes()
-            ' Restored only on this branch. On the UseAltRule126 branch, IsPresetMode is left
+            ' Restored only on this branch. On the IsBuildAborted branch, IsPresetMode is left
             ' True.
             CalendarOptions.IsPresetMode = _cachedHintText
         End If
@@ -762,7 +762,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "邵力子"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -781,7 +781,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "溥仪"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -801,7 +801,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "林彪"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -821,7 +821,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "朱博士"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -844,7 +844,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "阮玲玉"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -864,7 +864,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "李光耀"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -886,7 +886,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "邓丽君"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -906,7 +906,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "阎锡山"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -927,7 +927,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "胡蝶"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -948,7 +948,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "张学良"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -968,7 +968,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "胡适"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -988,7 +988,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "孙传芳"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1010,7 +1010,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "比尔盖茨"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1030,7 +1030,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "汪精卫"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1050,7 +1050,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "周恩来"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1070,7 +1070,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "蔡锷"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1090,7 +1090,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "朱自清"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1114,7 +1114,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "雷锋"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1135,7 +1135,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "戴安娜"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()
@@ -1155,7 +1155,7 @@ Friend Partial Class frmMain
         Me._isActive = True
         Me.GetInputTextBox().Text = "潘汉年"
         Call BuildChart()
-        If BaziChart.UseAltRule126 = True Then
+        If BaziChart.IsBuildAborted = True Then
             Me.GetPrintControl().Text = ""
         Else
             Call SaveHighlightedReport()

@@ -12,9 +12,9 @@ Partial Friend Class frmPaiBazi
         ' Each run resets the error flag and every box colour, so red marks from an earlier failed
         ' run are cleared.
         inputError = 0
-        ' UseAltRule126 is this computation's abort flag too; a failed build in the main window
+        ' IsBuildAborted is this computation's abort flag too; a failed build in the main window
         ' leaves it set.
-        BaziChart.UseAltRule126 = False
+        BaziChart.IsBuildAborted = False
         Me.CalendarTypeBox.ForeColor = System.Drawing.Color.Black
         Me.YearBox.ForeColor = System.Drawing.Color.Black
         Me.MonthBox.ForeColor = System.Drawing.Color.Black
@@ -146,7 +146,7 @@ Partial Friend Class frmPaiBazi
                                                                 End If
                                                                 ' When this flag is set after the lunar step, the
                                                                 ' result is cleared and no pillars are computed.
-                                                                If BaziChart.UseAltRule126 Then
+                                                                If BaziChart.IsBuildAborted Then
                                                                     Me.ResultBox.Text = ""
                                                                     Return
                                                                 End If
@@ -154,7 +154,7 @@ Partial Friend Class frmPaiBazi
                                                             LunarCalendarCalculator.BuildSolarTermInfo(BaziChart.TrueSolarYear, BaziChart.TrueSolarMonth, BaziChart.TrueSolarDay, BaziChart.TrueSolarHour, BaziChart.TrueSolarMinute)
                                                             ' The flag is checked again because
                                                             ' BuildSolarTermInfo may also leave it set.
-                                                            If BaziChart.UseAltRule126 Then
+                                                            If BaziChart.IsBuildAborted Then
                                                                 Me.ResultBox.Text = ""
                                                                 Return
                                                             End If
@@ -188,8 +188,8 @@ Partial Friend Class frmPaiBazi
 
     Private Sub ConfirmButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ConfirmButton.Click
         Call Me.CalculateBazi()
-        ' This runs after every calculation, including failed ones, unless UseAltRule126 is set.
-        If Not BaziChart.UseAltRule126 Then
+        ' This runs after every calculation, including failed ones, unless IsBuildAborted is set.
+        If Not BaziChart.IsBuildAborted Then
             If BaziChart.IsPrinting Then
                 Me.LeapMonthBox.Text = "否"
             End If

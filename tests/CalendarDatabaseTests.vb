@@ -56,7 +56,7 @@ Public Class CalendarDatabaseTests
         window.Show()
         Try
             ' 2020 闰四月初十 08:00 is 2020-06-01 08:00; a failed main-window build leaves the flag set.
-            BaziChart.UseAltRule126 = True
+            BaziChart.IsBuildAborted = True
             window.CalendarTypeBox.Text = "阴" : window.LeapMonthBox.Text = "是"
             window.YearBox.Text = "2020" : window.MonthBox.Text = "4" : window.DayBox.Text = "10"
             window.HourBox.Text = "8" : window.MinuteBox.Text = "0"
