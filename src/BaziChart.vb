@@ -116,55 +116,55 @@ Partial Module BaziChart
     Public UseAltRule70 As Boolean
     Public UseAltRule71 As Boolean
     Public UseAltRule72 As Boolean
-    Public UseAltRule73 As Boolean
-    Public UseAltRule74 As Boolean
-    Public UseAltRule75 As Boolean
-    Public UseAltRule76 As Boolean
-    Public UseAltRule77 As Boolean
-    Public UseAltRule78 As Boolean
-    Public UseAltRule79 As Boolean
-    Public UseAltRule80 As Boolean
-    Public UseAltRule81 As Boolean
-    Public UseAltRule82 As Boolean
-    Public UseAltRule83 As Boolean
-    Public UseAltRule84 As Boolean
-    Public UseAltRule85 As Boolean
-    Public UseAltRule86 As Boolean
-    Public UseAltRule87 As Boolean
-    Public UseAltRule88 As Boolean
-    Public UseAltRule89 As Boolean
-    Public UseAltRule90 As Boolean
-    Public UseAltRule91 As Boolean
-    Public UseAltRule92 As Boolean
-    Public UseAltRule93 As Boolean
-    Public UseAltRule94 As Boolean
-    Public UseAltRule95 As Boolean
-    Public UseAltRule96 As Boolean
-    Public UseAltRule97 As Boolean
-    Public UseAltRule98 As Boolean
-    Public UseAltRule99 As Boolean
-    Public UseAltRule100 As Boolean
-    Public UseAltRule101 As Boolean
-    Public UseAltRule102 As Boolean
-    Public UseAltRule103 As Boolean
-    Public UseAltRule104 As Boolean
-    Public UseAltRule105 As Boolean
-    Public UseAltRule106 As Boolean
-    Public UseAltRule107 As Boolean
-    Public UseAltRule108 As Boolean
-    Public UseAltRule109 As Boolean
+    Public ShowChildHurdles As Boolean
+    Public ShowStemBranchStars As Boolean
+    Public ShowMinorLuck As Boolean
+    Public ShowYearMonthFortune As Boolean
+    Public ShowYearStars As Boolean
+    Public ShowYearInteractions As Boolean
+    Public ShowMajorJunctures As Boolean
+    Public ShowLifePalaceTrend As Boolean
+    Public ShowBoneWeight As Boolean
+    Public ShowYearLuckyDays As Boolean
+    Public ShowLifeHexagram As Boolean
+    Public ShowYearFortuneStars As Boolean
+    Public ShowGuiguzi As Boolean
+    Public ShowPersonality As Boolean
+    Public ShowMarriage As Boolean
+    Public ShowSiblings As Boolean
+    Public ShowChildren As Boolean
+    Public ShowWealth As Boolean
+    Public ShowCareer As Boolean
+    Public ShowYizhangjing As Boolean
+    Public ShowElementPathology As Boolean
+    Public ShowInheritanceAndParents As Boolean
+    Public ShowRemedies As Boolean
+    Public UseBriefYearFortune As Boolean
+    Public ShowYearFortuneAges1To10 As Boolean
+    Public ShowYearFortuneAges11To20 As Boolean
+    Public ShowYearFortuneAges21To30 As Boolean
+    Public ShowYearFortuneAges31To40 As Boolean
+    Public ShowYearFortuneAges41To50 As Boolean
+    Public ShowYearFortuneAges51To60 As Boolean
+    Public ShowYearFortuneAges61To70 As Boolean
+    Public ShowYearFortuneAges71To80 As Boolean
+    Public ShowYearElementScores As Boolean
+    Public ShowFanyinFuyinTable As Boolean
+    Public ShowDayStemReading As Boolean
+    Public ShowFanyinFuyinAges As Boolean
+    Public AddToClientData As Boolean
     ''' <summary>
     ''' At hour 23 this decides where the day advances. False makes ComputeGanzhi move the day
     ''' pillar forward. True keeps the day pillar and makes ComputeMonthStem use the next stem.
     ''' </summary>
     Public UseLateRatHour As Boolean
-    Public UseAltRule111 As Boolean
-    Public UseAltRule112 As Boolean
-    Public UseAltRule113 As Boolean
-    Public UseAltRule114 As Boolean
-    Public UseAltRule115 As Boolean
-    Public UseAltRule116 As Boolean
-    Public UseAltRule117 As Boolean
+    Public ShowNumberDestiny As Boolean
+    Public ShowYearGanzhi As Boolean
+    Public ShowPillarReading As Boolean
+    Public UseZhongqiLifePalace As Boolean
+    Public UseVerticalLayoutYearLeft As Boolean
+    Public UseVerticalLayoutYearRight As Boolean
+    Public UseHorizontalLayout As Boolean
     Public FirstLineText As String
     Public SecondLineText As String
     Public ThirdLineText As String

@@ -6,7 +6,7 @@ Partial Module FortuneReportBuilder
     ''' <summary>
     ''' Fills the year slots through the section builders, then writes the yearly-fortune section
     ''' into ReportText. There are up to eight ten-year groups, and each prints only when its own
-    ''' flag, UseAltRule97 to UseAltRule104, is set.
+    ''' flag, ShowYearFortuneAges1To10 to ShowYearFortuneAges71To80, is set.
     ''' </summary>
     Public Sub BuildFortuneReport3()
         Dim tgs(100) As String
@@ -39,9 +39,9 @@ Partial Module FortuneReportBuilder
             SenaryValues(inttemp - 1) = ""
         Next inttemp
 
-        ' With UseAltRule96 set, only BuildFortuneReport runs, so slots the other three builders
-        ' would fill stay at the empty values set above.
-        If BaziChart.UseAltRule96 = True Then
+        ' With UseBriefYearFortune set, only BuildFortuneReport runs, so slots the other three
+        ' builders would fill stay at the empty values set above.
+        If BaziChart.UseBriefYearFortune = True Then
             BuildFortuneReport()
         Else
             BuildFortuneReport()
@@ -57,7 +57,7 @@ Partial Module FortuneReportBuilder
         ' Covers offsets 0 to 9. Unlike later decades, the detailed branch here joins Tertiary and
         ' Quaternary without a line break. Its minor-luck line also adds the StemSet and BranchSet
         ' pair in brackets.
-        If BaziChart.UseAltRule97 = True Then
+        If BaziChart.ShowYearFortuneAges1To10 = True Then
             For inttemp = 0 To 9
                 ' And binds tighter than Or. A year is smooth when all four slots are blank. It is
                 ' also smooth when Quaternary is short (trimmed length under 20), has "运(" at
@@ -76,13 +76,13 @@ Partial Module FortuneReportBuilder
                 End If
 
                 ' Star notes use the same 0-based offset as the year slots.
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
                 ' Addition binds before &, so the label is BaseYear plus the offset. For example,
                 ' a base of 100 at offset 7 prints 107. LongTextA and LongTextB are read at offset
                 ' + 1, so offset 79 needs index 80.
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & "（" & LifeStageCalculator.StemSet(inttemp) & LifeStageCalculator.BranchSet(inttemp) & "）" & vbCrLf & vbCrLf
                 Else
@@ -92,9 +92,10 @@ Partial Module FortuneReportBuilder
         End If
 
         ' Covers offsets 10 to 19. The same layout repeats for each later decade under
-        ' UseAltRule98 to UseAltRule104. The detailed branch puts a line break between Tertiary
-        ' and Quaternary, and the minor-luck line has no StemSet and BranchSet pair.
-        If BaziChart.UseAltRule98 = True Then
+        ' ShowYearFortuneAges11To20 to ShowYearFortuneAges71To80. The detailed branch puts a line
+        ' break between Tertiary and Quaternary, and the minor-luck line has no StemSet and
+        ' BranchSet pair.
+        If BaziChart.ShowYearFortuneAges11To20 = True Then
             For inttemp = 10 To 19
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -103,10 +104,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -115,7 +116,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule99 = True Then
+        If BaziChart.ShowYearFortuneAges21To30 = True Then
             For inttemp = 20 To 29
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -124,10 +125,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -136,7 +137,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule100 = True Then
+        If BaziChart.ShowYearFortuneAges31To40 = True Then
             For inttemp = 30 To 39
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -145,10 +146,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -157,7 +158,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule101 = True Then
+        If BaziChart.ShowYearFortuneAges41To50 = True Then
             For inttemp = 40 To 49
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -166,10 +167,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -178,7 +179,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule102 = True Then
+        If BaziChart.ShowYearFortuneAges51To60 = True Then
             For inttemp = 50 To 59
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -187,10 +188,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -199,7 +200,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule103 = True Then
+        If BaziChart.ShowYearFortuneAges61To70 = True Then
             For inttemp = 60 To 69
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -208,10 +209,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else
@@ -220,7 +221,7 @@ Partial Module FortuneReportBuilder
             Next inttemp
         End If
 
-        If BaziChart.UseAltRule104 = True Then
+        If BaziChart.ShowYearFortuneAges71To80 = True Then
             For inttemp = 70 To 79
                 If Trim$(TertiaryValues(inttemp)) = "" And Trim$(QuaternaryValues(inttemp)) = "" And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" _
                     Or (Trim$(QuaternaryValues(inttemp)) <> "" And Mid$(QuaternaryValues(inttemp), 5, 2) = "运(") And Len(Trim$(QuaternaryValues(inttemp))) < 20 And Trim$(QuinaryValues(inttemp)) = "" And Trim$(SenaryValues(inttemp)) = "" Then
@@ -229,10 +230,10 @@ Partial Module FortuneReportBuilder
                     ReportText = ReportText & SecondaryValues(inttemp) & PrimaryValues(inttemp) & TertiaryValues(inttemp) & vbCrLf & QuaternaryValues(inttemp) & QuinaryValues(inttemp) & SenaryValues(inttemp)
                 End If
 
-                If BaziChart.UseAltRule84 Then
+                If BaziChart.ShowYearFortuneStars Then
                     ReportText = ReportText & StarRules.YearStarNotes(inttemp)
                 End If
-                If BaziChart.UseAltRule75 Then
+                If BaziChart.ShowMinorLuck Then
                     ReportText = ReportText & "　　" & (AlmanacNotes.BaseYear + inttemp) & "小运："
                     ReportText = ReportText & BaziChart.LongTextA(inttemp + 1) & BaziChart.LongTextB(inttemp + 1) & vbCrLf & vbCrLf
                 Else

@@ -131,7 +131,7 @@ Partial Friend Class frmMain
             BaziChart.SetMonthBranch(BaziChart.PillarNames(4), BaziChart.PillarNames(8))
             ' This call runs after the default SetMonthBranch call, using YearBranchText as the
             ' first argument in place of PillarNames(4).
-            If BaziChart.UseAltRule114 Then
+            If BaziChart.UseZhongqiLifePalace Then
                 BaziChart.SetMonthBranch(BaziChart.YearBranchText, BaziChart.PillarNames(8))
             End If
             BaziChart.SetMonthStem(BaziChart.PillarNames(1), BaziChart.LifePalacePillars(1))
@@ -274,11 +274,12 @@ Partial Friend Class frmMain
             FortuneReportBuilder.ColumnHeaders(7) = (BaziChart.LuckStartYear + 70) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日--" & (BaziChart.LuckStartYear + 80) & "年" & BaziChart.ChineseMonthNames(BaziChart.LuckChangeMonth) & "月" & BaziChart.ChineseDayNames(BaziChart.LuckChangeDay) & "日"
 
             BaziChart.PengZuText = BaziChart.PengZuText & "　　　" & BaziChart.LuckStartYear & "　　" & (BaziChart.LuckStartYear + 10) & "　　" & (BaziChart.LuckStartYear + 20) & "　　" & (BaziChart.LuckStartYear + 30) & "　　" & (BaziChart.LuckStartYear + 40) & "　　" & (BaziChart.LuckStartYear + 50) & "　　" & (BaziChart.LuckStartYear + 60) & "　　" & (BaziChart.LuckStartYear + 70) & vbCrLf
-            ' Three layout options follow (UseAltRule115, UseAltRule116 and UseAltRule117). Each
-            ' replaces WarningText with the header plus its own chart text, so when several are
-            ' set the last one wins. When none is set, WarningText is still empty from the start
-            ' of the method and the report opens with the star summary, without the header.
-            If BaziChart.UseAltRule115 Then
+            ' Three layout options follow (UseVerticalLayoutYearLeft, UseVerticalLayoutYearRight and
+            ' UseHorizontalLayout). Each replaces WarningText with the header plus its own chart text,
+            ' so when several are set the last one wins. When none is set, WarningText is still empty
+            ' from the start of the method and the report opens with the star summary, without
+            ' the header.
+            If BaziChart.UseVerticalLayoutYearLeft Then
                 BaziChart.FirstLineText = ""
                 BaziChart.FirstLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
                 If BaziChart.LunarBirthMonth <= 10 Then
@@ -303,7 +304,7 @@ Partial Friend Class frmMain
                 ' Each branch is rated by its life stage against the day stem PillarNames(5).
                 ' Branches are taken in the order year, month, day, hour (indices 2, 4, 6, 8).
                 BaziChart.FirstLineText = BaziChart.FirstLineText & "四支旺衰：　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) & vbCrLf
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     ' BuildPillarConflicts fills GridTableA, rows 1..2 by columns 1..4, and must
                     ' run before those cells are read. Every layout that prints the table calls it
                     ' again.
@@ -358,7 +359,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(5), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(6), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(7), 2, 1)) & vbCrLf
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     ' BuildLuckConflicts fills GridTableB, rows 1..2 by columns 1..8, one column
                     ' per luck pillar, before it is read.
                     BaziChart.BuildLuckConflicts()
@@ -388,7 +389,7 @@ Partial Friend Class frmMain
                 ' built earlier in this run is dropped.
                 BaziChart.WarningText = _headerText & BaziChart.FirstLineText & vbCrLf
             End If
-            If BaziChart.UseAltRule116 Then
+            If BaziChart.UseVerticalLayoutYearRight Then
                 BaziChart.SecondLineText = ""
                 ' This layout runs right to left: hour, day, month, then year. Every row below
                 ' reverses its index order to match. Month padding follows the same 10/11 split as
@@ -415,7 +416,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.PillarStems(1, 0) & LifeStageCalculator.PillarStems(1, 1) & LifeStageCalculator.PillarStems(1, 2) & "　　　" &
                     LifeStageCalculator.PillarStems(0, 0) & LifeStageCalculator.PillarStems(0, 1) & LifeStageCalculator.PillarStems(0, 2) & vbCrLf
                 BaziChart.SecondLineText = BaziChart.SecondLineText & "四支旺衰：　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) & vbCrLf
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     BaziChart.BuildPillarConflicts()
                     BaziChart.SecondLineText = BaziChart.SecondLineText & "反吟：　　　" & BaziChart.GridTableA(1, 4) & "　　　　" & BaziChart.GridTableA(1, 3) & "　　　　" & BaziChart.GridTableA(1, 2) & "　　　　" & BaziChart.GridTableA(1, 1) & vbCrLf &
                         "　　　　　　" & BaziChart.GridTableA(2, 4) & "　　　　" & BaziChart.GridTableA(2, 3) & "　　　　" & BaziChart.GridTableA(2, 2) & "　　　　" & BaziChart.GridTableA(2, 1) & vbCrLf &
@@ -460,7 +461,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(2), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(1), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(0), 2, 1)) & vbCrLf
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     BaziChart.BuildLuckConflicts()
                     BaziChart.SecondLineText = BaziChart.SecondLineText & "反吟：　　 " & BaziChart.GridTableB(1, 8) & "　　 " & BaziChart.GridTableB(1, 7) & "　　 " & BaziChart.GridTableB(1, 6) & "　　 " & BaziChart.GridTableB(1, 5) & "　　 " & BaziChart.GridTableB(1, 4) & "　　 " & BaziChart.GridTableB(1, 3) & "　　 " & BaziChart.GridTableB(1, 2) & "　　 " & BaziChart.GridTableB(1, 1) & vbCrLf &
                         "　　　　　 " & BaziChart.GridTableB(2, 8) & "　　 " & BaziChart.GridTableB(2, 7) & "　　 " & BaziChart.GridTableB(2, 6) & "　　 " & BaziChart.GridTableB(2, 5) & "　　 " & BaziChart.GridTableB(2, 4) & "　　 " & BaziChart.GridTableB(2, 3) & "　　 " & BaziChart.GridTableB(2, 2) & "　　 " & BaziChart.GridTableB(2, 1) & vbCrLf &
@@ -484,7 +485,7 @@ Partial Friend Class frmMain
                 ' at the top of the report.
                 BaziChart.WarningText = _headerText & BaziChart.SecondLineText & vbCrLf
             End If
-            If BaziChart.UseAltRule117 Then
+            If BaziChart.UseHorizontalLayout Then
                 BaziChart.ThirdLineText = ""
                 BaziChart.ThirdLineText = "　　　　" & BaziChart.ToChineseYearDigits(BaziChart.LunarBirthYear) & "年　　" & leapMark & BaziChart.ChineseMonthNames(BaziChart.LunarBirthMonth)
                 If BaziChart.LunarBirthMonth <= 10 Then
@@ -508,7 +509,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.PillarStems(2, 0) & LifeStageCalculator.PillarStems(2, 1) & LifeStageCalculator.PillarStems(2, 2) & "　　　" &
                     LifeStageCalculator.PillarStems(3, 0) & LifeStageCalculator.PillarStems(3, 1) & LifeStageCalculator.PillarStems(3, 2) & vbCrLf
                 BaziChart.ThirdLineText = BaziChart.ThirdLineText & "四支旺衰：　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(2)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(6)) & "　　　　　" & LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), BaziChart.PillarNames(8)) & vbCrLf
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     BaziChart.BuildPillarConflicts()
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & "反吟：　　　" & BaziChart.GridTableA(1, 1) & "　　　　" & BaziChart.GridTableA(1, 2) & "　　　　" & BaziChart.GridTableA(1, 3) & "　　　　" & BaziChart.GridTableA(1, 4) & vbCrLf &
                         "　　　　　　" & BaziChart.GridTableA(2, 1) & "　　　　" & BaziChart.GridTableA(2, 2) & "　　　　" & BaziChart.GridTableA(2, 3) & "　　　　" & BaziChart.GridTableA(2, 4) & vbCrLf &
@@ -556,7 +557,7 @@ Partial Friend Class frmMain
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(6), 2, 1)) & "　　　 " &
                     LifeStageCalculator.GetLifeStage2(BaziChart.PillarNames(5), Mid$(BaziChart.LuckPillars(7), 2, 1)) & vbCrLf
 
-                If BaziChart.UseAltRule106 Then
+                If BaziChart.ShowFanyinFuyinTable Then
                     BaziChart.BuildLuckConflicts()
                     BaziChart.ThirdLineText = BaziChart.ThirdLineText & "反吟：　　 " & BaziChart.GridTableB(1, 1) & "　　 " & BaziChart.GridTableB(1, 2) & "　　 " & BaziChart.GridTableB(1, 3) & "　　 " & BaziChart.GridTableB(1, 4) & "　　 " & BaziChart.GridTableB(1, 5) & "　　 " & BaziChart.GridTableB(1, 6) & "　　 " & BaziChart.GridTableB(1, 7) & "　　 " & BaziChart.GridTableB(1, 8) & vbCrLf &
                         "　　　　　 " & BaziChart.GridTableB(2, 1) & "　　 " & BaziChart.GridTableB(2, 2) & "　　 " & BaziChart.GridTableB(2, 3) & "　　 " & BaziChart.GridTableB(2, 4) & "　　 " & BaziChart.GridTableB(2, 5) & "　　 " & BaziChart.GridTableB(2, 6) & "　　 " & BaziChart.GridTableB(2, 7) & "　　 " & BaziChart.GridTableB(2, 8) & vbCrLf &
@@ -635,7 +636,7 @@ Partial Friend Class frmMain
             ' DayNameText is appended only when it ends with 、, and that trailing separator is cut
             ' off. Example: A、B、 prints as A、B. Empty text or text without the trailing separator
             ' adds nothing.
-            If BaziChart.UseAltRule73 = True Then
+            If BaziChart.ShowChildHurdles = True Then
                 BaziChart.BuildGateNames()
                 If Strings.Right(BaziChart.DayNameText, 1) = "、" Then BaziChart.WarningText = BaziChart.WarningText & Mid(BaziChart.DayNameText, 1, Len(BaziChart.DayNameText) - 1) & vbCrLf
             End If
@@ -770,135 +771,135 @@ Partial Friend Class frmMain
                 BaziChart.WarningText = BaziChart.WarningText & FengShuiInfo.ChildbirthAvoidanceText & vbCrLf
             End If
             BaziChart.WarningText = BaziChart.WarningText & FengShuiInfo.YearlyGuaText & vbCrLf & vbCrLf
-            If BaziChart.UseAltRule112 Then
+            If BaziChart.ShowYearGanzhi Then
                 BaziChart.BuildDetailedReading()
                 BaziChart.WarningText = BaziChart.WarningText & BaziChart.TextG & vbCrLf
             End If
             BaziChart.WarningText = BaziChart.WarningText & "天干地支六亲：" & vbCrLf
             BaziChart.WarningText = BaziChart.WarningText & BaziChart.GetStemRelatives() & vbCrLf & vbCrLf & BaziChart.GetBranchRelatives() & vbCrLf
-            If BaziChart.UseAltRule74 Then
+            If BaziChart.ShowStemBranchStars Then
                 BaziChart.WarningText = BaziChart.WarningText & "干支神煞（流年、流月、流日对照用）：" & vbCrLf
                 BaziChart.WarningText = BaziChart.WarningText & BaziChart.GetGodTable()
             End If
             ' The optional sections from here on build LifeStageText, which is appended to the
             ' report in one piece after the last of them. Their order here is the order they
             ' appear in the report.
-            If BaziChart.UseAltRule76 Then
+            If BaziChart.ShowYearMonthFortune Then
                 LifeStageCalculator.BuildMonthlyFortune()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & LifeStageCalculator.CurrentBranch
             End If
-            ' BuildExtraStarText runs on every build, but its text is added only when UseAltRule77
+            ' BuildExtraStarText runs on every build, but its text is added only when ShowYearStars
             ' is set.
             StarRules.BuildExtraStarText()
-            If BaziChart.UseAltRule77 Then
+            If BaziChart.ShowYearStars Then
                 BaziChart.LifeStageText = BaziChart.LifeStageText & StarRules.ExtraStarText
             End If
-            If BaziChart.UseAltRule78 Then
+            If BaziChart.ShowYearInteractions Then
                 LifeStageCalculator.BuildYearInteractionText()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & LifeStageCalculator.CurrentElement
             End If
-            If BaziChart.UseAltRule81 Then
+            If BaziChart.ShowBoneWeight Then
                 LunarCalendarCalculator.CalculateBoneWeightFortune()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & BaziChart.TextA
             End If
-            If BaziChart.UseAltRule80 Then
+            If BaziChart.ShowLifePalaceTrend Then
                 BaziChart.BuildLifePalaceTrend()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & "命宫趋向(" & BaziChart.LifePalacePillars(1) & "宫)：" & vbCrLf & BaziChart.TextC
             End If
-            If BaziChart.UseAltRule82 Then
+            If BaziChart.ShowYearLuckyDays Then
                 AlmanacNotes.BuildImportantDays()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & AlmanacNotes.ImportantDaysText & vbCrLf
             End If
-            If BaziChart.UseAltRule108 Then
+            If BaziChart.ShowFanyinFuyinAges Then
                 BaziChart.LifeStageText = BaziChart.LifeStageText & "反吟伏吟岁数：" & vbCrLf & "与年命伏吟之年岁有：1岁、13岁、25岁、37岁、49岁、61岁、73岁、85岁、97岁。" & vbCrLf & "与年命反吟之年岁有：7岁、19岁、31岁、43岁、55岁、67岁、79岁、91岁、103岁。" & vbCrLf & "注：以上为虚岁。" & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule79 Then
+            If BaziChart.ShowMajorJunctures Then
                 AlmanacNotes.BuildReport()
                 BaziChart.LifeStageText = BaziChart.LifeStageText & AlmanacNotes.PendingText & vbCrLf & vbCrLf
             End If
             ' LifeStageText joins the report here, so every section added to it must come before
             ' this line.
             BaziChart.WarningText = BaziChart.WarningText & BaziChart.LifeStageText
-            If BaziChart.UseAltRule83 Then
+            If BaziChart.ShowLifeHexagram Then
                 Call HexagramChart.ComputeYearHexagram()
                 Call HexagramChart.BuildYearHexagramText()
                 BaziChart.WarningText = BaziChart.WarningText & HexagramChart.LegacyNote & vbCrLf & HexagramChart.LegacyTitle & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule85 Then
+            If BaziChart.ShowGuiguzi Then
                 Call HexagramFortune.BuildReport()
                 BaziChart.WarningText = BaziChart.WarningText & "鬼谷子论命：" & vbCrLf & HexagramFortune.ReportText & vbCrLf & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule86 Then
+            If BaziChart.ShowPersonality Then
                 Call DestinyReport.BuildReport()
                 BaziChart.WarningText = BaziChart.WarningText & DestinyReport.FullReport
             End If
-            If BaziChart.UseAltRule87 Then
+            If BaziChart.ShowMarriage Then
                 Call MarriageFortune.BuildReport()
                 BaziChart.WarningText = BaziChart.WarningText & MarriageFortune.Notes & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule88 Then
+            If BaziChart.ShowSiblings Then
                 Call SiblingReport.BuildSiblingReport()
                 BaziChart.WarningText = BaziChart.WarningText & SiblingReport.ReportText & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule89 Then
+            If BaziChart.ShowChildren Then
                 ChildrenReading.BuildChildrenReport()
                 ChildrenReading.AppendMoreChildrenNotes()
                 BaziChart.WarningText = BaziChart.WarningText & ChildrenReading.Report & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule90 Then
+            If BaziChart.ShowWealth Then
                 WealthFortune.BuildWealthText()
                 WealthFortune.AppendWealthLines()
                 BaziChart.WarningText = BaziChart.WarningText & WealthFortune.WealthText & vbCrLf
             End If
-            If BaziChart.UseAltRule91 Then
+            If BaziChart.ShowCareer Then
                 Call CareerReportBuilder.BuildCareerText()
                 Call CareerReportBuilder.AppendChartRemarks()
                 Call CareerReportBuilder.AppendFortuneRemarks()
                 BaziChart.WarningText = BaziChart.WarningText & CareerReportBuilder.PrimaryText & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule93 Then
+            If BaziChart.ShowElementPathology Then
                 Call BaziRemarks.BuildHealthReport()
                 Call BaziRemarks.BuildEyeRemarks()
                 Call BaziRemarks.AppendHealthWarnings()
                 Call BaziRemarks.BuildRemarks()
                 BaziChart.WarningText = BaziChart.WarningText & BaziRemarks.PrimaryText & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule94 Then
+            If BaziChart.ShowInheritanceAndParents Then
                 InheritanceAnalyzer.BuildInheritanceReport()
                 InheritanceAnalyzer.AppendMotherAndFatherNotes()
                 InheritanceAnalyzer.AppendParentDeathTimingNotes()
                 InheritanceAnalyzer.AppendParentHealthNotes()
                 BaziChart.WarningText = BaziChart.WarningText & InheritanceAnalyzer.ReportText & vbCrLf & vbCrLf
             End If
-            If BaziChart.UseAltRule95 Then
+            If BaziChart.ShowRemedies Then
                 Call TalentReader.BuildReading()
                 BaziChart.WarningText = BaziChart.WarningText & TalentReader.ReadingText & vbCrLf
             End If
-            ' Options 97 to 104 share one builder, which runs once however many of them are set.
-            ' It runs after the ColumnHeaders above are filled.
-            If BaziChart.UseAltRule97 Or BaziChart.UseAltRule98 Or BaziChart.UseAltRule99 Or BaziChart.UseAltRule100 Or BaziChart.UseAltRule101 Or BaziChart.UseAltRule102 Or BaziChart.UseAltRule103 Or BaziChart.UseAltRule104 Then
+            ' The eight yearly-fortune options share one builder, which runs once however many of
+            ' them are set. It runs after the ColumnHeaders above are filled.
+            If BaziChart.ShowYearFortuneAges1To10 Or BaziChart.ShowYearFortuneAges11To20 Or BaziChart.ShowYearFortuneAges21To30 Or BaziChart.ShowYearFortuneAges31To40 Or BaziChart.ShowYearFortuneAges41To50 Or BaziChart.ShowYearFortuneAges51To60 Or BaziChart.ShowYearFortuneAges61To70 Or BaziChart.ShowYearFortuneAges71To80 Then
                 Call FortuneReportBuilder.BuildFortuneReport3()
                 BaziChart.WarningText = BaziChart.WarningText & FortuneReportBuilder.ReportText & vbCrLf
             End If
-            If BaziChart.UseAltRule105 Then
+            If BaziChart.ShowYearElementScores Then
                 Call BaziFortuneScorer.BuildFortuneReport()
                 BaziChart.WarningText = BaziChart.WarningText & BaziFortuneScorer.ReportText & vbCrLf
             End If
-            If BaziChart.UseAltRule107 Then
+            If BaziChart.ShowDayStemReading Then
                 BaziChart.BuildStemReport(BaziChart.PillarNames(5))
                 BaziChart.WarningText = BaziChart.WarningText & BaziChart.ListTextC
             End If
-            If BaziChart.UseAltRule111 Then
+            If BaziChart.ShowNumberDestiny Then
                 BaziChart.BuildTiesuanText()
                 BaziChart.WarningText = BaziChart.WarningText & BaziChart.HighlightText & vbCrLf
             End If
-            If BaziChart.UseAltRule113 Then
+            If BaziChart.ShowPillarReading Then
                 BaziChart.BuildSameTimeText()
                 BaziChart.WarningText = BaziChart.WarningText & BaziChart.ListTextD & vbCrLf
             End If
-            ' Sections appear in call order, not option-number order, so this one comes after the
-            ' 113 section.
-            If BaziChart.UseAltRule92 Then
+            ' Sections appear in call order, not in the settings dialog's order, so this one comes
+            ' after the ShowPillarReading section.
+            If BaziChart.ShowYizhangjing Then
                 Call CareerReportBuilder.BuildMeaningText()
                 BaziChart.WarningText = BaziChart.WarningText & CareerReportBuilder.SecondaryText & vbCrLf
             End If

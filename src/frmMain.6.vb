@@ -54,7 +54,7 @@ Partial Friend Class frmMain
             End If
 
 
-            If BaziChart.UseAltRule109 And CalendarOptions.IsEnabled Then
+            If BaziChart.AddToClientData And CalendarOptions.IsEnabled Then
                 Call BaziChart.cmdZhell()
             End If
 

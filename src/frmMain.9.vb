@@ -531,8 +531,9 @@ Friend Partial Class frmMain
         My.Forms.frmPersonalInfo.ShowDialog()
     End Sub
     ''' <summary>
-    ''' Turns off every Show flag and the UseAltRule38 through UseAltRule72 flags. IsBuildAborted,
-    ''' which the preset loaders branch on, is not touched here.
+    ''' Turns off the Show flags listed below and the UseAltRule38 through UseAltRule72 flags. The
+    ''' report options that LoadSettingsFromRegistry reads, and IsBuildAborted, which the preset
+    ''' loaders branch on, are not touched here.
     ''' </summary>
     Private Sub ResetFlags()
         BaziChart.ShowHeaderRow = False

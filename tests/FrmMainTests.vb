@@ -178,7 +178,7 @@ Public Class FrmMainTests
         main.MenuItem232.PerformClick()   ' 工具 › 批八字设置
         Try
             main.FourthButton.PerformClick()   ' 执行
-            Assert.IsFalse(BaziChart.UseAltRule107)
+            Assert.IsFalse(BaziChart.ShowDayStemReading)
         Finally
             My.Computer.Registry.SetValue(ProgramKey, "FujiaRiganLunm", "1")
         End Try
