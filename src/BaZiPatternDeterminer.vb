@@ -110,8 +110,8 @@ Partial Module BaZiPatternDeterminer
     ''' <summary>
     ''' The month readings of the day stem PillarNames(5) in the month branch PillarNames(4). Each day
     ''' stem has its own reader and each passes over the other stems; they write YearLabel.
-    ''' FlagRegistry.InterpretChart adds the 乙-day verdicts to DayLabel and sets the month
-    ''' commentary in SharedText, which BuildChart prints after MonthLabel. MonthLabel joins
+    ''' YiDayMonthCommentary.InterpretChart adds the 乙-day verdicts to DayLabel and sets the month
+    ''' commentary in CommentaryText, which BuildChart prints after MonthLabel. MonthLabel joins
     ''' YearLabel, the 《穷通宝鉴》 passage and DayLabel.
     ''' </summary>
     Public Sub BuildMonthReadings()
@@ -125,10 +125,10 @@ Partial Module BaZiPatternDeterminer
         BaziTextGenerator.DescribeXinDayMaster(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
         BaziMonthReading2.AppendSeasonalReading(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
         MonthStrengthReader.AppendMonthReading(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
-        ' InterpretChart leaves SharedText alone for any other day stem, so the text of an earlier
+        ' InterpretChart leaves CommentaryText alone for any other day stem, so the text of an earlier
         ' 乙 chart is cleared first.
-        FlagRegistry.SharedText = ""
-        FlagRegistry.InterpretChart(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
+        YiDayMonthCommentary.CommentaryText = ""
+        YiDayMonthCommentary.InterpretChart(BaziChart.PillarNames(5), BaziChart.PillarNames(4))
         MonthLabel = YearLabel & vbCrLf & AlmanacNotes.AnalysisText & vbCrLf & DayLabel & vbCrLf
     End Sub
 

@@ -641,7 +641,7 @@ Partial Friend Class frmMain
                 If Strings.Right(BaziChart.DayNameText, 1) = "、" Then BaziChart.WarningText = BaziChart.WarningText & Mid(BaziChart.DayNameText, 1, Len(BaziChart.DayNameText) - 1) & vbCrLf
             End If
             BaziChart.WarningText = BaziChart.WarningText & "五行用事：" & BaziChart.GetElementInCharge() & vbCrLf
-            BaziChart.WarningText = BaziChart.WarningText & vbCrLf & BaZiPatternDeterminer.MonthLabel & FlagRegistry.SharedText & vbCrLf & vbCrLf
+            BaziChart.WarningText = BaziChart.WarningText & vbCrLf & BaZiPatternDeterminer.MonthLabel & YiDayMonthCommentary.CommentaryText & vbCrLf & vbCrLf
 
             ' The twelve numbered names are a fixed legend printed after MonthLabel in the short
             ' report.

@@ -1,7 +1,7 @@
 Imports System.Data.sqlclient
-Module FlagRegistry
+Module YiDayMonthCommentary
 
-    Public SharedText As String
+    Public CommentaryText As String
 
     Private _flags(10) As Boolean
 
