@@ -30,7 +30,7 @@ Partial Friend Class frmMain
         _isActive = False
         Call cmdRefreshPaibazi_Click()
         ' When this is skipped, the combo boxes keep their values.
-        If Not BaziChart.IsBuildAborted AndAlso Not _configShort0 = 1 Then
+        If Not BaziChart.IsBuildAborted AndAlso Not _inputError = 1 Then
             Call SaveHighlightedReport()
             BaziChart.HasChosenFavouredGods = False
 
@@ -66,17 +66,17 @@ Partial Friend Class frmMain
     ''' <summary>
     ''' Reads the input panel into the fields the presets set, then builds the chart; BuildChart
     ''' itself reads the name, the place and the flowing year. A year outside the list or a date
-    ''' or time that does not exist stops with frmPaiBazi's message and sets _configShort0, so the
+    ''' or time that does not exist stops with frmPaiBazi's message and sets _inputError, so the
     ''' caller skips the report save.
     ''' </summary>
     Private Sub cmdRefreshPaibazi_Click()
-        _configShort0 = 0
+        _inputError = 0
         If GetSecondRadioButton.Checked Then BaziChart.Gender2 = "男" Else BaziChart.Gender2 = "女"
         If GetThirdRadioButton.Checked Then BaziChart.CalendarTypeText = "阳" Else BaziChart.CalendarTypeText = "阴"
         If GetOptionCheckBox.Checked Then BaziChart.LeapMonthText = "是" Else BaziChart.LeapMonthText = "否"
         If Not Short.TryParse(GetComboBox6.Text, BaziChart.EnteredYear) OrElse BaziChart.EnteredYear < 1882 OrElse BaziChart.EnteredYear > 2060 Then
             MsgBox("年必须是1882至2060之间", 0, "年不对")
-            _configShort0 = 1
+            _inputError = 1
             Exit Sub
         End If
         Try
@@ -90,7 +90,7 @@ Partial Friend Class frmMain
             checkDate = New DateTime(BaziChart.EnteredYear, If(BaziChart.CalendarTypeText = "阴", 1, BaziChart.EnteredMonth), BaziChart.EnteredDay)
         Catch
             MessageBox.Show("日期不对，请重新输入。")
-            _configShort0 = 1
+            _inputError = 1
             Exit Sub
         End Try
         Call BuildChart()

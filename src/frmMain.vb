@@ -39,7 +39,7 @@ Partial Friend Class frmMain
     Private _cachedPillarText As String
     Private _cachedHintText As String
     Private _cachedResultText As String
-    Private _configShort0 As Short
+    Private _inputError As Short
     Private _configShort1 As Short
     Private _configShort2 As Short
     Private _lineCount As Integer
