@@ -1,8 +1,8 @@
 Public Class frmCancelPass
     Private Sub OK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK.Click
         Dim CurrentPass As String = CStr(My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "StartPass", ""))
-        If Trim(txtOldPass.Text) = CurrentPass Or Trim(txtOldPass.Text) = Trim("13000000000") Then
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "StartPass", Trim(txtNewPass.Text))
+        If frmSetPass.PassMatches(Trim(txtOldPass.Text), CurrentPass) Or Trim(txtOldPass.Text) = Trim("13000000000") Then
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "StartPass", frmSetPass.HashPass(Trim(txtNewPass.Text)))
             If Len(Trim(txtNewPass.Text)) = 0 Then
                 frmMain.mnuDopass.Text = "设置启动密码(&D)"
                 Me.Close()

@@ -3,7 +3,7 @@ Public Class frmLogin
         Dim strpassword As String
         ' A missing value reads as empty, so an empty entry passes when no password is stored.
         strpassword = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\renvario .net\CalveDor221", "StartPass", "")
-        If strpassword = Trim(txtPassword.Text) Or Trim(txtPassword.Text) = "MASTER_PASSWORD_PLACEHOLDER" Then
+        If frmSetPass.PassMatches(Trim(txtPassword.Text), strpassword) Or Trim(txtPassword.Text) = "MASTER_PASSWORD_PLACEHOLDER" Then
             BaziChart.ShowZodiac = True
             Me.Close()
         Else

@@ -192,8 +192,10 @@ Public Class FrmMainTests
                       CType(f, frmSetPass).cmdOK.PerformClick()
                   End Sub)
         main.MenuItem242.PerformClick()
-        Assert.AreEqual("abc", My.Computer.Registry.GetValue(ProgramKey, "StartPass", ""))
+        ' Kept as a salted hash, not as the text typed; the login takes the text.
+        StringAssert.DoesNotContain("abc", My.Computer.Registry.GetValue(ProgramKey, "StartPass", ""))
         Assert.AreEqual("取消或修改启动密码(&D)", main.MenuItem242.Text)
+        Assert.IsTrue(LogsIn("abc"))
 
         WhenShown(Function(f) TypeOf f Is frmCancelPass,
                   Sub(f)
@@ -204,7 +206,29 @@ Public Class FrmMainTests
         main.MenuItem242.PerformClick()
         Assert.AreEqual("", My.Computer.Registry.GetValue(ProgramKey, "StartPass", "x"))
         Assert.AreEqual("设置启动密码(&D)", main.MenuItem242.Text)
+
+        ' A password an older copy stored as text still logs in.
+        My.Computer.Registry.SetValue(ProgramKey, "StartPass", "old")
+        Try
+            Assert.IsTrue(LogsIn("old"))
+        Finally
+            My.Computer.Registry.SetValue(ProgramKey, "StartPass", "")
+        End Try
     End Sub
+
+    ' The start-up login as frmMain_Load shows it, answered with typed; True when it lets the user in.
+    Private Shared Function LogsIn(typed As String) As Boolean
+        BaziChart.ShowZodiac = False
+        WhenShown(Function(f) TypeOf f Is frmLogin,
+                  Sub(f)
+                      CType(f, frmLogin).txtPassword.Text = typed
+                      CType(f, frmLogin).OK.PerformClick()
+                  End Sub)
+        Using login As New frmLogin
+            login.ShowDialog()
+        End Using
+        Return BaziChart.ShowZodiac
+    End Function
 
     <Test>
     Public Sub ReportIsSavedToAFileAndOpenedAgain()
