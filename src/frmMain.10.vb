@@ -482,102 +482,102 @@ Partial Friend Class frmMain
     ''' button the options and birth-date prompts use to rebuild the chart.
     ''' </summary>
     Private Sub HandleEnterKeyPressBox1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox6.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
         ' Writes the code back and cancels the key only when it is 0. Enter keeps code 13, so
         ' after the click the text box still receives the key.
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox2(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox5.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox3(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox4.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox4(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox2.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox5(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox3.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox6(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles InputTextBox.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox7(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox1.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox8(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ComboBox0.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If
     End Sub
     Private Sub HandleEnterKeyPressBox9(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox0.KeyPress
-        Dim keyAscii As Short
-        keyAscii = Asc(e.KeyChar)
+        Dim keyAscii As Integer
+        keyAscii = AscW(e.KeyChar)
         If keyAscii = 13 Then
             Me.GetFourthButton.PerformClick()
         End If
-        e.KeyChar = Chr(keyAscii)
+        e.KeyChar = ChrW(keyAscii)
         If keyAscii = 0 Then
             e.Handled = True
         End If

@@ -231,6 +231,19 @@ Public Class FrmMainTests
     End Function
 
     <Test>
+    Public Sub ChineseTypedIntoTheInputBoxesIsKept()
+        ' Each box's KeyPress handler (Enter runs the chart) writes the key back; 龙 is above U+7FFF.
+        Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+        For Each box As Control In {main.ComboBox6, main.ComboBox5, main.ComboBox4, main.ComboBox2, main.ComboBox3, main.InputTextBox, main.ComboBox1, main.ComboBox0, main.TextBox0}
+            For Each typed As Char In "张龙"
+                Dim e As New KeyPressEventArgs(typed)
+                onKeyPress.Invoke(box, {e})
+                Assert.AreEqual(typed, e.KeyChar, box.Name)
+            Next
+        Next
+    End Sub
+
+    <Test>
     Public Sub ReportIsSavedToAFileAndOpenedAgain()
         For Each filter As Integer In {1, 2}   ' the dialogs' RichText and Text filters
             Dim file As String = Path.Combine(Path.GetTempPath(), "calvedor-report-test" & If(filter = 1, ".rtf", ".txt"))
