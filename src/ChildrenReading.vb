@@ -259,7 +259,7 @@ Module ChildrenReading
             Report = Report & "　　" & itemNumber & "、月令财星为用，时见羊刃，晚年易因儿女耗累而困窘。" & vbCrLf
 
         End If
-        If BaziChart.PillarNames(1) = "壬" And FourPillarsChart.TenGodCounts(1) <> 0 And FourPillarsChart.TenGodCounts(5) <> 0 And (BaziChart.PillarNames(6) = "寅" Or BaziChart.PillarNames(8) = "寅") Then
+        If BaziChart.PillarNames(1) = "壬" And FourPillarsChart.TenGodCounts(1) <> 0 And FourPillarsChart.TenGodCounts(6) <> 0 And (BaziChart.PillarNames(6) = "寅" Or BaziChart.PillarNames(8) = "寅") Then
             itemNumber = itemNumber + 1
             Report = Report & "　　" & itemNumber & "、年干为壬，有甲己合土，日支或时支为寅，子女尊荣。" & vbCrLf
 

@@ -106,6 +106,17 @@ Public Class ReadingsTests
     End Sub
 
     <Test>
+    Public Sub ChildrenNotesTestTheNamedStemsAndBranches()
+        ' 壬 year with 甲 and 己 among the stems and a 寅 day branch; 戊 in place of 己 is not 甲己.
+        SetChart("壬子己酉甲寅辛未")
+        ChildrenReading.BuildChildrenReport()
+        StringAssert.Contains("有甲己合土", ChildrenReading.Report)
+        SetChart("壬辰癸丑戊辰甲寅")
+        ChildrenReading.BuildChildrenReport()
+        StringAssert.DoesNotContain("有甲己合土", ChildrenReading.Report)
+    End Sub
+
+    <Test>
     Public Sub JiDayInChouMonthWithoutXinOrGuiStemIsPianCaiPattern()
         ' 己 day, 丑 month, neither 辛 nor 癸 among the stems.
         SetChart("甲子丁丑己卯丙寅")
