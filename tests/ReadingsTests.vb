@@ -114,6 +114,16 @@ Public Class ReadingsTests
         SetChart("壬辰癸丑戊辰甲寅")
         ChildrenReading.BuildChildrenReport()
         StringAssert.DoesNotContain("有甲己合土", ChildrenReading.Report)
+        ' Day branch 巳 (伤 for 乙) is the travel horse from the 未 year; 辰 (食 for 丙) under a 寅
+        ' year is not, though 寅 is the horse from 辰.
+        SetChart("丁未甲辰乙巳庚辰")
+        FourPillarsChart.BuildStemTenGodFlags()
+        ChildrenReading.BuildChildrenReport()
+        StringAssert.Contains("食伤临驿马", ChildrenReading.Report)
+        SetChart("丙寅辛卯丙辰戊戌")
+        FourPillarsChart.BuildStemTenGodFlags()
+        ChildrenReading.BuildChildrenReport()
+        StringAssert.DoesNotContain("食伤临驿马", ChildrenReading.Report)
     End Sub
 
     <Test>
