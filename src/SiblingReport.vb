@@ -202,7 +202,7 @@ Module SiblingReport
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、年上七杀月上伤，兄弟易犯官司。" & vbCrLf
         End If
-        If FourPillarsChart.StemTenGodFlags(0, 2) And FourPillarsChart.StemTenGodFlags(0, 3) Then
+        If StarRules.IsYangBlade(BaziChart.PillarNames(5), BaziChart.PillarNames(4)) Then
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、月有羊刃，兄弟不和，且兄弟姐妹中有人难得善终。" & vbCrLf
         End If

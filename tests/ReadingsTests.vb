@@ -127,6 +127,15 @@ Public Class ReadingsTests
     End Sub
 
     <Test>
+    Public Sub SiblingNotesTestTheNamedPillars()
+        ' 卯 month is the 羊刃 of a 甲 day.
+        SetChart("庚午己卯甲子甲子")
+        FourPillarsChart.BuildStemTenGodFlags()
+        SiblingReport.BuildSiblingReport()
+        StringAssert.Contains("月有羊刃", SiblingReport.ReportText)
+    End Sub
+
+    <Test>
     Public Sub JiDayInChouMonthWithoutXinOrGuiStemIsPianCaiPattern()
         ' 己 day, 丑 month, neither 辛 nor 癸 among the stems.
         SetChart("甲子丁丑己卯丙寅")
