@@ -198,7 +198,7 @@ Module SiblingReport
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、年上七杀非长女。" & vbCrLf
         End If
-        If FourPillarsChart.StemTenGodFlags(0, 2) And FourPillarsChart.StemTenGodFlags(0, 3) Then
+        If FourPillarsChart.StemTenGodFlags(0, 2) And FourPillarsChart.StemTenGodFlags(1, 3) Then
             ItemNumber += 1
             ReportText += "　　" & ItemNumber & "、年上七杀月上伤，兄弟易犯官司。" & vbCrLf
         End If

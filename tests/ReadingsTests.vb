@@ -133,6 +133,11 @@ Public Class ReadingsTests
         FourPillarsChart.BuildStemTenGodFlags()
         SiblingReport.BuildSiblingReport()
         StringAssert.Contains("月有羊刃", SiblingReport.ReportText)
+        ' 庚 on the year stem is 七杀 and 丁 on the month stem 伤官 for a 甲 day.
+        SetChart("庚寅丁亥甲寅丙寅")
+        FourPillarsChart.BuildStemTenGodFlags()
+        SiblingReport.BuildSiblingReport()
+        StringAssert.Contains("年上七杀月上伤", SiblingReport.ReportText)
     End Sub
 
     <Test>
