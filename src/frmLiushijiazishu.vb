@@ -77,7 +77,7 @@ Friend Class frmLiushijiazishu
     End Sub
 
     Private Sub txtInput_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles InputTextBox.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+        Dim KeyAscii As Integer = AscW(eventArgs.KeyChar)
 
         '回车确定
         If KeyAscii = 13 Then
@@ -85,7 +85,7 @@ Friend Class frmLiushijiazishu
             OkButton.PerformClick()
         End If
 
-        eventArgs.KeyChar = Chr(KeyAscii)
+        eventArgs.KeyChar = ChrW(KeyAscii)
         '按键处理完毕，不需刷新
         If KeyAscii = 0 Then
             eventArgs.Handled = True

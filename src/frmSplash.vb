@@ -5,9 +5,9 @@ Partial Friend Class frmSplash
     ''' Any key closes the splash screen.
     ''' </summary>
     Private Sub frmSplash_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-        Dim KeyAscii As Short = Asc(e.KeyChar)
+        Dim KeyAscii As Integer = AscW(e.KeyChar)
         Me.Close()
-        e.KeyChar = Chr(KeyAscii)
+        e.KeyChar = ChrW(KeyAscii)
         If KeyAscii = 0 Then
             e.Handled = True
         End If

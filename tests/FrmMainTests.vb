@@ -234,13 +234,16 @@ Public Class FrmMainTests
     Public Sub ChineseTypedIntoTheInputBoxesIsKept()
         ' Each box's KeyPress handler (Enter runs the chart) writes the key back; 龙 is above U+7FFF.
         Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
-        For Each box As Control In {main.ComboBox6, main.ComboBox5, main.ComboBox4, main.ComboBox2, main.ComboBox3, main.InputTextBox, main.ComboBox1, main.ComboBox0, main.TextBox0}
+        ' The search dialog's two boxes take the text searched for and its replacement.
+        Dim search As New frmSearch
+        For Each box As Control In {main.ComboBox6, main.ComboBox5, main.ComboBox4, main.ComboBox2, main.ComboBox3, main.InputTextBox, main.ComboBox1, main.ComboBox0, main.TextBox0, search.txtSearchText, search.txtReplaceText}
             For Each typed As Char In "张龙"
                 Dim e As New KeyPressEventArgs(typed)
                 onKeyPress.Invoke(box, {e})
                 Assert.AreEqual(typed, e.KeyChar, box.Name)
             Next
         Next
+        search.Dispose()
     End Sub
 
     <Test>
