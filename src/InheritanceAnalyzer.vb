@@ -803,7 +803,7 @@ Module InheritanceAnalyzer
         ' (tally sum >= 3 with strength above 8) Or tally sum >= 4. So 3 with strength 9 passes, 3
         ' with strength 8 does not, and 4 passes on its own. The peer part allows a sum of 0, or
         ' exactly 1 when neither god 9 nor god 10 sits in any branch.
-        If (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21 >= 3 And (StemBranchRules.ElementTally44 > 8 Or StemBranchRules.ElementTally41 > 8) Or StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21 >= 4) And (StemBranchRules.SlotFlags(0) Or StemBranchRules.SlotFlags(1)) And (StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 = 0 Or (StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 = 1 And Not FourPillarsChart.TenGodInBranches(9) And Not FourPillarsChart.TenGodInBranches(10))) Then
+        If (StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21 >= 3 And (StemBranchRules.ElementTally44 > 8 Or StemBranchRules.ElementTally41 > 8) Or StemBranchRules.ElementTally24 + StemBranchRules.ElementTally21 >= 4) And (StemBranchRules.SlotFlags(3) Or StemBranchRules.SlotFlags(4)) And (StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 = 0 Or (StemBranchRules.ElementTally25 + StemBranchRules.ElementTally28 = 1 And Not FourPillarsChart.TenGodInBranches(9) And Not FourPillarsChart.TenGodInBranches(10))) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、印旺身弱，父母关系不好或父母中有人身体很不好，母掌家权，与母缘薄。" & vbCr & vbLf
         End If

@@ -184,4 +184,24 @@ Public Class ReportSectionTests
         Assert.AreEqual("终身卦（以年支数起）：本卦火雷噬嗑，四爻动，变卦山雷颐。", HexagramChart.LegacyNote)
         Assert.AreEqual("终身卦（以年干数起）：本卦风水涣，六爻动，变卦坎为水。", HexagramChart.LegacyTitle)
     End Sub
+
+    ' InheritanceAnalyzer
+
+    <Test>
+    Public Sub StrongSealLinePrintsOnlyForAWeakDayMaster()
+        SetChart("戊辰甲寅庚辰己卯")
+        Array.Clear(StemBranchRules.SlotFlags, 0, 5)
+        StemBranchRules.ElementTally24 = 2 : StemBranchRules.ElementTally21 = 2
+        StemBranchRules.ElementTally25 = 0 : StemBranchRules.ElementTally28 = 0
+        StemBranchRules.SlotFlags(3) = True
+        InheritanceAnalyzer.BuildInheritanceReport()
+        InheritanceAnalyzer.AppendParentDeathTimingNotes()
+        StringAssert.Contains("印旺身弱", InheritanceAnalyzer.ReportText)
+        StemBranchRules.SlotFlags(3) = False : StemBranchRules.SlotFlags(0) = True
+        InheritanceAnalyzer.BuildInheritanceReport()
+        InheritanceAnalyzer.AppendParentDeathTimingNotes()
+        StringAssert.DoesNotContain("印旺身弱", InheritanceAnalyzer.ReportText)
+        StemBranchRules.SlotFlags(0) = False
+        StemBranchRules.ElementTally24 = 0 : StemBranchRules.ElementTally21 = 0
+    End Sub
 End Class
