@@ -251,9 +251,9 @@ Module InheritanceAnalyzer
             ReportText &= "　　" & ItemNumber & "、年柱天干与日柱或时柱天干相合，难得祖业，自己安家立业。" & vbCr & vbLf
         End If
         ' Each branch row is paired only with the relation flags that involve its own branch: year
-        ' with 2And4, 2And6 and 2And8, month with 2And4, 4And6 and 6And8, day with 2And6, 4And6
+        ' with 2And4, 2And6 and 2And8, month with 2And4, 4And6 and 4And8, day with 2And6, 4And6
         ' and 6And8.
-        If FourPillarsChart.BranchTenGodFlags(0, 7) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch2And6Combined Or PillarRelations.Branch2And8Combined) Or FourPillarsChart.BranchTenGodFlags(1, 7) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Or FourPillarsChart.BranchTenGodFlags(2, 7) And (PillarRelations.Branch2And6Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Then
+        If FourPillarsChart.BranchTenGodFlags(0, 7) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch2And6Combined Or PillarRelations.Branch2And8Combined) Or FourPillarsChart.BranchTenGodFlags(1, 7) And (PillarRelations.Branch2And4Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch4And8Combined) Or FourPillarsChart.BranchTenGodFlags(2, 7) And (PillarRelations.Branch2And6Combined Or PillarRelations.Branch4And6Combined Or PillarRelations.Branch6And8Combined) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印逢冲，主克母亲，难得祖业。" & vbCr & vbLf
         End If

@@ -187,6 +187,24 @@ Public Class ReportSectionTests
 
     ' InheritanceAnalyzer
 
+    ' Fills the ten-god flags and the branch clashes of the chart, then builds the first part of
+    ' the section.
+    Private Function InheritanceText(ByVal pillars As String) As String
+        SetChart(pillars)
+        LifeStageCalculator.InitializeTables()
+        FourPillarsChart.BuildStemTenGodFlags()
+        PillarRelations.EvaluateBranchPairs()
+        InheritanceAnalyzer.BuildInheritanceReport()
+        Return InheritanceAnalyzer.ReportText
+    End Function
+
+    <Test>
+    Public Sub MonthSealClashCountsOnlyClashesOfTheMonthBranch()
+        ' 子 month seal for 甲: the hour 午 clashes it, the day-hour 辰戌 clash does not touch it.
+        StringAssert.Contains("正印逢冲", InheritanceText("辛丑庚子甲戌庚午"))
+        StringAssert.DoesNotContain("正印逢冲", InheritanceText("辛丑庚子甲戌戊辰"))
+    End Sub
+
     <Test>
     Public Sub StrongSealLinePrintsOnlyForAWeakDayMaster()
         SetChart("戊辰甲寅庚辰己卯")
