@@ -222,4 +222,11 @@ Public Class ReportSectionTests
         StemBranchRules.SlotFlags(0) = False
         StemBranchRules.ElementTally24 = 0 : StemBranchRules.ElementTally21 = 0
     End Sub
+    <Test>
+    Public Sub SelfMadeLineNeedsNoWealthInTheYearOrMonthBranch()
+        StringAssert.Contains("年月无财官", InheritanceText("丙寅庚寅甲戌癸酉"))
+        ' The 子 year branch holds 癸, god 6 for a 己 day; the 卯 month branch holds 乙, god 5 for a 庚 day.
+        StringAssert.DoesNotContain("年月无财官", InheritanceText("庚子己丑己亥丙寅"))
+        StringAssert.DoesNotContain("年月无财官", InheritanceText("辛丑辛卯庚寅丁丑"))
+    End Sub
 End Class
