@@ -257,7 +257,7 @@ Module InheritanceAnalyzer
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印逢冲，主克母亲，难得祖业。" & vbCr & vbLf
         End If
-        If (FourPillarsChart.BranchTenGodFlags(0, 7) And FourPillarsChart.BranchTenGodFlags(0, 1)) Or (FourPillarsChart.BranchTenGodFlags(1, 7) And FourPillarsChart.BranchTenGodFlags(1, 1)) Or (FourPillarsChart.BranchTenGodFlags(2, 7) And FourPillarsChart.BranchTenGodFlags(3, 1)) Then
+        If (FourPillarsChart.StemTenGodFlags(0, 7) And FourPillarsChart.BranchTenGodFlags(0, 1)) Or (FourPillarsChart.StemTenGodFlags(1, 7) And FourPillarsChart.BranchTenGodFlags(1, 1)) Or (FourPillarsChart.StemTenGodFlags(2, 7) And FourPillarsChart.BranchTenGodFlags(3, 1)) Then
             ItemNumber = ItemNumber + 1
             ReportText &= "　　" & ItemNumber & "、正印坐正官，多生于富贵家中，漂亮。" & vbCr & vbLf
         End If

@@ -229,4 +229,11 @@ Public Class ReportSectionTests
         StringAssert.DoesNotContain("年月无财官", InheritanceText("庚子己丑己亥丙寅"))
         StringAssert.DoesNotContain("年月无财官", InheritanceText("辛丑辛卯庚寅丁丑"))
     End Sub
+    <Test>
+    Public Sub SealSittingOnOfficerIsAStemOverItsOwnBranch()
+        ' 癸 seal over the 酉 officer in the year of a 甲 day; the 乙 day's 亥 seal and 申 officer sit
+        ' in two branches.
+        StringAssert.Contains("正印坐正官", InheritanceText("癸酉甲寅甲寅丙寅"))
+        StringAssert.DoesNotContain("正印坐正官", InheritanceText("丙寅庚寅乙亥甲申"))
+    End Sub
 End Class
