@@ -199,10 +199,18 @@ Public Class ReportSectionTests
     End Function
 
     <Test>
-    Public Sub MonthSealClashCountsOnlyClashesOfTheMonthBranch()
+    Public Sub InheritanceLinesReadTheirOwnPillars()
         ' 子 month seal for 甲: the hour 午 clashes it, the day-hour 辰戌 clash does not touch it.
         StringAssert.Contains("正印逢冲", InheritanceText("辛丑庚子甲戌庚午"))
         StringAssert.DoesNotContain("正印逢冲", InheritanceText("辛丑庚子甲戌戊辰"))
+        StringAssert.Contains("年月无财官", InheritanceText("丙寅庚寅甲戌癸酉"))
+        ' The 子 year branch holds 癸, god 6 for a 己 day; the 卯 month branch holds 乙, god 5 for a 庚 day.
+        StringAssert.DoesNotContain("年月无财官", InheritanceText("庚子己丑己亥丙寅"))
+        StringAssert.DoesNotContain("年月无财官", InheritanceText("辛丑辛卯庚寅丁丑"))
+        ' 癸 seal over the 酉 officer in the year of a 甲 day; the 乙 day's 亥 seal and 申 officer sit
+        ' in two branches.
+        StringAssert.Contains("正印坐正官", InheritanceText("癸酉甲寅甲寅丙寅"))
+        StringAssert.DoesNotContain("正印坐正官", InheritanceText("丙寅庚寅乙亥甲申"))
     End Sub
 
     <Test>
@@ -221,19 +229,5 @@ Public Class ReportSectionTests
         StringAssert.DoesNotContain("印旺身弱", InheritanceAnalyzer.ReportText)
         StemBranchRules.SlotFlags(0) = False
         StemBranchRules.ElementTally24 = 0 : StemBranchRules.ElementTally21 = 0
-    End Sub
-    <Test>
-    Public Sub SelfMadeLineNeedsNoWealthInTheYearOrMonthBranch()
-        StringAssert.Contains("年月无财官", InheritanceText("丙寅庚寅甲戌癸酉"))
-        ' The 子 year branch holds 癸, god 6 for a 己 day; the 卯 month branch holds 乙, god 5 for a 庚 day.
-        StringAssert.DoesNotContain("年月无财官", InheritanceText("庚子己丑己亥丙寅"))
-        StringAssert.DoesNotContain("年月无财官", InheritanceText("辛丑辛卯庚寅丁丑"))
-    End Sub
-    <Test>
-    Public Sub SealSittingOnOfficerIsAStemOverItsOwnBranch()
-        ' 癸 seal over the 酉 officer in the year of a 甲 day; the 乙 day's 亥 seal and 申 officer sit
-        ' in two branches.
-        StringAssert.Contains("正印坐正官", InheritanceText("癸酉甲寅甲寅丙寅"))
-        StringAssert.DoesNotContain("正印坐正官", InheritanceText("丙寅庚寅乙亥甲申"))
     End Sub
 End Class
